@@ -1,0 +1,67 @@
+Partial Class Frm_arcode
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ToolTip As System.Windows.Forms.ToolTip
+    Friend WithEvents LbArname As System.Windows.Forms.Label
+    Friend WithEvents TxtArname As System.Windows.Forms.TextBox
+    Friend WithEvents BtnSeek As System.Windows.Forms.Button
+    Friend WithEvents LbArcode As System.Windows.Forms.Label
+    Friend WithEvents TxtArcode As System.Windows.Forms.TextBox
+    Friend WithEvents ToolStripExit As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSave As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripDel As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStrip As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripClear As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripPrint As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripDesign As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TabControl As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents ImageList As System.Windows.Forms.ImageList
+    Friend WithEvents TxtComments As System.Windows.Forms.TextBox
+    Friend WithEvents LbArlevel As System.Windows.Forms.Label
+    Friend WithEvents BtnClearImg As System.Windows.Forms.Button
+    Friend WithEvents BtnOpenFile As System.Windows.Forms.Button
+    Friend WithEvents Picture As System.Windows.Forms.PictureBox
+    Friend WithEvents ComboArlevel As System.Windows.Forms.ComboBox
+    Friend WithEvents LbNationcode As System.Windows.Forms.Label
+    Friend WithEvents LbComments As System.Windows.Forms.Label
+    Friend WithEvents OpenFileDialog As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents ComboNationcode As System.Windows.Forms.ComboBox
+    Friend WithEvents LbArnickname As System.Windows.Forms.Label
+    Friend WithEvents BtnRefNationcode As System.Windows.Forms.Button
+    Friend WithEvents GridControl As DevExpress.XtraGrid.GridControl
+    Friend WithEvents GridView As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents Items As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents Contractname As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents Contractrelation As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents Contracttitle As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents Contractaddr1 As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents RpRentprice As DevExpress.XtraEditors.Repository.RepositoryItemCalcEdit
+    Friend WithEvents BtnRundoc As System.Windows.Forms.Button
+    Friend WithEvents BtnRefArgroupcode As System.Windows.Forms.Button
+    Friend WithEvents ComboArgroupcode As System.Windows.Forms.ComboBox
+    Friend WithEvents LbArgroupcode As System.Windows.Forms.Label
+    Friend WithEvents BtnRefOcccode As System.Windows.Forms.Button
+    Friend WithEvents ComboOcccode As System.Windows.Forms.ComboBox
+    Friend WithEvents LbOcccode As System.Windows.Forms.Label
+    Friend WithEvents Contracttel As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents BtnRemoveItem As System.Windows.Forms.Button
+    Friend WithEvents BtnAddItem As System.Windows.Forms.Button
+    Friend WithEvents RpSNstatus As DevExpress.XtraEditors.Repository.RepositoryItemComboBox
+    Friend WithEvents RpSN As DevExpress.XtraEditors.Repository.RepositoryItemTextEdit
+    Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
+    Friend WithEvents BtnDeleteitemcar As System.Windows.Forms.Button
+    Friend WithEvents BtnAdditemcar As System.Windows.Forms.Button
+    Friend WithEvents GridControlCar As DevExpress.XtraGrid.GridControl
+    Friend WithEvents GridViewCar As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents Itemscar As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents Cartype As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents Carregno As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents Carbrand As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents Carclass As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents Carcolor As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents Caroccupant As DevExpress.XtraGrid.Columns.GridColumn
+
+End Class

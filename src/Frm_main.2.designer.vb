@@ -1,0 +1,53 @@
+Partial Class Frm_main
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents MainStatus As System.Windows.Forms.StatusStrip
+    Friend WithEvents LangStatus As System.Windows.Forms.ToolStripStatusLabel
+    Public WithEvents DataStatus As System.Windows.Forms.ToolStripStatusLabel
+    Public WithEvents UserStatus As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents TimerLogin As System.Windows.Forms.Timer
+    Friend WithEvents TimerClose As System.Windows.Forms.Timer
+    Friend WithEvents TimerShowLang As System.Windows.Forms.Timer
+    Friend WithEvents NotifyIcon As System.Windows.Forms.NotifyIcon
+    Public WithEvents WebBrowser As System.Windows.Forms.WebBrowser
+    Friend WithEvents StyleManager As DevComponents.DotNetBar.StyleManager
+    Private WithEvents RibbonPanel1 As DevComponents.DotNetBar.RibbonPanel
+    Private WithEvents ToolsBtnRoomcode As DevComponents.DotNetBar.ButtonX
+    Private WithEvents mnuRoomtypecode As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents RibbonPanel5 As DevComponents.DotNetBar.RibbonPanel
+    Private WithEvents ToolsBtnProgramlog As DevComponents.DotNetBar.ButtonX
+    Private WithEvents ToolsBtnDocno As DevComponents.DotNetBar.ButtonX
+    Private WithEvents ToolsBtnCompany As DevComponents.DotNetBar.ButtonX
+    Private WithEvents ToolsBtnPermit As DevComponents.DotNetBar.ButtonX
+    Private WithEvents ToolsBtnConn As DevComponents.DotNetBar.ButtonX
+    Private WithEvents RibbonTabItem1 As DevComponents.DotNetBar.RibbonTabItem
+    Private WithEvents RibbonTabItem6 As DevComponents.DotNetBar.RibbonTabItem
+    Private WithEvents StartButton As DevComponents.DotNetBar.Office2007StartButton
+    Private WithEvents ItemContainer1 As DevComponents.DotNetBar.ItemContainer
+    Private WithEvents ItemContainer2 As DevComponents.DotNetBar.ItemContainer
+    Private WithEvents ItemContainer3 As DevComponents.DotNetBar.ItemContainer
+    Private WithEvents ButtonItemConn As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents ButtonItemLogin As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents ButtonItemCal As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents ButtonItemHelp As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents ButtonItemAbout As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents ButtonItemColor As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents ButtonItemWeb As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents ButtonItemExit As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents ControlBtnAbout As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents ControlBtnHelp As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents ControlBtnCal As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents ControlBtnExit As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents ExplorerBar As DevComponents.DotNetBar.ExplorerBar
+    Private WithEvents MainGroup As DevComponents.DotNetBar.ExplorerBarGroupItem
+    Private WithEvents BtnQ4 As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents BtnQ3 As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents BtnQ1 As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents BtnQ2 As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents BtnQ5 As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents UtilityGroup As DevComponents.DotNetBar.ExplorerBarGroupItem
+    Private WithEvents BtnQConnect As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents BtnQLogin As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents BtnQWeb As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents DefaultLookAndFeel As DevExpress.LookAndFeel.DefaultLookAndFeel
+End Class

@@ -1,0 +1,49 @@
+Partial Class Frm_main
+    Inherits System.Windows.Forms.Form
+
+    Private WithEvents ControlBtnHide As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents ButtonItemUnregis As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents ControlBtnLang As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents ToolsBtnBasicArcode As DevComponents.DotNetBar.ButtonX
+    Private WithEvents mnuArgroupcode As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents ToolsBtnSalecode As DevComponents.DotNetBar.ButtonX
+    Private WithEvents mnuCondition As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents mnuBookcode As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents mnuNationcode As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents mnuOcccode As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents mnuRoomcode As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents RibbonPanel2 As DevComponents.DotNetBar.RibbonPanel
+    Private WithEvents RibbonTabItem5 As DevComponents.DotNetBar.RibbonTabItem
+    Private WithEvents RibbonPanel3 As DevComponents.DotNetBar.RibbonPanel
+    Private WithEvents ToolsBtnArcard As DevComponents.DotNetBar.ButtonX
+    Private WithEvents RibbonTabItem2 As DevComponents.DotNetBar.RibbonTabItem
+    Private WithEvents mnuFloorcode As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents mnuBuildcode As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents ToolsBtnArcomplain As DevComponents.DotNetBar.ButtonX
+    Private WithEvents ToolsBtnMaintainroom As DevComponents.DotNetBar.ButtonX
+    Private WithEvents ToolsBtnReservemoney As DevComponents.DotNetBar.ButtonX
+    Private WithEvents ToolsBtnDepositmoney As DevComponents.DotNetBar.ButtonX
+    Private WithEvents ButtonItem4 As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents ToolsBtnInsuremoney As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents RibbonPanel4 As DevComponents.DotNetBar.RibbonPanel
+    Friend WithEvents RibbonTabItem3 As DevComponents.DotNetBar.RibbonTabItem
+    Private WithEvents ToolsBtnWatermeter As DevComponents.DotNetBar.ButtonX
+    Private WithEvents ToolsBtnElectricmeter As DevComponents.DotNetBar.ButtonX
+    Private WithEvents ToolsBtnOtherpay As DevComponents.DotNetBar.ButtonX
+    Private WithEvents ToolsBtnCalccardedit As DevComponents.DotNetBar.ButtonX
+    Private WithEvents ToolsBtnCardcalc As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents MainRibbonControl As DevComponents.DotNetBar.RibbonControl
+    Private WithEvents ToolsBtnReparcomplain As DevComponents.DotNetBar.ButtonX
+    Private WithEvents ToolsBtnRepmaintainroom As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents mnuAcccode As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents mnuGroupdoc As DevComponents.DotNetBar.ButtonItem
+    Private WithEvents ToolsBtnArcode As DevComponents.DotNetBar.ButtonX
+    Private WithEvents ToolsBtnPersoncode As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents RibbonPanel7 As DevComponents.DotNetBar.RibbonPanel
+    Friend WithEvents RibbonTabItem4 As DevComponents.DotNetBar.RibbonTabItem
+    Private WithEvents ToolsBtnBilling As DevComponents.DotNetBar.ButtonX
+    Private WithEvents ToolsBtnBillingother As DevComponents.DotNetBar.ButtonX
+    Private WithEvents ToolsBtnPay As DevComponents.DotNetBar.ButtonX
+    Private WithEvents ToolsBtnAccdata As DevComponents.DotNetBar.ButtonX
+    Private WithEvents ToolsBtnApcode As DevComponents.DotNetBar.ButtonX
+End Class

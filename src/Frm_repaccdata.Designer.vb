@@ -1,0 +1,570 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class Frm_repaccdata
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Frm_repaccdata))
+        Me.ToolStripExit = New System.Windows.Forms.ToolStripButton()
+        Me.ToolStripClear = New System.Windows.Forms.ToolStripButton()
+        Me.ToolStripPrint = New System.Windows.Forms.ToolStripButton()
+        Me.ToolStrip = New System.Windows.Forms.ToolStrip()
+        Me.ToolStripDesign = New System.Windows.Forms.ToolStripButton()
+        Me.ToolStripSeparator2 = New System.Windows.Forms.ToolStripSeparator()
+        Me.OpenFileDialog = New System.Windows.Forms.OpenFileDialog()
+        Me.ToolTip = New System.Windows.Forms.ToolTip(Me.components)
+        Me.Apphoneext = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.RepositoryItemButtonEdit1 = New DevExpress.XtraEditors.Repository.RepositoryItemButtonEdit()
+        Me.RepositoryItemCalcEdit1 = New DevExpress.XtraEditors.Repository.RepositoryItemCalcEdit()
+        Me.RepositoryItemCalcEdit2 = New DevExpress.XtraEditors.Repository.RepositoryItemCalcEdit()
+        Me.RepositoryItemCalcEdit3 = New DevExpress.XtraEditors.Repository.RepositoryItemCalcEdit()
+        Me.TxtDays = New DevExpress.XtraEditors.DateEdit()
+        Me.LbDays = New System.Windows.Forms.Label()
+        Me.GroupBoxConditionhead = New System.Windows.Forms.GroupBox()
+        Me.RadioButton9 = New System.Windows.Forms.RadioButton()
+        Me.RadioButton8 = New System.Windows.Forms.RadioButton()
+        Me.RadioButton1 = New System.Windows.Forms.RadioButton()
+        Me.RadioButton6 = New System.Windows.Forms.RadioButton()
+        Me.RadioButton5 = New System.Windows.Forms.RadioButton()
+        Me.RadioButton4 = New System.Windows.Forms.RadioButton()
+        Me.RadioButton3 = New System.Windows.Forms.RadioButton()
+        Me.RadioButton2 = New System.Windows.Forms.RadioButton()
+        Me.ProgressBar = New System.Windows.Forms.ProgressBar()
+        Me.TabControl = New System.Windows.Forms.TabControl()
+        Me.TabPage1 = New System.Windows.Forms.TabPage()
+        Me.LbEndperson = New System.Windows.Forms.Label()
+        Me.LbBeginperson = New System.Windows.Forms.Label()
+        Me.LbEnd = New System.Windows.Forms.Label()
+        Me.LbBegin = New System.Windows.Forms.Label()
+        Me.LbEndacc = New System.Windows.Forms.Label()
+        Me.LbBeginacc = New System.Windows.Forms.Label()
+        Me.TxtEndday = New DevExpress.XtraEditors.DateEdit()
+        Me.LbEndday = New System.Windows.Forms.Label()
+        Me.BtnSeekend = New System.Windows.Forms.Button()
+        Me.BtnSeekbegin = New System.Windows.Forms.Button()
+        Me.TxtBegin = New System.Windows.Forms.TextBox()
+        Me.TxtEnd = New System.Windows.Forms.TextBox()
+        Me.TxtYear = New System.Windows.Forms.MaskedTextBox()
+        Me.LbYear = New System.Windows.Forms.Label()
+        Me.ImageList = New System.Windows.Forms.ImageList(Me.components)
+        Me.RadioButton7 = New System.Windows.Forms.RadioButton()
+        Me.ToolStrip.SuspendLayout()
+        CType(Me.RepositoryItemButtonEdit1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.RepositoryItemCalcEdit1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.RepositoryItemCalcEdit2, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.RepositoryItemCalcEdit3, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.TxtDays.Properties.VistaTimeProperties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.TxtDays.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.GroupBoxConditionhead.SuspendLayout()
+        Me.TabControl.SuspendLayout()
+        Me.TabPage1.SuspendLayout()
+        CType(Me.TxtEndday.Properties.VistaTimeProperties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.TxtEndday.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'ToolStripExit
+        '
+        Me.ToolStripExit.Image = CType(resources.GetObject("ToolStripExit.Image"), System.Drawing.Image)
+        Me.ToolStripExit.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.ToolStripExit.Name = "ToolStripExit"
+        Me.ToolStripExit.Size = New System.Drawing.Size(77, 28)
+        Me.ToolStripExit.Text = "ออก (F9)"
+        Me.ToolStripExit.ToolTipText = "กลับสู่โปรแกรมหลัก"
+        '
+        'ToolStripClear
+        '
+        Me.ToolStripClear.Image = CType(resources.GetObject("ToolStripClear.Image"), System.Drawing.Image)
+        Me.ToolStripClear.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.ToolStripClear.Name = "ToolStripClear"
+        Me.ToolStripClear.Size = New System.Drawing.Size(74, 28)
+        Me.ToolStripClear.Text = "ล้าง (F4)"
+        Me.ToolStripClear.ToolTipText = "ล้างข้อความ"
+        '
+        'ToolStripPrint
+        '
+        Me.ToolStripPrint.Image = CType(resources.GetObject("ToolStripPrint.Image"), System.Drawing.Image)
+        Me.ToolStripPrint.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.ToolStripPrint.Name = "ToolStripPrint"
+        Me.ToolStripPrint.Size = New System.Drawing.Size(81, 28)
+        Me.ToolStripPrint.Text = "พิมพ์ (F5)"
+        Me.ToolStripPrint.ToolTipText = "พิมพ์ข้อมูล"
+        '
+        'ToolStrip
+        '
+        Me.ToolStrip.BackgroundImage = CType(resources.GetObject("ToolStrip.BackgroundImage"), System.Drawing.Image)
+        Me.ToolStrip.ImageScalingSize = New System.Drawing.Size(24, 24)
+        Me.ToolStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripPrint, Me.ToolStripDesign, Me.ToolStripClear, Me.ToolStripSeparator2, Me.ToolStripExit})
+        Me.ToolStrip.Location = New System.Drawing.Point(0, 0)
+        Me.ToolStrip.Name = "ToolStrip"
+        Me.ToolStrip.Size = New System.Drawing.Size(1004, 31)
+        Me.ToolStrip.TabIndex = 0
+        Me.ToolStrip.Text = "เพิ่ม"
+        '
+        'ToolStripDesign
+        '
+        Me.ToolStripDesign.Image = CType(resources.GetObject("ToolStripDesign.Image"), System.Drawing.Image)
+        Me.ToolStripDesign.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.ToolStripDesign.Name = "ToolStripDesign"
+        Me.ToolStripDesign.Size = New System.Drawing.Size(97, 28)
+        Me.ToolStripDesign.Text = "ออกแบบ (F6)"
+        Me.ToolStripDesign.ToolTipText = "ออกแบบรายงาน"
+        '
+        'ToolStripSeparator2
+        '
+        Me.ToolStripSeparator2.Name = "ToolStripSeparator2"
+        Me.ToolStripSeparator2.Size = New System.Drawing.Size(6, 31)
+        '
+        'Apphoneext
+        '
+        Me.Apphoneext.Caption = "เบอร์ต่อ"
+        Me.Apphoneext.FieldName = "Apphoneext"
+        Me.Apphoneext.Name = "Apphoneext"
+        Me.Apphoneext.Visible = True
+        Me.Apphoneext.VisibleIndex = 2
+        Me.Apphoneext.Width = 200
+        '
+        'RepositoryItemButtonEdit1
+        '
+        Me.RepositoryItemButtonEdit1.AutoHeight = False
+        Me.RepositoryItemButtonEdit1.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton()})
+        Me.RepositoryItemButtonEdit1.Name = "RepositoryItemButtonEdit1"
+        '
+        'RepositoryItemCalcEdit1
+        '
+        Me.RepositoryItemCalcEdit1.AutoHeight = False
+        Me.RepositoryItemCalcEdit1.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
+        Me.RepositoryItemCalcEdit1.CloseUpKey = New DevExpress.Utils.KeyShortcut(System.Windows.Forms.Keys.F12)
+        Me.RepositoryItemCalcEdit1.Name = "RepositoryItemCalcEdit1"
+        '
+        'RepositoryItemCalcEdit2
+        '
+        Me.RepositoryItemCalcEdit2.AutoHeight = False
+        Me.RepositoryItemCalcEdit2.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
+        Me.RepositoryItemCalcEdit2.CloseUpKey = New DevExpress.Utils.KeyShortcut(System.Windows.Forms.Keys.F12)
+        Me.RepositoryItemCalcEdit2.Name = "RepositoryItemCalcEdit2"
+        '
+        'RepositoryItemCalcEdit3
+        '
+        Me.RepositoryItemCalcEdit3.AutoHeight = False
+        Me.RepositoryItemCalcEdit3.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
+        Me.RepositoryItemCalcEdit3.CloseUpKey = New DevExpress.Utils.KeyShortcut(System.Windows.Forms.Keys.F12)
+        Me.RepositoryItemCalcEdit3.Name = "RepositoryItemCalcEdit3"
+        '
+        'TxtDays
+        '
+        Me.TxtDays.EditValue = New Date(2007, 3, 26, 0, 0, 0, 0)
+        Me.TxtDays.Location = New System.Drawing.Point(669, 34)
+        Me.TxtDays.Name = "TxtDays"
+        Me.TxtDays.Properties.AllowNullInput = DevExpress.Utils.DefaultBoolean.[False]
+        Me.TxtDays.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
+        Me.TxtDays.Properties.CloseUpKey = New DevExpress.Utils.KeyShortcut(CType((System.Windows.Forms.Keys.Shift Or System.Windows.Forms.Keys.F1), System.Windows.Forms.Keys))
+        Me.TxtDays.Properties.VistaTimeProperties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton()})
+        Me.TxtDays.Size = New System.Drawing.Size(154, 20)
+        Me.TxtDays.TabIndex = 1
+        '
+        'LbDays
+        '
+        Me.LbDays.AutoSize = True
+        Me.LbDays.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(222, Byte))
+        Me.LbDays.Location = New System.Drawing.Point(553, 35)
+        Me.LbDays.Name = "LbDays"
+        Me.LbDays.Size = New System.Drawing.Size(28, 13)
+        Me.LbDays.TabIndex = 179
+        Me.LbDays.Text = "วันที่"
+        Me.LbDays.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'GroupBoxConditionhead
+        '
+        Me.GroupBoxConditionhead.Controls.Add(Me.RadioButton7)
+        Me.GroupBoxConditionhead.Controls.Add(Me.RadioButton9)
+        Me.GroupBoxConditionhead.Controls.Add(Me.RadioButton8)
+        Me.GroupBoxConditionhead.Controls.Add(Me.RadioButton1)
+        Me.GroupBoxConditionhead.Controls.Add(Me.RadioButton6)
+        Me.GroupBoxConditionhead.Controls.Add(Me.RadioButton5)
+        Me.GroupBoxConditionhead.Controls.Add(Me.RadioButton4)
+        Me.GroupBoxConditionhead.Controls.Add(Me.RadioButton3)
+        Me.GroupBoxConditionhead.Controls.Add(Me.RadioButton2)
+        Me.GroupBoxConditionhead.Location = New System.Drawing.Point(6, 6)
+        Me.GroupBoxConditionhead.Name = "GroupBoxConditionhead"
+        Me.GroupBoxConditionhead.Size = New System.Drawing.Size(510, 485)
+        Me.GroupBoxConditionhead.TabIndex = 176
+        Me.GroupBoxConditionhead.TabStop = False
+        Me.GroupBoxConditionhead.Text = "เลือกชนิดรายงาน"
+        '
+        'RadioButton9
+        '
+        Me.RadioButton9.AutoSize = True
+        Me.RadioButton9.Location = New System.Drawing.Point(10, 212)
+        Me.RadioButton9.Name = "RadioButton9"
+        Me.RadioButton9.Size = New System.Drawing.Size(219, 17)
+        Me.RadioButton9.TabIndex = 8
+        Me.RadioButton9.Text = "รายงานเชิงวิเคราะห์ ตามรหัสบัญชีประจำปี"
+        Me.RadioButton9.UseVisualStyleBackColor = True
+        '
+        'RadioButton8
+        '
+        Me.RadioButton8.AutoSize = True
+        Me.RadioButton8.Location = New System.Drawing.Point(10, 189)
+        Me.RadioButton8.Name = "RadioButton8"
+        Me.RadioButton8.Size = New System.Drawing.Size(222, 17)
+        Me.RadioButton8.TabIndex = 7
+        Me.RadioButton8.Text = "รายงานเชิงวิเคราะห์รายการรับจ่ายประจำปี"
+        Me.RadioButton8.UseVisualStyleBackColor = True
+        '
+        'RadioButton1
+        '
+        Me.RadioButton1.AutoSize = True
+        Me.RadioButton1.Checked = True
+        Me.RadioButton1.Location = New System.Drawing.Point(10, 28)
+        Me.RadioButton1.Name = "RadioButton1"
+        Me.RadioButton1.Size = New System.Drawing.Size(211, 17)
+        Me.RadioButton1.TabIndex = 6
+        Me.RadioButton1.TabStop = True
+        Me.RadioButton1.Text = "รายงานสรุปบันทึกรายการบัญชีประจำวัน"
+        Me.RadioButton1.UseVisualStyleBackColor = True
+        '
+        'RadioButton6
+        '
+        Me.RadioButton6.AutoSize = True
+        Me.RadioButton6.Location = New System.Drawing.Point(10, 143)
+        Me.RadioButton6.Name = "RadioButton6"
+        Me.RadioButton6.Size = New System.Drawing.Size(220, 17)
+        Me.RadioButton6.TabIndex = 5
+        Me.RadioButton6.Text = "รายานสรุปจำนวนเงินคงเหลือตามรหัสสมุด"
+        Me.RadioButton6.UseVisualStyleBackColor = True
+        '
+        'RadioButton5
+        '
+        Me.RadioButton5.AutoSize = True
+        Me.RadioButton5.Location = New System.Drawing.Point(10, 120)
+        Me.RadioButton5.Name = "RadioButton5"
+        Me.RadioButton5.Size = New System.Drawing.Size(218, 17)
+        Me.RadioButton5.TabIndex = 4
+        Me.RadioButton5.Text = "รายงานสรุปการยกเลิกบันทึกรายการบัญชี"
+        Me.RadioButton5.UseVisualStyleBackColor = True
+        '
+        'RadioButton4
+        '
+        Me.RadioButton4.AutoSize = True
+        Me.RadioButton4.Location = New System.Drawing.Point(10, 97)
+        Me.RadioButton4.Name = "RadioButton4"
+        Me.RadioButton4.Size = New System.Drawing.Size(285, 17)
+        Me.RadioButton4.TabIndex = 2
+        Me.RadioButton4.Text = "รายงานสรุปบันทึกรายการบัญชีประจำวันตามรหัสผู้บันทึก"
+        Me.RadioButton4.UseVisualStyleBackColor = True
+        '
+        'RadioButton3
+        '
+        Me.RadioButton3.AutoSize = True
+        Me.RadioButton3.Location = New System.Drawing.Point(10, 74)
+        Me.RadioButton3.Name = "RadioButton3"
+        Me.RadioButton3.Size = New System.Drawing.Size(272, 17)
+        Me.RadioButton3.TabIndex = 1
+        Me.RadioButton3.Text = "รายงานสรุปบันทึกรายการบัญชีประจำวันตามรหัสบัญชี"
+        Me.RadioButton3.UseVisualStyleBackColor = True
+        '
+        'RadioButton2
+        '
+        Me.RadioButton2.AutoSize = True
+        Me.RadioButton2.Location = New System.Drawing.Point(10, 51)
+        Me.RadioButton2.Name = "RadioButton2"
+        Me.RadioButton2.Size = New System.Drawing.Size(269, 17)
+        Me.RadioButton2.TabIndex = 0
+        Me.RadioButton2.Text = "รายงานสรุปบันทึกรายการบัญชีประจำวันตามรหัสสมุด"
+        Me.RadioButton2.UseVisualStyleBackColor = True
+        '
+        'ProgressBar
+        '
+        Me.ProgressBar.Location = New System.Drawing.Point(6, 495)
+        Me.ProgressBar.Name = "ProgressBar"
+        Me.ProgressBar.Size = New System.Drawing.Size(982, 15)
+        Me.ProgressBar.TabIndex = 178
+        '
+        'TabControl
+        '
+        Me.TabControl.Controls.Add(Me.TabPage1)
+        Me.TabControl.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.TabControl.ImageList = Me.ImageList
+        Me.TabControl.ImeMode = System.Windows.Forms.ImeMode.NoControl
+        Me.TabControl.Location = New System.Drawing.Point(0, 31)
+        Me.TabControl.Name = "TabControl"
+        Me.TabControl.SelectedIndex = 0
+        Me.TabControl.Size = New System.Drawing.Size(1004, 545)
+        Me.TabControl.TabIndex = 0
+        Me.TabControl.TabStop = False
+        '
+        'TabPage1
+        '
+        Me.TabPage1.BackColor = System.Drawing.SystemColors.Control
+        Me.TabPage1.Controls.Add(Me.LbEndperson)
+        Me.TabPage1.Controls.Add(Me.LbBeginperson)
+        Me.TabPage1.Controls.Add(Me.LbEnd)
+        Me.TabPage1.Controls.Add(Me.LbBegin)
+        Me.TabPage1.Controls.Add(Me.LbEndacc)
+        Me.TabPage1.Controls.Add(Me.LbBeginacc)
+        Me.TabPage1.Controls.Add(Me.TxtEndday)
+        Me.TabPage1.Controls.Add(Me.LbEndday)
+        Me.TabPage1.Controls.Add(Me.BtnSeekend)
+        Me.TabPage1.Controls.Add(Me.BtnSeekbegin)
+        Me.TabPage1.Controls.Add(Me.TxtBegin)
+        Me.TabPage1.Controls.Add(Me.TxtEnd)
+        Me.TabPage1.Controls.Add(Me.TxtYear)
+        Me.TabPage1.Controls.Add(Me.LbYear)
+        Me.TabPage1.Controls.Add(Me.GroupBoxConditionhead)
+        Me.TabPage1.Controls.Add(Me.ProgressBar)
+        Me.TabPage1.Controls.Add(Me.TxtDays)
+        Me.TabPage1.Controls.Add(Me.LbDays)
+        Me.TabPage1.ImageIndex = 0
+        Me.TabPage1.Location = New System.Drawing.Point(4, 23)
+        Me.TabPage1.Name = "TabPage1"
+        Me.TabPage1.Padding = New System.Windows.Forms.Padding(3)
+        Me.TabPage1.Size = New System.Drawing.Size(996, 518)
+        Me.TabPage1.TabIndex = 0
+        Me.TabPage1.Text = "รายงาน"
+        '
+        'LbEndperson
+        '
+        Me.LbEndperson.AutoSize = True
+        Me.LbEndperson.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(222, Byte))
+        Me.LbEndperson.Location = New System.Drawing.Point(554, 115)
+        Me.LbEndperson.Name = "LbEndperson"
+        Me.LbEndperson.Size = New System.Drawing.Size(79, 13)
+        Me.LbEndperson.TabIndex = 255
+        Me.LbEndperson.Text = "ถึงรหัสพนักงาน"
+        '
+        'LbBeginperson
+        '
+        Me.LbBeginperson.AutoSize = True
+        Me.LbBeginperson.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(222, Byte))
+        Me.LbBeginperson.Location = New System.Drawing.Point(554, 89)
+        Me.LbBeginperson.Name = "LbBeginperson"
+        Me.LbBeginperson.Size = New System.Drawing.Size(67, 13)
+        Me.LbBeginperson.TabIndex = 254
+        Me.LbBeginperson.Text = "รหัสพนักงาน"
+        '
+        'LbEnd
+        '
+        Me.LbEnd.AutoSize = True
+        Me.LbEnd.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(222, Byte))
+        Me.LbEnd.Location = New System.Drawing.Point(554, 115)
+        Me.LbEnd.Name = "LbEnd"
+        Me.LbEnd.Size = New System.Drawing.Size(58, 13)
+        Me.LbEnd.TabIndex = 253
+        Me.LbEnd.Text = "ถึงรหัสสมุด"
+        '
+        'LbBegin
+        '
+        Me.LbBegin.AutoSize = True
+        Me.LbBegin.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(222, Byte))
+        Me.LbBegin.Location = New System.Drawing.Point(554, 89)
+        Me.LbBegin.Name = "LbBegin"
+        Me.LbBegin.Size = New System.Drawing.Size(46, 13)
+        Me.LbBegin.TabIndex = 252
+        Me.LbBegin.Text = "รหัสสมุด"
+        '
+        'LbEndacc
+        '
+        Me.LbEndacc.AutoSize = True
+        Me.LbEndacc.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(222, Byte))
+        Me.LbEndacc.Location = New System.Drawing.Point(554, 115)
+        Me.LbEndacc.Name = "LbEndacc"
+        Me.LbEndacc.Size = New System.Drawing.Size(61, 13)
+        Me.LbEndacc.TabIndex = 245
+        Me.LbEndacc.Text = "ถึงรหัสบัญชี"
+        '
+        'LbBeginacc
+        '
+        Me.LbBeginacc.AutoSize = True
+        Me.LbBeginacc.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(222, Byte))
+        Me.LbBeginacc.Location = New System.Drawing.Point(554, 89)
+        Me.LbBeginacc.Name = "LbBeginacc"
+        Me.LbBeginacc.Size = New System.Drawing.Size(49, 13)
+        Me.LbBeginacc.TabIndex = 244
+        Me.LbBeginacc.Text = "รหัสบัญชี"
+        '
+        'TxtEndday
+        '
+        Me.TxtEndday.EditValue = New Date(2007, 3, 26, 0, 0, 0, 0)
+        Me.TxtEndday.Location = New System.Drawing.Point(669, 60)
+        Me.TxtEndday.Name = "TxtEndday"
+        Me.TxtEndday.Properties.AllowNullInput = DevExpress.Utils.DefaultBoolean.[False]
+        Me.TxtEndday.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
+        Me.TxtEndday.Properties.CloseUpKey = New DevExpress.Utils.KeyShortcut(CType((System.Windows.Forms.Keys.Shift Or System.Windows.Forms.Keys.F1), System.Windows.Forms.Keys))
+        Me.TxtEndday.Properties.VistaTimeProperties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton()})
+        Me.TxtEndday.Size = New System.Drawing.Size(154, 20)
+        Me.TxtEndday.TabIndex = 2
+        '
+        'LbEndday
+        '
+        Me.LbEndday.AutoSize = True
+        Me.LbEndday.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(222, Byte))
+        Me.LbEndday.Location = New System.Drawing.Point(553, 63)
+        Me.LbEndday.Name = "LbEndday"
+        Me.LbEndday.Size = New System.Drawing.Size(19, 13)
+        Me.LbEndday.TabIndex = 243
+        Me.LbEndday.Text = "ถึง"
+        Me.LbEndday.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'BtnSeekend
+        '
+        Me.BtnSeekend.Image = CType(resources.GetObject("BtnSeekend.Image"), System.Drawing.Image)
+        Me.BtnSeekend.Location = New System.Drawing.Point(829, 110)
+        Me.BtnSeekend.Name = "BtnSeekend"
+        Me.BtnSeekend.Size = New System.Drawing.Size(27, 23)
+        Me.BtnSeekend.TabIndex = 238
+        Me.BtnSeekend.TabStop = False
+        Me.BtnSeekend.UseVisualStyleBackColor = True
+        '
+        'BtnSeekbegin
+        '
+        Me.BtnSeekbegin.Image = CType(resources.GetObject("BtnSeekbegin.Image"), System.Drawing.Image)
+        Me.BtnSeekbegin.Location = New System.Drawing.Point(829, 84)
+        Me.BtnSeekbegin.Name = "BtnSeekbegin"
+        Me.BtnSeekbegin.Size = New System.Drawing.Size(27, 23)
+        Me.BtnSeekbegin.TabIndex = 237
+        Me.BtnSeekbegin.TabStop = False
+        Me.BtnSeekbegin.UseVisualStyleBackColor = True
+        '
+        'TxtBegin
+        '
+        Me.TxtBegin.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
+        Me.TxtBegin.Location = New System.Drawing.Point(669, 86)
+        Me.TxtBegin.Name = "TxtBegin"
+        Me.TxtBegin.Size = New System.Drawing.Size(154, 20)
+        Me.TxtBegin.TabIndex = 3
+        '
+        'TxtEnd
+        '
+        Me.TxtEnd.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
+        Me.TxtEnd.Location = New System.Drawing.Point(669, 112)
+        Me.TxtEnd.Name = "TxtEnd"
+        Me.TxtEnd.Size = New System.Drawing.Size(154, 20)
+        Me.TxtEnd.TabIndex = 4
+        '
+        'TxtYear
+        '
+        Me.TxtYear.Location = New System.Drawing.Point(669, 34)
+        Me.TxtYear.Mask = "0000"
+        Me.TxtYear.Name = "TxtYear"
+        Me.TxtYear.Size = New System.Drawing.Size(48, 20)
+        Me.TxtYear.TabIndex = 0
+        '
+        'LbYear
+        '
+        Me.LbYear.AutoSize = True
+        Me.LbYear.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(222, Byte))
+        Me.LbYear.Location = New System.Drawing.Point(554, 37)
+        Me.LbYear.Name = "LbYear"
+        Me.LbYear.Size = New System.Drawing.Size(14, 13)
+        Me.LbYear.TabIndex = 234
+        Me.LbYear.Text = "ปี"
+        '
+        'ImageList
+        '
+        Me.ImageList.ImageStream = CType(resources.GetObject("ImageList.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.ImageList.TransparentColor = System.Drawing.Color.Transparent
+        Me.ImageList.Images.SetKeyName(0, "pin_blue.png")
+        '
+        'RadioButton7
+        '
+        Me.RadioButton7.AutoSize = True
+        Me.RadioButton7.Location = New System.Drawing.Point(10, 166)
+        Me.RadioButton7.Name = "RadioButton7"
+        Me.RadioButton7.Size = New System.Drawing.Size(231, 17)
+        Me.RadioButton7.TabIndex = 9
+        Me.RadioButton7.Text = "รายานสรุปจำนวนเงินคงเหลือทั้งหมด ณ วันที่"
+        Me.RadioButton7.UseVisualStyleBackColor = True
+        '
+        'Frm_repaccdata
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(1004, 576)
+        Me.Controls.Add(Me.TabControl)
+        Me.Controls.Add(Me.ToolStrip)
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.KeyPreview = True
+        Me.MaximizeBox = False
+        Me.Name = "Frm_repaccdata"
+        Me.ShowInTaskbar = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.Manual
+        Me.Text = "รายงานบันทึกรายการบัญชี"
+        Me.ToolStrip.ResumeLayout(False)
+        Me.ToolStrip.PerformLayout()
+        CType(Me.RepositoryItemButtonEdit1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.RepositoryItemCalcEdit1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.RepositoryItemCalcEdit2, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.RepositoryItemCalcEdit3, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.TxtDays.Properties.VistaTimeProperties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.TxtDays.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.GroupBoxConditionhead.ResumeLayout(False)
+        Me.GroupBoxConditionhead.PerformLayout()
+        Me.TabControl.ResumeLayout(False)
+        Me.TabPage1.ResumeLayout(False)
+        Me.TabPage1.PerformLayout()
+        CType(Me.TxtEndday.Properties.VistaTimeProperties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.TxtEndday.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents ToolStripExit As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripClear As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripPrint As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStrip As System.Windows.Forms.ToolStrip
+    Friend WithEvents OpenFileDialog As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents ToolTip As System.Windows.Forms.ToolTip
+    Friend WithEvents Apphoneext As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents RepositoryItemButtonEdit1 As DevExpress.XtraEditors.Repository.RepositoryItemButtonEdit
+    Friend WithEvents RepositoryItemCalcEdit1 As DevExpress.XtraEditors.Repository.RepositoryItemCalcEdit
+    Friend WithEvents RepositoryItemCalcEdit2 As DevExpress.XtraEditors.Repository.RepositoryItemCalcEdit
+    Friend WithEvents RepositoryItemCalcEdit3 As DevExpress.XtraEditors.Repository.RepositoryItemCalcEdit
+    Friend WithEvents TxtDays As DevExpress.XtraEditors.DateEdit
+    Friend WithEvents ToolStripDesign As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents GroupBoxConditionhead As System.Windows.Forms.GroupBox
+    Friend WithEvents RadioButton4 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton3 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton2 As System.Windows.Forms.RadioButton
+    Friend WithEvents LbDays As System.Windows.Forms.Label
+    Friend WithEvents RadioButton6 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton5 As System.Windows.Forms.RadioButton
+    Friend WithEvents ProgressBar As System.Windows.Forms.ProgressBar
+    Friend WithEvents TabControl As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents ImageList As System.Windows.Forms.ImageList
+    Friend WithEvents TxtYear As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents LbYear As System.Windows.Forms.Label
+    Friend WithEvents BtnSeekend As System.Windows.Forms.Button
+    Friend WithEvents BtnSeekbegin As System.Windows.Forms.Button
+    Friend WithEvents TxtBegin As System.Windows.Forms.TextBox
+    Friend WithEvents TxtEnd As System.Windows.Forms.TextBox
+    Friend WithEvents RadioButton8 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton1 As System.Windows.Forms.RadioButton
+    Friend WithEvents TxtEndday As DevExpress.XtraEditors.DateEdit
+    Friend WithEvents LbEndday As System.Windows.Forms.Label
+    Friend WithEvents LbEndacc As System.Windows.Forms.Label
+    Friend WithEvents LbBeginacc As System.Windows.Forms.Label
+    Friend WithEvents LbEnd As System.Windows.Forms.Label
+    Friend WithEvents LbBegin As System.Windows.Forms.Label
+    Friend WithEvents RadioButton9 As System.Windows.Forms.RadioButton
+    Friend WithEvents LbEndperson As System.Windows.Forms.Label
+    Friend WithEvents LbBeginperson As System.Windows.Forms.Label
+    Friend WithEvents RadioButton7 As System.Windows.Forms.RadioButton
+End Class

@@ -1,0 +1,646 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class Frm_seekarcard
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Frm_seekarcard))
+        Me.GridControl = New DevExpress.XtraGrid.GridControl()
+        Me.GridView = New DevExpress.XtraGrid.Views.Grid.GridView()
+        Me.Arcarddoc = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.Contractday = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.Doccode = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.Docname = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.Doctel = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.Docemail = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.Roomcode = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.Docidcard = New DevExpress.XtraGrid.Columns.GridColumn()
+        Me.RadioButton2 = New System.Windows.Forms.RadioButton()
+        Me.BtnSeek = New System.Windows.Forms.Button()
+        Me.TxtSeek = New System.Windows.Forms.TextBox()
+        Me.RadioButton1 = New System.Windows.Forms.RadioButton()
+        Me.ToolStrip = New System.Windows.Forms.ToolStrip()
+        Me.ToolStripClear = New System.Windows.Forms.ToolStripButton()
+        Me.ToolStripExit = New System.Windows.Forms.ToolStripButton()
+        Me.GroupBox = New System.Windows.Forms.GroupBox()
+        Me.RadioButton6 = New System.Windows.Forms.RadioButton()
+        Me.RadioButton5 = New System.Windows.Forms.RadioButton()
+        Me.RadioButton4 = New System.Windows.Forms.RadioButton()
+        Me.RadioButton3 = New System.Windows.Forms.RadioButton()
+        Me.LbSeektopic = New System.Windows.Forms.Label()
+        Me.ToolTip = New System.Windows.Forms.ToolTip(Me.components)
+        Me.TabControl = New System.Windows.Forms.TabControl()
+        Me.TabPage1 = New System.Windows.Forms.TabPage()
+        Me.ComboCardstatus = New System.Windows.Forms.ComboBox()
+        Me.LbCardstatus = New System.Windows.Forms.Label()
+        Me.ChkDate = New System.Windows.Forms.CheckBox()
+        Me.TxtEndday = New DevExpress.XtraEditors.DateEdit()
+        Me.LbEndday = New System.Windows.Forms.Label()
+        Me.LbBeginday = New System.Windows.Forms.Label()
+        Me.TxtBeginday = New DevExpress.XtraEditors.DateEdit()
+        Me.BtnRefresh = New System.Windows.Forms.Button()
+        Me.ComboGroupdoc = New System.Windows.Forms.ComboBox()
+        Me.LbGroupdoc = New System.Windows.Forms.Label()
+        Me.ImageList = New System.Windows.Forms.ImageList(Me.components)
+        CType(Me.GridControl, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.GridView, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.ToolStrip.SuspendLayout()
+        Me.GroupBox.SuspendLayout()
+        Me.TabControl.SuspendLayout()
+        Me.TabPage1.SuspendLayout()
+        CType(Me.TxtEndday.Properties.VistaTimeProperties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.TxtEndday.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.TxtBeginday.Properties.VistaTimeProperties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.TxtBeginday.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'GridControl
+        '
+        Me.GridControl.Location = New System.Drawing.Point(9, 106)
+        Me.GridControl.LookAndFeel.Style = DevExpress.LookAndFeel.LookAndFeelStyle.Office2003
+        Me.GridControl.MainView = Me.GridView
+        Me.GridControl.Name = "GridControl"
+        Me.GridControl.Size = New System.Drawing.Size(979, 404)
+        Me.GridControl.TabIndex = 4
+        Me.GridControl.ViewCollection.AddRange(New DevExpress.XtraGrid.Views.Base.BaseView() {Me.GridView})
+        '
+        'GridView
+        '
+        Me.GridView.Appearance.ColumnFilterButton.BackColor = System.Drawing.Color.FromArgb(CType(CType(221, Byte), Integer), CType(CType(236, Byte), Integer), CType(CType(254, Byte), Integer))
+        Me.GridView.Appearance.ColumnFilterButton.BackColor2 = System.Drawing.Color.FromArgb(CType(CType(132, Byte), Integer), CType(CType(171, Byte), Integer), CType(CType(228, Byte), Integer))
+        Me.GridView.Appearance.ColumnFilterButton.BorderColor = System.Drawing.Color.FromArgb(CType(CType(221, Byte), Integer), CType(CType(236, Byte), Integer), CType(CType(254, Byte), Integer))
+        Me.GridView.Appearance.ColumnFilterButton.ForeColor = System.Drawing.Color.Black
+        Me.GridView.Appearance.ColumnFilterButton.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Vertical
+        Me.GridView.Appearance.ColumnFilterButton.Options.UseBackColor = True
+        Me.GridView.Appearance.ColumnFilterButton.Options.UseBorderColor = True
+        Me.GridView.Appearance.ColumnFilterButton.Options.UseForeColor = True
+        Me.GridView.Appearance.ColumnFilterButtonActive.BackColor = System.Drawing.Color.FromArgb(CType(CType(247, Byte), Integer), CType(CType(251, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.GridView.Appearance.ColumnFilterButtonActive.BackColor2 = System.Drawing.Color.FromArgb(CType(CType(154, Byte), Integer), CType(CType(190, Byte), Integer), CType(CType(243, Byte), Integer))
+        Me.GridView.Appearance.ColumnFilterButtonActive.BorderColor = System.Drawing.Color.FromArgb(CType(CType(247, Byte), Integer), CType(CType(251, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.GridView.Appearance.ColumnFilterButtonActive.ForeColor = System.Drawing.Color.Black
+        Me.GridView.Appearance.ColumnFilterButtonActive.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Vertical
+        Me.GridView.Appearance.ColumnFilterButtonActive.Options.UseBackColor = True
+        Me.GridView.Appearance.ColumnFilterButtonActive.Options.UseBorderColor = True
+        Me.GridView.Appearance.ColumnFilterButtonActive.Options.UseForeColor = True
+        Me.GridView.Appearance.Empty.BackColor = System.Drawing.Color.Azure
+        Me.GridView.Appearance.Empty.Options.UseBackColor = True
+        Me.GridView.Appearance.EvenRow.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(215, Byte), Integer))
+        Me.GridView.Appearance.EvenRow.ForeColor = System.Drawing.Color.Black
+        Me.GridView.Appearance.EvenRow.Options.UseBackColor = True
+        Me.GridView.Appearance.EvenRow.Options.UseForeColor = True
+        Me.GridView.Appearance.FilterCloseButton.BackColor = System.Drawing.Color.FromArgb(CType(CType(221, Byte), Integer), CType(CType(236, Byte), Integer), CType(CType(254, Byte), Integer))
+        Me.GridView.Appearance.FilterCloseButton.BackColor2 = System.Drawing.Color.FromArgb(CType(CType(132, Byte), Integer), CType(CType(171, Byte), Integer), CType(CType(228, Byte), Integer))
+        Me.GridView.Appearance.FilterCloseButton.BorderColor = System.Drawing.Color.FromArgb(CType(CType(221, Byte), Integer), CType(CType(236, Byte), Integer), CType(CType(254, Byte), Integer))
+        Me.GridView.Appearance.FilterCloseButton.ForeColor = System.Drawing.Color.Black
+        Me.GridView.Appearance.FilterCloseButton.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Vertical
+        Me.GridView.Appearance.FilterCloseButton.Options.UseBackColor = True
+        Me.GridView.Appearance.FilterCloseButton.Options.UseBorderColor = True
+        Me.GridView.Appearance.FilterCloseButton.Options.UseForeColor = True
+        Me.GridView.Appearance.FilterPanel.BackColor = System.Drawing.Color.FromArgb(CType(CType(62, Byte), Integer), CType(CType(109, Byte), Integer), CType(CType(185, Byte), Integer))
+        Me.GridView.Appearance.FilterPanel.ForeColor = System.Drawing.Color.White
+        Me.GridView.Appearance.FilterPanel.Options.UseBackColor = True
+        Me.GridView.Appearance.FilterPanel.Options.UseForeColor = True
+        Me.GridView.Appearance.FixedLine.BackColor = System.Drawing.Color.FromArgb(CType(CType(59, Byte), Integer), CType(CType(97, Byte), Integer), CType(CType(156, Byte), Integer))
+        Me.GridView.Appearance.FixedLine.Options.UseBackColor = True
+        Me.GridView.Appearance.FocusedCell.BackColor = System.Drawing.Color.White
+        Me.GridView.Appearance.FocusedCell.ForeColor = System.Drawing.Color.Black
+        Me.GridView.Appearance.FocusedCell.Options.UseBackColor = True
+        Me.GridView.Appearance.FocusedCell.Options.UseForeColor = True
+        Me.GridView.Appearance.FocusedRow.BackColor = System.Drawing.Color.FromArgb(CType(CType(49, Byte), Integer), CType(CType(106, Byte), Integer), CType(CType(197, Byte), Integer))
+        Me.GridView.Appearance.FocusedRow.ForeColor = System.Drawing.Color.White
+        Me.GridView.Appearance.FocusedRow.Options.UseBackColor = True
+        Me.GridView.Appearance.FocusedRow.Options.UseForeColor = True
+        Me.GridView.Appearance.FooterPanel.BackColor = System.Drawing.Color.FromArgb(CType(CType(221, Byte), Integer), CType(CType(236, Byte), Integer), CType(CType(254, Byte), Integer))
+        Me.GridView.Appearance.FooterPanel.BackColor2 = System.Drawing.Color.FromArgb(CType(CType(132, Byte), Integer), CType(CType(171, Byte), Integer), CType(CType(228, Byte), Integer))
+        Me.GridView.Appearance.FooterPanel.BorderColor = System.Drawing.Color.FromArgb(CType(CType(221, Byte), Integer), CType(CType(236, Byte), Integer), CType(CType(254, Byte), Integer))
+        Me.GridView.Appearance.FooterPanel.ForeColor = System.Drawing.Color.Black
+        Me.GridView.Appearance.FooterPanel.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Vertical
+        Me.GridView.Appearance.FooterPanel.Options.UseBackColor = True
+        Me.GridView.Appearance.FooterPanel.Options.UseBorderColor = True
+        Me.GridView.Appearance.FooterPanel.Options.UseForeColor = True
+        Me.GridView.Appearance.GroupButton.BackColor = System.Drawing.Color.FromArgb(CType(CType(193, Byte), Integer), CType(CType(216, Byte), Integer), CType(CType(247, Byte), Integer))
+        Me.GridView.Appearance.GroupButton.BorderColor = System.Drawing.Color.FromArgb(CType(CType(193, Byte), Integer), CType(CType(216, Byte), Integer), CType(CType(247, Byte), Integer))
+        Me.GridView.Appearance.GroupButton.ForeColor = System.Drawing.Color.Black
+        Me.GridView.Appearance.GroupButton.Options.UseBackColor = True
+        Me.GridView.Appearance.GroupButton.Options.UseBorderColor = True
+        Me.GridView.Appearance.GroupButton.Options.UseForeColor = True
+        Me.GridView.Appearance.GroupFooter.BackColor = System.Drawing.Color.FromArgb(CType(CType(193, Byte), Integer), CType(CType(216, Byte), Integer), CType(CType(247, Byte), Integer))
+        Me.GridView.Appearance.GroupFooter.BorderColor = System.Drawing.Color.FromArgb(CType(CType(193, Byte), Integer), CType(CType(216, Byte), Integer), CType(CType(247, Byte), Integer))
+        Me.GridView.Appearance.GroupFooter.ForeColor = System.Drawing.Color.Black
+        Me.GridView.Appearance.GroupFooter.Options.UseBackColor = True
+        Me.GridView.Appearance.GroupFooter.Options.UseBorderColor = True
+        Me.GridView.Appearance.GroupFooter.Options.UseForeColor = True
+        Me.GridView.Appearance.GroupPanel.BackColor = System.Drawing.Color.FromArgb(CType(CType(62, Byte), Integer), CType(CType(109, Byte), Integer), CType(CType(185, Byte), Integer))
+        Me.GridView.Appearance.GroupPanel.ForeColor = System.Drawing.Color.FromArgb(CType(CType(221, Byte), Integer), CType(CType(236, Byte), Integer), CType(CType(254, Byte), Integer))
+        Me.GridView.Appearance.GroupPanel.Options.UseBackColor = True
+        Me.GridView.Appearance.GroupPanel.Options.UseForeColor = True
+        Me.GridView.Appearance.GroupRow.BackColor = System.Drawing.Color.FromArgb(CType(CType(193, Byte), Integer), CType(CType(216, Byte), Integer), CType(CType(247, Byte), Integer))
+        Me.GridView.Appearance.GroupRow.BorderColor = System.Drawing.Color.FromArgb(CType(CType(193, Byte), Integer), CType(CType(216, Byte), Integer), CType(CType(247, Byte), Integer))
+        Me.GridView.Appearance.GroupRow.Font = New System.Drawing.Font("Tahoma", 8.0!, System.Drawing.FontStyle.Bold)
+        Me.GridView.Appearance.GroupRow.ForeColor = System.Drawing.Color.Black
+        Me.GridView.Appearance.GroupRow.Options.UseBackColor = True
+        Me.GridView.Appearance.GroupRow.Options.UseBorderColor = True
+        Me.GridView.Appearance.GroupRow.Options.UseFont = True
+        Me.GridView.Appearance.GroupRow.Options.UseForeColor = True
+        Me.GridView.Appearance.HeaderPanel.BackColor = System.Drawing.Color.FromArgb(CType(CType(221, Byte), Integer), CType(CType(236, Byte), Integer), CType(CType(254, Byte), Integer))
+        Me.GridView.Appearance.HeaderPanel.BackColor2 = System.Drawing.Color.FromArgb(CType(CType(132, Byte), Integer), CType(CType(171, Byte), Integer), CType(CType(228, Byte), Integer))
+        Me.GridView.Appearance.HeaderPanel.BorderColor = System.Drawing.Color.FromArgb(CType(CType(221, Byte), Integer), CType(CType(236, Byte), Integer), CType(CType(254, Byte), Integer))
+        Me.GridView.Appearance.HeaderPanel.ForeColor = System.Drawing.Color.Black
+        Me.GridView.Appearance.HeaderPanel.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Vertical
+        Me.GridView.Appearance.HeaderPanel.Options.UseBackColor = True
+        Me.GridView.Appearance.HeaderPanel.Options.UseBorderColor = True
+        Me.GridView.Appearance.HeaderPanel.Options.UseForeColor = True
+        Me.GridView.Appearance.HideSelectionRow.BackColor = System.Drawing.Color.FromArgb(CType(CType(106, Byte), Integer), CType(CType(153, Byte), Integer), CType(CType(228, Byte), Integer))
+        Me.GridView.Appearance.HideSelectionRow.ForeColor = System.Drawing.Color.White
+        Me.GridView.Appearance.HideSelectionRow.Options.UseBackColor = True
+        Me.GridView.Appearance.HideSelectionRow.Options.UseForeColor = True
+        Me.GridView.Appearance.HorzLine.BackColor = System.Drawing.Color.FromArgb(CType(CType(99, Byte), Integer), CType(CType(127, Byte), Integer), CType(CType(196, Byte), Integer))
+        Me.GridView.Appearance.HorzLine.Options.UseBackColor = True
+        Me.GridView.Appearance.OddRow.BackColor = System.Drawing.Color.White
+        Me.GridView.Appearance.OddRow.ForeColor = System.Drawing.Color.Black
+        Me.GridView.Appearance.OddRow.Options.UseBackColor = True
+        Me.GridView.Appearance.OddRow.Options.UseForeColor = True
+        Me.GridView.Appearance.Preview.BackColor = System.Drawing.Color.FromArgb(CType(CType(249, Byte), Integer), CType(CType(252, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.GridView.Appearance.Preview.ForeColor = System.Drawing.Color.FromArgb(CType(CType(88, Byte), Integer), CType(CType(129, Byte), Integer), CType(CType(185, Byte), Integer))
+        Me.GridView.Appearance.Preview.Options.UseBackColor = True
+        Me.GridView.Appearance.Preview.Options.UseForeColor = True
+        Me.GridView.Appearance.Row.BackColor = System.Drawing.Color.White
+        Me.GridView.Appearance.Row.ForeColor = System.Drawing.Color.Black
+        Me.GridView.Appearance.Row.Options.UseBackColor = True
+        Me.GridView.Appearance.Row.Options.UseForeColor = True
+        Me.GridView.Appearance.RowSeparator.BackColor = System.Drawing.Color.White
+        Me.GridView.Appearance.RowSeparator.Options.UseBackColor = True
+        Me.GridView.Appearance.SelectedRow.BackColor = System.Drawing.Color.FromArgb(CType(CType(69, Byte), Integer), CType(CType(126, Byte), Integer), CType(CType(217, Byte), Integer))
+        Me.GridView.Appearance.SelectedRow.ForeColor = System.Drawing.Color.White
+        Me.GridView.Appearance.SelectedRow.Options.UseBackColor = True
+        Me.GridView.Appearance.SelectedRow.Options.UseForeColor = True
+        Me.GridView.Appearance.VertLine.BackColor = System.Drawing.Color.FromArgb(CType(CType(99, Byte), Integer), CType(CType(127, Byte), Integer), CType(CType(196, Byte), Integer))
+        Me.GridView.Appearance.VertLine.Options.UseBackColor = True
+        Me.GridView.Columns.AddRange(New DevExpress.XtraGrid.Columns.GridColumn() {Me.Arcarddoc, Me.Contractday, Me.Doccode, Me.Docname, Me.Doctel, Me.Docemail, Me.Roomcode, Me.Docidcard})
+        Me.GridView.GridControl = Me.GridControl
+        Me.GridView.Name = "GridView"
+        Me.GridView.OptionsBehavior.AutoPopulateColumns = False
+        Me.GridView.OptionsCustomization.AllowColumnMoving = False
+        Me.GridView.OptionsCustomization.AllowGroup = False
+        Me.GridView.OptionsView.EnableAppearanceEvenRow = True
+        Me.GridView.OptionsView.EnableAppearanceOddRow = True
+        Me.GridView.OptionsView.ShowGroupPanel = False
+        Me.GridView.PaintStyleName = "Office2003"
+        '
+        'Arcarddoc
+        '
+        Me.Arcarddoc.Caption = "เลขที่สัญญา"
+        Me.Arcarddoc.FieldName = "Arcarddoc"
+        Me.Arcarddoc.Name = "Arcarddoc"
+        Me.Arcarddoc.OptionsColumn.AllowEdit = False
+        Me.Arcarddoc.OptionsColumn.AllowFocus = False
+        Me.Arcarddoc.Visible = True
+        Me.Arcarddoc.VisibleIndex = 1
+        Me.Arcarddoc.Width = 108
+        '
+        'Contractday
+        '
+        Me.Contractday.Caption = "วันที่ทำสัญญา"
+        Me.Contractday.FieldName = "Contractday"
+        Me.Contractday.Name = "Contractday"
+        Me.Contractday.OptionsColumn.AllowEdit = False
+        Me.Contractday.OptionsColumn.AllowFocus = False
+        Me.Contractday.Visible = True
+        Me.Contractday.VisibleIndex = 2
+        Me.Contractday.Width = 87
+        '
+        'Doccode
+        '
+        Me.Doccode.Caption = "รหัสลูกค้า"
+        Me.Doccode.FieldName = "Doccode"
+        Me.Doccode.Name = "Doccode"
+        Me.Doccode.OptionsColumn.AllowEdit = False
+        Me.Doccode.OptionsColumn.AllowFocus = False
+        Me.Doccode.Visible = True
+        Me.Doccode.VisibleIndex = 3
+        Me.Doccode.Width = 109
+        '
+        'Docname
+        '
+        Me.Docname.Caption = "ชื่อ"
+        Me.Docname.FieldName = "Docname"
+        Me.Docname.Name = "Docname"
+        Me.Docname.OptionsColumn.AllowEdit = False
+        Me.Docname.OptionsColumn.AllowFocus = False
+        Me.Docname.Visible = True
+        Me.Docname.VisibleIndex = 4
+        Me.Docname.Width = 226
+        '
+        'Doctel
+        '
+        Me.Doctel.Caption = "เบอร์โทร"
+        Me.Doctel.FieldName = "Doctel"
+        Me.Doctel.Name = "Doctel"
+        Me.Doctel.OptionsColumn.AllowEdit = False
+        Me.Doctel.OptionsColumn.AllowFocus = False
+        Me.Doctel.Visible = True
+        Me.Doctel.VisibleIndex = 6
+        Me.Doctel.Width = 107
+        '
+        'Docemail
+        '
+        Me.Docemail.Caption = "E-mail"
+        Me.Docemail.FieldName = "Docemail"
+        Me.Docemail.Name = "Docemail"
+        Me.Docemail.OptionsColumn.AllowEdit = False
+        Me.Docemail.OptionsColumn.AllowFocus = False
+        Me.Docemail.Visible = True
+        Me.Docemail.VisibleIndex = 7
+        Me.Docemail.Width = 99
+        '
+        'Roomcode
+        '
+        Me.Roomcode.Caption = "รหัสห้องพัก"
+        Me.Roomcode.FieldName = "Roomcode"
+        Me.Roomcode.Name = "Roomcode"
+        Me.Roomcode.OptionsColumn.AllowEdit = False
+        Me.Roomcode.OptionsColumn.AllowFocus = False
+        Me.Roomcode.Visible = True
+        Me.Roomcode.VisibleIndex = 0
+        Me.Roomcode.Width = 96
+        '
+        'Docidcard
+        '
+        Me.Docidcard.Caption = "เลขประจำตัว"
+        Me.Docidcard.FieldName = "Docidcard"
+        Me.Docidcard.Name = "Docidcard"
+        Me.Docidcard.OptionsColumn.AllowEdit = False
+        Me.Docidcard.OptionsColumn.AllowFocus = False
+        Me.Docidcard.Visible = True
+        Me.Docidcard.VisibleIndex = 5
+        Me.Docidcard.Width = 130
+        '
+        'RadioButton2
+        '
+        Me.RadioButton2.AutoSize = True
+        Me.RadioButton2.Location = New System.Drawing.Point(15, 42)
+        Me.RadioButton2.Name = "RadioButton2"
+        Me.RadioButton2.Size = New System.Drawing.Size(140, 17)
+        Me.RadioButton2.TabIndex = 2
+        Me.RadioButton2.Text = "ค้นหาจากเลขที่สัญญาเช่า"
+        Me.RadioButton2.UseVisualStyleBackColor = True
+        '
+        'BtnSeek
+        '
+        Me.BtnSeek.Image = CType(resources.GetObject("BtnSeek.Image"), System.Drawing.Image)
+        Me.BtnSeek.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.BtnSeek.Location = New System.Drawing.Point(913, 67)
+        Me.BtnSeek.Name = "BtnSeek"
+        Me.BtnSeek.Size = New System.Drawing.Size(75, 35)
+        Me.BtnSeek.TabIndex = 3
+        Me.BtnSeek.Text = "ค้น (F7)"
+        Me.BtnSeek.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        Me.BtnSeek.UseVisualStyleBackColor = True
+        '
+        'TxtSeek
+        '
+        Me.TxtSeek.Location = New System.Drawing.Point(350, 54)
+        Me.TxtSeek.Name = "TxtSeek"
+        Me.TxtSeek.Size = New System.Drawing.Size(224, 20)
+        Me.TxtSeek.TabIndex = 0
+        '
+        'RadioButton1
+        '
+        Me.RadioButton1.AutoSize = True
+        Me.RadioButton1.Checked = True
+        Me.RadioButton1.Location = New System.Drawing.Point(15, 19)
+        Me.RadioButton1.Name = "RadioButton1"
+        Me.RadioButton1.Size = New System.Drawing.Size(122, 17)
+        Me.RadioButton1.TabIndex = 0
+        Me.RadioButton1.TabStop = True
+        Me.RadioButton1.Text = "ค้นหาจากรหัสห้องพัก"
+        Me.RadioButton1.UseVisualStyleBackColor = True
+        '
+        'ToolStrip
+        '
+        Me.ToolStrip.BackgroundImage = CType(resources.GetObject("ToolStrip.BackgroundImage"), System.Drawing.Image)
+        Me.ToolStrip.ImageScalingSize = New System.Drawing.Size(24, 24)
+        Me.ToolStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripClear, Me.ToolStripExit})
+        Me.ToolStrip.Location = New System.Drawing.Point(0, 0)
+        Me.ToolStrip.Name = "ToolStrip"
+        Me.ToolStrip.Size = New System.Drawing.Size(1004, 31)
+        Me.ToolStrip.TabIndex = 0
+        Me.ToolStrip.Text = "เพิ่ม"
+        '
+        'ToolStripClear
+        '
+        Me.ToolStripClear.Image = CType(resources.GetObject("ToolStripClear.Image"), System.Drawing.Image)
+        Me.ToolStripClear.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.ToolStripClear.Name = "ToolStripClear"
+        Me.ToolStripClear.Size = New System.Drawing.Size(74, 28)
+        Me.ToolStripClear.Text = "ล้าง (F4)"
+        Me.ToolStripClear.ToolTipText = "ล้างข้อความ"
+        '
+        'ToolStripExit
+        '
+        Me.ToolStripExit.Image = CType(resources.GetObject("ToolStripExit.Image"), System.Drawing.Image)
+        Me.ToolStripExit.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.ToolStripExit.Name = "ToolStripExit"
+        Me.ToolStripExit.Size = New System.Drawing.Size(77, 28)
+        Me.ToolStripExit.Text = "ออก (F9)"
+        Me.ToolStripExit.ToolTipText = "กลับสู่โปรแกรมหลัก"
+        '
+        'GroupBox
+        '
+        Me.GroupBox.Controls.Add(Me.RadioButton6)
+        Me.GroupBox.Controls.Add(Me.RadioButton5)
+        Me.GroupBox.Controls.Add(Me.RadioButton4)
+        Me.GroupBox.Controls.Add(Me.RadioButton3)
+        Me.GroupBox.Controls.Add(Me.RadioButton2)
+        Me.GroupBox.Controls.Add(Me.RadioButton1)
+        Me.GroupBox.Location = New System.Drawing.Point(9, 6)
+        Me.GroupBox.Name = "GroupBox"
+        Me.GroupBox.Size = New System.Drawing.Size(332, 94)
+        Me.GroupBox.TabIndex = 5
+        Me.GroupBox.TabStop = False
+        '
+        'RadioButton6
+        '
+        Me.RadioButton6.AutoSize = True
+        Me.RadioButton6.Location = New System.Drawing.Point(195, 65)
+        Me.RadioButton6.Name = "RadioButton6"
+        Me.RadioButton6.Size = New System.Drawing.Size(114, 17)
+        Me.RadioButton6.TabIndex = 5
+        Me.RadioButton6.Text = "ค้นหาจากรหัสลูกค้า"
+        Me.RadioButton6.UseVisualStyleBackColor = True
+        '
+        'RadioButton5
+        '
+        Me.RadioButton5.AutoSize = True
+        Me.RadioButton5.Location = New System.Drawing.Point(195, 42)
+        Me.RadioButton5.Name = "RadioButton5"
+        Me.RadioButton5.Size = New System.Drawing.Size(90, 17)
+        Me.RadioButton5.TabIndex = 4
+        Me.RadioButton5.Text = "ค้นหาจากที่อยู่"
+        Me.RadioButton5.UseVisualStyleBackColor = True
+        '
+        'RadioButton4
+        '
+        Me.RadioButton4.AutoSize = True
+        Me.RadioButton4.Location = New System.Drawing.Point(195, 19)
+        Me.RadioButton4.Name = "RadioButton4"
+        Me.RadioButton4.Size = New System.Drawing.Size(108, 17)
+        Me.RadioButton4.TabIndex = 3
+        Me.RadioButton4.Text = "ค้นหาจากชื่อลูกค้า"
+        Me.RadioButton4.UseVisualStyleBackColor = True
+        '
+        'RadioButton3
+        '
+        Me.RadioButton3.AutoSize = True
+        Me.RadioButton3.Location = New System.Drawing.Point(15, 65)
+        Me.RadioButton3.Name = "RadioButton3"
+        Me.RadioButton3.Size = New System.Drawing.Size(174, 17)
+        Me.RadioButton3.TabIndex = 1
+        Me.RadioButton3.Text = "ค้นหาจากเลขประจำตัวผู้เสียภาษี"
+        Me.RadioButton3.UseVisualStyleBackColor = True
+        '
+        'LbSeektopic
+        '
+        Me.LbSeektopic.AutoSize = True
+        Me.LbSeektopic.Location = New System.Drawing.Point(347, 27)
+        Me.LbSeektopic.Name = "LbSeektopic"
+        Me.LbSeektopic.Size = New System.Drawing.Size(131, 13)
+        Me.LbSeektopic.TabIndex = 33
+        Me.LbSeektopic.Text = "รายละเอียดที่ต้องการค้นหา"
+        '
+        'TabControl
+        '
+        Me.TabControl.Controls.Add(Me.TabPage1)
+        Me.TabControl.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.TabControl.ImageList = Me.ImageList
+        Me.TabControl.Location = New System.Drawing.Point(0, 31)
+        Me.TabControl.Name = "TabControl"
+        Me.TabControl.SelectedIndex = 0
+        Me.TabControl.Size = New System.Drawing.Size(1004, 545)
+        Me.TabControl.TabIndex = 1
+        Me.TabControl.TabStop = False
+        '
+        'TabPage1
+        '
+        Me.TabPage1.BackColor = System.Drawing.SystemColors.Control
+        Me.TabPage1.Controls.Add(Me.ComboCardstatus)
+        Me.TabPage1.Controls.Add(Me.LbCardstatus)
+        Me.TabPage1.Controls.Add(Me.ChkDate)
+        Me.TabPage1.Controls.Add(Me.TxtEndday)
+        Me.TabPage1.Controls.Add(Me.LbEndday)
+        Me.TabPage1.Controls.Add(Me.LbBeginday)
+        Me.TabPage1.Controls.Add(Me.TxtBeginday)
+        Me.TabPage1.Controls.Add(Me.BtnRefresh)
+        Me.TabPage1.Controls.Add(Me.ComboGroupdoc)
+        Me.TabPage1.Controls.Add(Me.LbGroupdoc)
+        Me.TabPage1.Controls.Add(Me.GroupBox)
+        Me.TabPage1.Controls.Add(Me.GridControl)
+        Me.TabPage1.Controls.Add(Me.LbSeektopic)
+        Me.TabPage1.Controls.Add(Me.BtnSeek)
+        Me.TabPage1.Controls.Add(Me.TxtSeek)
+        Me.TabPage1.ImageIndex = 0
+        Me.TabPage1.Location = New System.Drawing.Point(4, 23)
+        Me.TabPage1.Name = "TabPage1"
+        Me.TabPage1.Padding = New System.Windows.Forms.Padding(3)
+        Me.TabPage1.Size = New System.Drawing.Size(996, 518)
+        Me.TabPage1.TabIndex = 0
+        Me.TabPage1.Text = "เงื่อนไขการค้นหา"
+        '
+        'ComboCardstatus
+        '
+        Me.ComboCardstatus.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.ComboCardstatus.FormattingEnabled = True
+        Me.ComboCardstatus.Items.AddRange(New Object() {"N = ปกติ", "R = คืนห้องพัก", "O = ออกก่อนสัญญา", "C = ยกเลิกสัญญา"})
+        Me.ComboCardstatus.Location = New System.Drawing.Point(421, 80)
+        Me.ComboCardstatus.Name = "ComboCardstatus"
+        Me.ComboCardstatus.Size = New System.Drawing.Size(153, 21)
+        Me.ComboCardstatus.TabIndex = 225
+        '
+        'LbCardstatus
+        '
+        Me.LbCardstatus.AutoSize = True
+        Me.LbCardstatus.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(222, Byte))
+        Me.LbCardstatus.Location = New System.Drawing.Point(347, 84)
+        Me.LbCardstatus.Name = "LbCardstatus"
+        Me.LbCardstatus.Size = New System.Drawing.Size(63, 13)
+        Me.LbCardstatus.TabIndex = 226
+        Me.LbCardstatus.Text = "สถานะการ์ด"
+        '
+        'ChkDate
+        '
+        Me.ChkDate.AutoSize = True
+        Me.ChkDate.Location = New System.Drawing.Point(671, 31)
+        Me.ChkDate.Name = "ChkDate"
+        Me.ChkDate.Size = New System.Drawing.Size(62, 17)
+        Me.ChkDate.TabIndex = 224
+        Me.ChkDate.Text = "ค้นวันที่"
+        Me.ChkDate.UseVisualStyleBackColor = True
+        '
+        'TxtEndday
+        '
+        Me.TxtEndday.EditValue = Nothing
+        Me.TxtEndday.Location = New System.Drawing.Point(815, 54)
+        Me.TxtEndday.Name = "TxtEndday"
+        Me.TxtEndday.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
+        Me.TxtEndday.Properties.CloseUpKey = New DevExpress.Utils.KeyShortcut(System.Windows.Forms.Keys.F1 Or System.Windows.Forms.Keys.Shift)
+        Me.TxtEndday.Properties.VistaTimeProperties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton()})
+        Me.TxtEndday.Size = New System.Drawing.Size(92, 20)
+        Me.TxtEndday.TabIndex = 223
+        '
+        'LbEndday
+        '
+        Me.LbEndday.AutoSize = True
+        Me.LbEndday.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(222, Byte))
+        Me.LbEndday.Location = New System.Drawing.Point(769, 57)
+        Me.LbEndday.Name = "LbEndday"
+        Me.LbEndday.Size = New System.Drawing.Size(40, 13)
+        Me.LbEndday.TabIndex = 222
+        Me.LbEndday.Text = "ถึงวันที่"
+        Me.LbEndday.TextAlign = System.Drawing.ContentAlignment.TopRight
+        '
+        'LbBeginday
+        '
+        Me.LbBeginday.AutoSize = True
+        Me.LbBeginday.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(222, Byte))
+        Me.LbBeginday.Location = New System.Drawing.Point(580, 57)
+        Me.LbBeginday.Name = "LbBeginday"
+        Me.LbBeginday.Size = New System.Drawing.Size(69, 13)
+        Me.LbBeginday.TabIndex = 221
+        Me.LbBeginday.Text = "วันที่ทำสัญญา"
+        Me.LbBeginday.TextAlign = System.Drawing.ContentAlignment.TopRight
+        '
+        'TxtBeginday
+        '
+        Me.TxtBeginday.EditValue = Nothing
+        Me.TxtBeginday.Location = New System.Drawing.Point(671, 54)
+        Me.TxtBeginday.Name = "TxtBeginday"
+        Me.TxtBeginday.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
+        Me.TxtBeginday.Properties.CloseUpKey = New DevExpress.Utils.KeyShortcut(System.Windows.Forms.Keys.F1 Or System.Windows.Forms.Keys.Shift)
+        Me.TxtBeginday.Properties.VistaTimeProperties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton()})
+        Me.TxtBeginday.Size = New System.Drawing.Size(92, 20)
+        Me.TxtBeginday.TabIndex = 220
+        '
+        'BtnRefresh
+        '
+        Me.BtnRefresh.Image = CType(resources.GetObject("BtnRefresh.Image"), System.Drawing.Image)
+        Me.BtnRefresh.Location = New System.Drawing.Point(880, 79)
+        Me.BtnRefresh.Name = "BtnRefresh"
+        Me.BtnRefresh.Size = New System.Drawing.Size(27, 23)
+        Me.BtnRefresh.TabIndex = 2
+        Me.BtnRefresh.TabStop = False
+        Me.BtnRefresh.UseVisualStyleBackColor = True
+        '
+        'ComboGroupdoc
+        '
+        Me.ComboGroupdoc.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.ComboGroupdoc.FormattingEnabled = True
+        Me.ComboGroupdoc.Location = New System.Drawing.Point(671, 79)
+        Me.ComboGroupdoc.Name = "ComboGroupdoc"
+        Me.ComboGroupdoc.Size = New System.Drawing.Size(203, 21)
+        Me.ComboGroupdoc.Sorted = True
+        Me.ComboGroupdoc.TabIndex = 1
+        '
+        'LbGroupdoc
+        '
+        Me.LbGroupdoc.AutoSize = True
+        Me.LbGroupdoc.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(222, Byte))
+        Me.LbGroupdoc.Location = New System.Drawing.Point(580, 84)
+        Me.LbGroupdoc.Name = "LbGroupdoc"
+        Me.LbGroupdoc.Size = New System.Drawing.Size(81, 13)
+        Me.LbGroupdoc.TabIndex = 102
+        Me.LbGroupdoc.Text = "รหัสกลุ่มเอกสาร"
+        '
+        'ImageList
+        '
+        Me.ImageList.ImageStream = CType(resources.GetObject("ImageList.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.ImageList.TransparentColor = System.Drawing.Color.Transparent
+        Me.ImageList.Images.SetKeyName(0, "pin_blue.png")
+        '
+        'Frm_seekarcard
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(1004, 576)
+        Me.Controls.Add(Me.TabControl)
+        Me.Controls.Add(Me.ToolStrip)
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.KeyPreview = True
+        Me.MaximizeBox = False
+        Me.Name = "Frm_seekarcard"
+        Me.ShowInTaskbar = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.Manual
+        Me.Text = "ค้นหาการ์ดสัญญาเช่า"
+        CType(Me.GridControl, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.GridView, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ToolStrip.ResumeLayout(False)
+        Me.ToolStrip.PerformLayout()
+        Me.GroupBox.ResumeLayout(False)
+        Me.GroupBox.PerformLayout()
+        Me.TabControl.ResumeLayout(False)
+        Me.TabPage1.ResumeLayout(False)
+        Me.TabPage1.PerformLayout()
+        CType(Me.TxtEndday.Properties.VistaTimeProperties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.TxtEndday.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.TxtBeginday.Properties.VistaTimeProperties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.TxtBeginday.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents GridControl As DevExpress.XtraGrid.GridControl
+    Friend WithEvents GridView As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents Doccode As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents Docname As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents RadioButton2 As System.Windows.Forms.RadioButton
+    Friend WithEvents BtnSeek As System.Windows.Forms.Button
+    Friend WithEvents TxtSeek As System.Windows.Forms.TextBox
+    Friend WithEvents RadioButton1 As System.Windows.Forms.RadioButton
+    Friend WithEvents ToolStrip As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolStripClear As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripExit As System.Windows.Forms.ToolStripButton
+    Friend WithEvents GroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents LbSeektopic As System.Windows.Forms.Label
+    Friend WithEvents ToolTip As System.Windows.Forms.ToolTip
+    Friend WithEvents TabControl As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents RadioButton4 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton3 As System.Windows.Forms.RadioButton
+    Friend WithEvents BtnRefresh As System.Windows.Forms.Button
+    Friend WithEvents ComboGroupdoc As System.Windows.Forms.ComboBox
+    Friend WithEvents LbGroupdoc As System.Windows.Forms.Label
+    Friend WithEvents Doctel As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents Docemail As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents Roomcode As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents Docidcard As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents ImageList As System.Windows.Forms.ImageList
+    Friend WithEvents RadioButton6 As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButton5 As System.Windows.Forms.RadioButton
+    Friend WithEvents ChkDate As System.Windows.Forms.CheckBox
+    Friend WithEvents TxtEndday As DevExpress.XtraEditors.DateEdit
+    Friend WithEvents LbEndday As System.Windows.Forms.Label
+    Friend WithEvents LbBeginday As System.Windows.Forms.Label
+    Friend WithEvents TxtBeginday As DevExpress.XtraEditors.DateEdit
+    Friend WithEvents Arcarddoc As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents Contractday As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents ComboCardstatus As System.Windows.Forms.ComboBox
+    Friend WithEvents LbCardstatus As System.Windows.Forms.Label
+End Class
