@@ -270,17 +270,17 @@ Partial Public Class Frm_main
             ' A code other than TH, EN or OT leaves myReportPath and the button image unchanged.
             ' Image.FromFile throws if the flag file is missing, and nothing here catches it.
             myReportPath = Application.StartupPath & "\ReportsTH"
-            ControlBtnLang.Image = Image.FromFile(Application.StartupPath & "\Language\th.png")
+            ControlBtnLang.Image = Image.FromFile(Application.StartupPath & "/Language/th.png")
         End If
 
         If myLanguage = "EN" Then
             myReportPath = Application.StartupPath & "\ReportsEN"
-            ControlBtnLang.Image = Image.FromFile(Application.StartupPath & "\Language\us.png")
+            ControlBtnLang.Image = Image.FromFile(Application.StartupPath & "/Language/us.png")
         End If
 
         If myLanguage = "OT" Then
             myReportPath = Application.StartupPath & "\ReportsOT"
-            ControlBtnLang.Image = Image.FromFile(Application.StartupPath & "\Language\ot.png")
+            ControlBtnLang.Image = Image.FromFile(Application.StartupPath & "/Language/ot.png")
         End If
 
         '------------------------------------------
