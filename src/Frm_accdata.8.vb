@@ -7,13 +7,13 @@ Partial Public Class Frm_accdata
         ' An empty code skips the lookup and leaves the book fields unchanged.
         If SeekCode.Length = 0 Then Exit Sub
         Select Case myDatabasetype
-            Case eDatabasetype.AccessDB
+            Case 0
                 myConn = New OleDb.OleDbConnection
                 myCmd = New OleDb.OleDbCommand
-            Case eDatabasetype.SqlDB
+            Case 1
                 myConn = New SqlClient.SqlConnection
                 myCmd = New SqlClient.SqlCommand
-            Case eDatabasetype.MySqlDB
+            Case 2
                 myConn = New MySqlConnection
                 myCmd = New MySqlCommand
         End Select
@@ -30,7 +30,7 @@ Partial Public Class Frm_accdata
 
             ' OLE DB for Access binds "?" by position, so the parameter name is ignored there. The
             ' other providers match the name @SeekCode.
-            strCommand = "Select * From Bookcode Where Bookcode=" & If(myDatabasetype = eDatabasetype.AccessDB, "?", "@SeekCode")
+            strCommand = "Select * From Bookcode Where Bookcode=" & If(myDatabasetype = 0, "?", "@SeekCode")
             With myCmd
                 .CommandType = CommandType.Text
                 .CommandText = strCommand
@@ -121,13 +121,13 @@ Partial Public Class Frm_accdata
     Private Sub ShowAcccode(ByVal SeekCode As String)
         mChkLoop = False
         Select Case myDatabasetype
-            Case eDatabasetype.AccessDB
+            Case 0
                 myConn = New OleDb.OleDbConnection
                 myCmd = New OleDb.OleDbCommand
-            Case eDatabasetype.SqlDB
+            Case 1
                 myConn = New SqlClient.SqlConnection
                 myCmd = New SqlClient.SqlCommand
-            Case eDatabasetype.MySqlDB
+            Case 2
                 myConn = New MySqlConnection
                 myCmd = New MySqlCommand
         End Select
@@ -143,7 +143,7 @@ Partial Public Class Frm_accdata
             End With
 
             tmpSeekid = GridView.FocusedRowHandle
-            strCommand = "Select * From Acccode Where Acccode=" & If(myDatabasetype = eDatabasetype.AccessDB, "?", "@SeekCode") & " "
+            strCommand = "Select * From Acccode Where Acccode=" & If(myDatabasetype = 0, "?", "@SeekCode") & " "
             With myCmd
                 .CommandType = CommandType.Text
                 .CommandText = strCommand

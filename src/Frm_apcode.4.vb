@@ -11,13 +11,13 @@ Partial Public Class Frm_apcode
         ' An empty code leaves the form unchanged.
         If SeekCode.Length = 0 Then Exit Sub
         Select Case myDatabasetype
-            Case DatabaseTypeEnum.Access07
+            Case 0
                 myConn = New OleDbConnection
                 myCmd = New OleDbCommand
-            Case DatabaseTypeEnum.SqlServer2005
+            Case 1
                 myConn = New SqlConnection
                 myCmd = New SqlCommand
-            Case DatabaseTypeEnum.MySql
+            Case 2
                 myConn = New MySqlConnection
                 myCmd = New MySqlCommand
         End Select
@@ -31,7 +31,7 @@ Partial Public Class Frm_apcode
                 .ConnectionString = myStrConn
                 .Open()
             End With
-            Dim mAccess As Boolean = (myDatabasetype = DatabaseTypeEnum.Access07)
+            Dim mAccess As Boolean = (myDatabasetype = 0)
             Dim mParam As Object
             ' Access through OleDb binds "?" by position and ignores the parameter name. SQL
             ' Server and MySQL bind by the name "@Apcode".

@@ -18,12 +18,14 @@ Partial Public Class Frm_billing
         Return "@" & mName
     End Function
 
+#If False Then ' The same member stands in another piece of this class.
     Private Sub AddCmdParameter(ByVal mName As String, ByVal mValue As Object)
         Dim mParam As Object = myCmd.CreateParameter()
         mParam.ParameterName = "@" & mName
         mParam.Value = mValue
         myCmd.Parameters.Add(mParam)
     End Sub
+#End If
 
     ''' <summary>
     ''' Looks up the tariff step whose Beginquan–Endquan range holds mValue for the current bill's

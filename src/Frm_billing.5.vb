@@ -944,6 +944,7 @@ Partial Public Class Frm_billing
 
     End Sub
 
+#If False Then ' The same member stands in another piece of this class.
     Private Function AddParam(ByVal mValue As Object) As String
         Dim mParam As IDbDataParameter = myCmd.CreateParameter()
         mParam.ParameterName = "@p" & myCmd.Parameters.Count
@@ -957,5 +958,6 @@ Partial Public Class Frm_billing
         If myDatabasetype = 0 Then Return "?"
         Return mParam.ParameterName
     End Function
+#End If
 
 End Class

@@ -322,7 +322,7 @@ Partial Public Class Frm_calccardedit
                     mybegindaycontract = myds2.Tables("Arcardhead").Rows(i).Item("Begindaycontract")
                     myenddaycontract = myds2.Tables("Arcardhead").Rows(i).Item("Enddaycontract")
                     'เช็ควันที่ครบกำหนด
-                    mycurrentdate = DateAdd(DateInterval.Month, 0, Format("dd/MM/yyyy", "01/" & CInt(ComboMonth.Text) & "/" & myyearpay))
+                    mycurrentdate = DateAdd(DateInterval.Month, 0, CDate(Format("dd/MM/yyyy", "01/" & CInt(ComboMonth.Text) & "/" & myyearpay)))
                     ' The billing date is the card's Payday within the selected month, capped at
                     ' the month's last day. Payday 31 in a 30-day month gives day 30, and Payday 5
                     ' gives day 5. A Payday of 0 steps back to the last day of the previous month.

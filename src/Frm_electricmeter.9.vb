@@ -26,13 +26,13 @@ Partial Public Class Frm_electricmeter
         End If
         ' Check Connection Type
         Select Case myDatabasetype
-            Case isOleDB
+            Case 0
                 myConn = New OleDbConnection
                 myCmd = New OleDbCommand
-            Case isMSSQL
+            Case 1
                 myConn = New SqlConnection
                 myCmd = New SqlCommand
-            Case isMySql
+            Case 2
                 myConn = New MySqlConnection
                 myCmd = New MySqlCommand
         End Select
@@ -53,7 +53,7 @@ Partial Public Class Frm_electricmeter
 
             ' OleDb binds parameters by position and needs "?", while SQL Server and MySQL bind by
             ' name, so the placeholder depends on the provider.
-            strSqlBuilding = "Select * From Personcode Where Personcode=" & If(myDatabasetype = isOleDB, "?", "@Personcode")
+            strSqlBuilding = "Select * From Personcode Where Personcode=" & If(myDatabasetype = 0, "?", "@Personcode")
             With myCmd
                 .CommandType = CommandType.Text
                 .CommandText = strSqlBuilding

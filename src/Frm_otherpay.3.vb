@@ -17,11 +17,11 @@ Partial Public Class Frm_otherpay
     Private Sub SetTemp()
         mChkLoop = False
         Select Case myDatabasetype
-            Case enuDbTypes.msAccess
+            Case 0
                 myConn = New System.Data.OleDb.OleDbConnection
-            Case enuDbTypes.MSSQL
+            Case 1
                 myConn = New System.Data.SqlClient.SqlConnection
-            Case enuDbTypes.mySQL
+            Case 2
                 myConn = New MySql.Data.MySqlClient.MySqlConnection
         End Select
         Dim Strsql As String
@@ -36,13 +36,13 @@ Partial Public Class Frm_otherpay
                 .Open()
             End With
             Select Case myDatabasetype
-                Case enuDbTypes.msAccess
+                Case 0
                     myAdapter = New System.Data.OleDb.OleDbDataAdapter
                     myAdapter.SelectCommand = New System.Data.OleDb.OleDbCommand(Strsql, myConn)
-                Case enuDbTypes.MSSQL
+                Case 1
                     myAdapter = New System.Data.SqlClient.SqlDataAdapter
                     myAdapter.SelectCommand = New System.Data.SqlClient.SqlCommand(Strsql, myConn)
-                Case enuDbTypes.mySQL
+                Case 2
                     myAdapter = New MySql.Data.MySqlClient.MySqlDataAdapter
                     myAdapter.SelectCommand = New MySql.Data.MySqlClient.MySqlCommand(Strsql, myConn)
             End Select
@@ -139,13 +139,13 @@ Partial Public Class Frm_otherpay
     Private Sub ShowAcccode(ByVal SeekCode As String)
         mChkLoop = False
         Select Case myDatabasetype
-            Case enuDbTypes.msAccess
+            Case 0
                 myConn = New System.Data.OleDb.OleDbConnection
                 myCmd = New System.Data.OleDb.OleDbCommand
-            Case enuDbTypes.MSSQL
+            Case 1
                 myConn = New System.Data.SqlClient.SqlConnection
                 myCmd = New System.Data.SqlClient.SqlCommand
-            Case enuDbTypes.mySQL
+            Case 2
                 myConn = New MySql.Data.MySqlClient.MySqlConnection
                 myCmd = New MySql.Data.MySqlClient.MySqlCommand
         End Select

@@ -30,15 +30,15 @@ Partial Public Class Frm_personcode
         End If
 
         Select Case myDatabasetype
-            Case DatabaseEnum.DBAccess2000
+            Case 0
                 myConn = New OleDbConnection
                 myCmd = New OleDbCommand
                 myDbType = New OleDbType
-            Case DatabaseEnum.DBSqlServer
+            Case 1
                 myConn = New SqlConnection
                 myCmd = New SqlCommand
                 myDbType = New SqlDbType
-            Case DatabaseEnum.DBMysql
+            Case 2
                 myConn = New MySqlConnection
                 myCmd = New MySqlCommand
                 myDbType = New MySqlDbType
@@ -122,7 +122,7 @@ Partial Public Class Frm_personcode
             End With
 
             Select Case myDatabasetype
-                Case DatabaseEnum.DBAccess2000
+                Case 0
 
                     x = "Update Personcode Set "
                     x = x & "Personpicture=Personpictures "
@@ -146,7 +146,7 @@ Partial Public Class Frm_personcode
                         .ExecuteNonQuery()
                         .Dispose()
                     End With
-                Case DatabaseEnum.DBSqlServer
+                Case 1
 
                     x = "Update Personcode Set "
                     x = x & "Personpicture=@Personpictures "
@@ -170,7 +170,7 @@ Partial Public Class Frm_personcode
                         .ExecuteNonQuery()
                         .Dispose()
                     End With
-                Case DatabaseEnum.DBMysql
+                Case 2
 
                     x = "Update Personcode Set "
                     x = x & "Personpicture=@Personpictures "

@@ -28,7 +28,7 @@ Partial Public Class Frm_roomcode
             Case 1
                 myConn = New SqlClient.SqlConnection
                 myCmd = New SqlClient.SqlCommand
-                Dim mTypes As SqlClient.SqlDbType
+                Dim mTypes As SqlDbType
                 myDbType = mTypes
             Case 2
                 myConn = New MySqlConnection

@@ -32,17 +32,17 @@ Partial Public Class Frm_roomcode
 
         Select Case myDatabasetype
 
-            Case DBKind.Access
+            Case 0
 
                 myConn = New OleDb.OleDbConnection
                 myCmd = New OleDb.OleDbCommand
 
-            Case DBKind.MSSQL
+            Case 1
 
                 myConn = New SqlClient.SqlConnection
                 myCmd = New SqlClient.SqlCommand
 
-            Case DBKind.MYSQL
+            Case 2
 
                 myConn = New MySql.Data.MySqlClient.MySqlConnection
                 myCmd = New MySql.Data.MySqlClient.MySqlCommand
@@ -55,7 +55,7 @@ Partial Public Class Frm_roomcode
         Dim RoomcodeParam As String = "@Roomcode"
         ' OleDb binds parameters by position, so Access needs a "?" placeholder, while the other
         ' providers match the named @Roomcode.
-        If myDatabasetype = DBKind.Access Then RoomcodeParam = "?"
+        If myDatabasetype = 0 Then RoomcodeParam = "?"
 
         Try
 

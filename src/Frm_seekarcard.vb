@@ -3,7 +3,6 @@ Imports System.Data.DataSet
 Imports System.Data
 Imports System.IO
 Imports System.Math
-Imports System.String
 Imports System.Management
 Imports System.Data.OleDb
 Imports System.Data.SqlClient
