@@ -5,25 +5,19 @@
 
 Namespace DevComponents.DotNetBar
 
+    ' Only the values that the files set; where a property needs a neutral default, it is the
+    ' first value.
     Public Enum eCornerType
-        [Default]
         Square
         Rounded
-        Diagonal
-        Inherit
     End Enum
 
     Public Enum eDotNetBarStyle
-        OfficeXP
-        Office2003
-        VS2005
-        Office2007
         StyleManagerControlled
     End Enum
 
     Public Enum eButtonStyle
         [Default]
-        TextOnlyAlways
         ImageAndText
     End Enum
 
@@ -34,23 +28,18 @@ Namespace DevComponents.DotNetBar
     End Enum
 
     Public Enum eExplorerBarStockStyle
-        Blue
-        Silver
         Custom
     End Enum
 
     Public Enum eHotTrackingStyle
         [Default]
-        None
         Color
         Image
     End Enum
 
     Public Enum eImagePosition
         Left
-        Right
         Top
-        Bottom
     End Enum
 
     Public Enum eOrientation
@@ -67,8 +56,6 @@ Namespace DevComponents.DotNetBar
     Public Enum eStyleBorderType
         None
         Solid
-        Dash
-        Dot
     End Enum
 
     ''' <summary>Look settings of an item or control; kept, not drawn.</summary>
@@ -135,7 +122,6 @@ Namespace DevComponents.DotNetBar.Rendering
         Blue
         Black
         Silver
-        VistaGlass
     End Enum
 
 End Namespace

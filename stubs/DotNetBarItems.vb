@@ -42,28 +42,6 @@ Namespace DevComponents.DotNetBar
             Changed()
         End Sub
 
-        Protected Overrides Sub SetItem(ByVal index As Integer, ByVal item As BaseItem)
-            MyBase.SetItem(index, item)
-            Adopt(item)
-            Changed()
-        End Sub
-
-        Protected Overrides Sub RemoveItem(ByVal index As Integer)
-            Items(index).ParentItem = Nothing
-            Items(index).Host = Nothing
-            MyBase.RemoveItem(index)
-            Changed()
-        End Sub
-
-        Protected Overrides Sub ClearItems()
-            For Each it As BaseItem In Items
-                it.ParentItem = Nothing
-                it.Host = Nothing
-            Next
-            MyBase.ClearItems()
-            Changed()
-        End Sub
-
         Private Sub Adopt(ByVal item As BaseItem)
             item.ParentItem = mOwnerItem
             item.Host = mOwnerHost
@@ -78,7 +56,6 @@ Namespace DevComponents.DotNetBar
         End Sub
     End Class
 
-    <System.ComponentModel.ToolboxItem(False)>
     Public Class BaseItem
         Inherits System.ComponentModel.Component
 
@@ -345,12 +322,7 @@ Namespace DevComponents.DotNetBar
         Friend Overrides Sub ApplyTo(ByVal v As ToolStripItem)
             MyBase.ApplyTo(v)
             v.Image = ShownImage()
-            Select Case mImagePosition
-                Case eImagePosition.Top : v.TextImageRelation = TextImageRelation.ImageAboveText
-                Case eImagePosition.Bottom : v.TextImageRelation = TextImageRelation.TextAboveImage
-                Case eImagePosition.Right : v.TextImageRelation = TextImageRelation.TextBeforeImage
-                Case Else : v.TextImageRelation = TextImageRelation.ImageBeforeText
-            End Select
+            v.TextImageRelation = If(mImagePosition = eImagePosition.Top, TextImageRelation.ImageAboveText, TextImageRelation.ImageBeforeText)
             ' Menus keep their own colours: a light text meant for a dark menu would vanish.
             If Not mForeColor.IsEmpty AndAlso Not TypeOf v Is ToolStripMenuItem Then v.ForeColor = mForeColor
             If TypeOf v Is ToolStripButton Then CType(v, ToolStripButton).Checked = mChecked
