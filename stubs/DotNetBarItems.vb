@@ -119,6 +119,11 @@ Namespace DevComponents.DotNetBar
             RaiseEvent Click(Me, e)
         End Sub
 
+        ''' <summary>Raises Click as a press of the item does.</summary>
+        Public Sub RaiseClick()
+            If mEnabled Then OnClick(EventArgs.Empty)
+        End Sub
+
         ''' <summary>The host that shows this item, found through the parents.</summary>
         Friend Function FindHost() As IItemHost
             Dim it As BaseItem = Me

@@ -118,10 +118,9 @@ Public Module Harness
         Dim mItem As Object = Member(mForm, mName)
         If TypeOf mItem Is ToolStripItem Then
             CType(mItem, ToolStripItem).PerformClick()
-        ElseIf TypeOf mItem Is Button Then
-            CType(mItem, Button).PerformClick()
-        ElseIf TypeOf mItem Is RadioButton Then
-            CType(mItem, RadioButton).PerformClick()
+        ElseIf TypeOf mItem Is Control Then
+            ' OnClick, as a click does, also for a button on a ribbon panel that is not showing.
+            CallPrivate(mItem, "OnClick", EventArgs.Empty)
         Else
             mItem.RaiseClick()
         End If
