@@ -90,7 +90,7 @@ Public Class Frm_acccode
                 mSplit = Split(mLine, ",")
                 mItem = Trim(mSplit(0))
 
-                If mItem = "LAB" Or mItem = "BTN" Or mItem = "CKB" _
+                If mItem = "LAB" Or mItem = "BTN" Or mItem = "CHB" _
                 Or mItem = "TOT" Or mItem = "GRB" Or mItem = "TAB" Then
 
 

@@ -23,7 +23,7 @@ Partial Public Class Frm_apcode
                 mStrField = Split(mRecno, ",")
                 mChk = Trim(mStrField(0))
                 '--------------LAB BTN CKB TOT GRB TAB-------------
-                If mChk = "LAB" Or mChk = "BTN" Or mChk = "CKB" Or mChk = "TOT" Or mChk = "GRB" Or mChk = "TAB" Then
+                If mChk = "LAB" Or mChk = "BTN" Or mChk = "CHB" Or mChk = "TOT" Or mChk = "GRB" Or mChk = "TAB" Then
                     ShowLangText(Me, TabControl, ToolTip, mStrField)
                 End If
                 '--------------RBT--------------

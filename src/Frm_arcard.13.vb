@@ -168,19 +168,19 @@ Partial Public Class Frm_arcard
             Else
                 ' Only the first tab in this chain whose check is true picks the template, and
                 ' tabs 1 and 2 share the general card template.
-                If TabPage1.Focus Or TabPage2.Focus Then
+                If TabPage1.Visible Or TabPage2.Visible Then
                     myReportFile = myReportPath & "\Rep_arcard.mrt"
-                ElseIf TabPage3.Focus Then
+                ElseIf TabPage3.Visible Then
                     myReportFile = myReportPath & "\Rep_arcardwaterelectric.mrt"
-                ElseIf TabPage4.Focus Then
+                ElseIf TabPage4.Visible Then
                     myReportFile = myReportPath & "\Rep_arcarddetail.mrt"
-                ElseIf TabPage5.Focus Then
+                ElseIf TabPage5.Visible Then
                     myReportFile = myReportPath & "\Rep_arcardinroom.mrt"
-                ElseIf TabPage6.Focus Then
+                ElseIf TabPage6.Visible Then
                     myReportFile = myReportPath & "\Rep_arcardmaintain.mrt"
-                ElseIf TabPage7.Focus Then
+                ElseIf TabPage7.Visible Then
                     myReportFile = myReportPath & "\Rep_arcardinsure.mrt"
-                ElseIf TabPage8.Focus Then
+                ElseIf TabPage8.Visible Then
                     myReportFile = myReportPath & "\Rep_arcarddeposit.mrt"
                 End If
                 ' All eight tables are loaded whatever template was chosen, so every template

@@ -396,7 +396,7 @@ Partial Public Class Frm_billing
                     End With
                     mySqldr.Read()
                     If mySqldr.HasRows = True Then
-                        mReserveDoc = mySqldr.Item("Refdoc")
+                        mReserveDoc = mySqldr.Item("Docno")
                     End If
                     mySqldr.Close()
 
@@ -538,7 +538,7 @@ Partial Public Class Frm_billing
                     End With
                     mySqldr.Read()
                     If mySqldr.HasRows = True Then
-                        mInsureDoc = mySqldr.Item("Refdoc")
+                        mInsureDoc = mySqldr.Item("Docno")
                     End If
                     mySqldr.Close()
 
@@ -668,7 +668,7 @@ Partial Public Class Frm_billing
                     End With
                     mySqldr.Read()
                     If mySqldr.HasRows = True Then
-                        mDepositDoc = mySqldr.Item("Refdoc")
+                        mDepositDoc = mySqldr.Item("Docno")
                     End If
                     mySqldr.Close()
 

@@ -72,9 +72,9 @@ Partial Public Class Frm_billingother
                 TxtRefdoctrans.Text = mySqldr("Refdoctrans")
                 TxtRoomcode.Text = mySqldr("Roomcode")
                 TxtArcarddoc.Text = mySqldr("Arcarddoc")
-                ' Payitem holds the year in characters 1-4 and the month in 6-7. CInt turns "05"
-                ' into 5 to match the combo's text.
-                ComboMonth.Text = CInt(Mid(mySqldr("Payitem"), 6, 2))
+                ' Payitem holds the year in characters 1-4 and the month in 6-7. The combo's items
+                ' are two-digit months, so "05" is used as it is.
+                ComboMonth.Text = Mid(mySqldr("Payitem"), 6, 2)
                 TxtYear.Text = Mid(mySqldr("Payitem"), 1, 4)
                 TxtDateline.DateTime = mySqldr("Dateline")
                 TxtDoccode.Text = mySqldr("Doccode")

@@ -57,7 +57,7 @@ Public Class Frm_bookcode
                     ' The first field is the control type code.
                     myStr = Split(LineRead, ",")
                     mType = Trim(myStr(0))
-                    If mType = "LAB" Or mType = "BTN" Or mType = "CKB" Or mType = "TOT" Or mType = "GRB" Or mType = "TAB" Then
+                    If mType = "LAB" Or mType = "BTN" Or mType = "CHB" Or mType = "TOT" Or mType = "GRB" Or mType = "TAB" Then
                         ShowLangText(Me, TabControl, ToolTip, myStr)
                     End If
                     If mType = "RBT" Then

@@ -56,7 +56,7 @@ Partial Class Frm_chkcancelcard
         '
         Me.TabPage1.BackColor = System.Drawing.SystemColors.Control
         Me.TabPage1.Controls.Add(Me.GroupBox)
-        Me.TabPage1.ImageKey = "(none)"
+        ' Me.TabPage1.ImageKey = "(none)" : no ImageList here, and Mono's ImageKey setter then throws
         Me.TabPage1.Location = New System.Drawing.Point(4, 22)
         Me.TabPage1.Name = "TabPage1"
         Me.TabPage1.Padding = New System.Windows.Forms.Padding(3)

@@ -26,7 +26,7 @@ Public Class Frm_chkcancelcard
                 mStr = Split(mLine, ",")
                 Dim mT As String = Trim(mStr(0))
 
-                If mT = "LAB" Or mT = "BTN" Or mT = "CKB" Or mT = "TOT" Or mT = "GRB" Or mT = "TAB" Then
+                If mT = "LAB" Or mT = "BTN" Or mT = "CHB" Or mT = "TOT" Or mT = "GRB" Or mT = "TAB" Then
                     Call ShowLangText(Me, TabControl, ToolTip, mStr)
                 End If
                 If mT = "RBT" Then

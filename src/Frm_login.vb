@@ -496,7 +496,7 @@ Public Class Frm_login
 
     End Sub
 
-    Private Function GetCPU() As String
+    Friend Function GetCPU() As String
         Dim mProcessorid As String = ""
         Dim mMaxClockSpeed As String = ""
         Dim mNumberOfCores As String = ""
@@ -661,7 +661,7 @@ Public Class Frm_login
 
     End Function
 
-    Private Sub ModifyFile(ByVal xFile As String)
+    Friend Sub ModifyFile(ByVal xFile As String)
         Try
 
             Dim mStrTmp As String = ""

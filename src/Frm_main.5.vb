@@ -68,8 +68,8 @@ Partial Public Class Frm_main
             MessageBox.Show(mConnectMsg, "Message", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
-        If OpenPermission("Frm_cardcalc") = "Y" Then
-            If CheckForm("Frm_cardcalc") = False Then
+        If OpenPermission("Frm_calccard") = "Y" Then
+            If CheckForm("Frm_calccard") = False Then
                 Dim f2 As New Frm_calccard()
                 f2.MdiParent = Me
                 f2.Show()

@@ -52,7 +52,7 @@ Partial Public Class Frm_otherpay
             Dim ii As Integer
             For ii = 1 To 13
                 GridView.AddNewRow()
-                GridView.SetFocusedRowCellValue(GridView.Columns("Item"), ii)
+                GridView.SetFocusedRowCellValue(GridView.Columns("Items"), ii)
                 GridView.SetFocusedRowCellValue(GridView.Columns("Docno"), "")
                 GridView.SetFocusedRowCellValue(GridView.Columns("Payitem"), "")
                 GridView.SetFocusedRowCellValue(GridView.Columns("Acccode"), "")
@@ -96,9 +96,9 @@ Partial Public Class Frm_otherpay
         Dim CountItem As Integer
         ' The next Item number is one more than the last row's. With an empty grid there is no
         ' focused value, and numbering starts at 1.
-        CountItem = GridView.GetFocusedRowCellValue("Item")
+        CountItem = GridView.GetFocusedRowCellValue("Items")
         GridView.AddNewRow()
-        GridView.SetFocusedRowCellValue(GridView.Columns("Item"), CountItem + 1)
+        GridView.SetFocusedRowCellValue(GridView.Columns("Items"), CountItem + 1)
         GridView.SetFocusedRowCellValue(GridView.Columns("Docno"), "")
         GridView.SetFocusedRowCellValue(GridView.Columns("Payitem"), "")
         GridView.SetFocusedRowCellValue(GridView.Columns("Acccode"), "")

@@ -474,7 +474,7 @@ Partial Class Frm_otherpay
         'Item
         '
         Me.Item.Caption = "No."
-        Me.Item.FieldName = "Item"
+        Me.Item.FieldName = "Items"
         Me.Item.Name = "Item"
         Me.Item.OptionsColumn.AllowEdit = False
         Me.Item.OptionsColumn.AllowFocus = False

@@ -72,7 +72,7 @@ Partial Public Class Frm_pay
                 TxtDocemail.Text = mysqldr.Item("Docemail")
                 TxtDocidcard.Text = mysqldr.Item("Docidcard")
                 TxtDocbranchcode.Text = mysqldr.Item("Docbranchcode")
-                ComboSaletype.Text = mysqldr.Item("Saletype")
+                ComboSaletype.SelectedIndex = CInt(mysqldr.Item("Saletype")) - 1
                 TxtDateline.DateTime = mysqldr.Item("Dateline")
                 ComboTaxtype.SelectedIndex = CInt(mysqldr.Item("Taxtype")) - 1
                 TxtTaxrate.Value = mysqldr.Item("Totaltrade")

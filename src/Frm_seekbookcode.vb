@@ -30,7 +30,7 @@ Public Class Frm_seekbookcode
             Do While MyStr IsNot Nothing
                 MyArr = Split(MyStr, ",")
                 MyStrOb = Trim(MyArr(0))
-                If MyStrOb = "LAB" Or MyStrOb = "BTN" Or MyStrOb = "CKB" Or MyStrOb = "TOT" Or MyStrOb = "GRB" Or MyStrOb = "TAB" Then
+                If MyStrOb = "LAB" Or MyStrOb = "BTN" Or MyStrOb = "CHB" Or MyStrOb = "TOT" Or MyStrOb = "GRB" Or MyStrOb = "TAB" Then
                     Call ShowLangText(Me, TabControl, ToolTip, MyArr)
                 End If
                 If MyStrOb = "RBT" Then Call ShowLangRadio(Me, TabControl, MyArr)

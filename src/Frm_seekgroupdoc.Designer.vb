@@ -67,7 +67,7 @@ Partial Class Frm_seekgroupdoc
         Me.TabPage1.Controls.Add(Me.LbSeektopic)
         Me.TabPage1.Controls.Add(Me.BtnSeek)
         Me.TabPage1.Controls.Add(Me.TxtSeek)
-        Me.TabPage1.ImageKey = "(none)"
+        ' Me.TabPage1.ImageKey = "(none)" : no ImageList here, and Mono's ImageKey setter then throws
         Me.TabPage1.Location = New System.Drawing.Point(4, 22)
         Me.TabPage1.Name = "TabPage1"
         Me.TabPage1.Padding = New System.Windows.Forms.Padding(3)

@@ -28,7 +28,7 @@ Public Class Frm_seekgroupdoc
                 words = Split(str, ",")
                 typ = Trim(words(0))
                 '------------------------------------------------------------------------------------------- control text base
-                If typ = "LAB" Or typ = "BTN" Or typ = "CKB" Or typ = "TOT" Or typ = "GRB" Or typ = "TAB" Then
+                If typ = "LAB" Or typ = "BTN" Or typ = "CHB" Or typ = "TOT" Or typ = "GRB" Or typ = "TAB" Then
                     ShowLangText(Me, TabControl, ToolTip, words)
                 End If
                 If typ = "RBT" Then ShowLangRadio(Me, TabControl, words)

@@ -51,7 +51,7 @@ Public Class Frm_transferroom
                 Dim strSplit As String() = Split(strSource, ",")
                 Dim strObject As String = Trim(strSplit(0))
                 If strObject = "LAB" Or strObject = "BTN" _
-                  Or strObject = "CKB" Or strObject = "TOT" _
+                  Or strObject = "CHB" Or strObject = "TOT" _
                   Or strObject = "GRB" Or strObject = "TAB" Then
                     ShowLangText(Me, TabControl, ToolTip, strSplit)
                 ElseIf strObject = "RBT" Then

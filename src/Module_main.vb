@@ -455,7 +455,19 @@ Partial Public Module myModule
             Using mReader As StreamReader = File.OpenText(mPath)
                 mLine = mReader.ReadLine()
             End Using
-            If mLine IsNot Nothing AndAlso mLine = ActivatedLine(Trim(mySN)) Then myActivate = "N"
+            ' ModifyFile itself writes the activated file of this serial beside the licence file
+            ' (a login form that is never shown); its first line is the one to compare.
+            Dim mTemp As String = xFile & ".tmp"
+            Dim mActivated As String
+            Using mLogin As New Frm_login
+                mLogin.LabelShowSN.Text = Trim(mySN)
+                mLogin.ModifyFile(mTemp)
+            End Using
+            Using mReader As StreamReader = File.OpenText(myFilepath & mTemp)
+                mActivated = mReader.ReadLine()
+            End Using
+            File.Delete(myFilepath & mTemp)
+            If mLine IsNot Nothing AndAlso mLine = mActivated Then myActivate = "N"
         Catch
             myActivate = "Y"
         End Try
@@ -467,17 +479,6 @@ Partial Public Module myModule
         ReadFile(xFile)
         myActivate = "Y"
     End Sub
-
-    ''' <summary>The first line that ModifyFile (Frm_login) writes, computed the same way for this serial.</summary>
-    Private Function ActivatedLine(ByVal mSerial As String) As String
-        Dim mSNo As String = Mid(mSerial, 1, 3) & Mid(mSerial, 5, 3) & Mid(mSerial, 9, 3) & Mid(mSerial, 13, 3)
-        Dim mstrline As String = "ProgrambyPrisarix1999since99" & mSNo & "-okactivate22062520160907"
-        Dim mStrTmp As String = ""
-        For I As Integer = 1 To mstrline.Length
-            mStrTmp = mStrTmp & Chr(AscW(Mid(mstrline, I, 1)) + 13)
-        Next
-        Return mStrTmp
-    End Function
 
     ''' <summary>mySID is the machine name; mySN twelve digits made from the machine name and its network address.</summary>
     Private Sub ReadMachineId()

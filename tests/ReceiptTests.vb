@@ -1,0 +1,462 @@
+Imports System.Reflection
+Imports Stimulsoft.Report
+
+''' <summary>
+''' Jobs 37-43: rent receipts (Frm_billing), other receipts (Frm_billingother), other payments
+''' (Frm_pay), daily account entries (Frm_accdata), room maintenance (Frm_maintainroom),
+''' complaints (Frm_arcomplain) and the dashboard (Frm_showanalysis).
+''' </summary>
+Public Class ReceiptTests
+
+#Region "Rows the screens need first, and their search dialogs"
+    ''' <summary>The cash book and the account codes (Frm_bookcode / Frm_acccode rows): rent and water
+    ''' (rent receipts), reserve money (Paytype 21), laundry (other receipts, Paytype 10) and common
+    ''' electricity (payments, Acctype 2 Paytype 20).</summary>
+    Private Shared Sub Accounts()
+        Query("Insert Into Bookcode (Bookcode,Bookdes,Bookname,Bookacc) Values ('B01','เงินสด','Cash','-')")
+        Query("Insert Into Acccode (Acccode,Accdes,Acctype,Paytype,Usecount,Paymoney,Taxcalc) Values " &
+              "('1001','ค่าเช่าห้อง','1','11','เดือน',3000,'Y'),('1002','ค่าน้ำ','1','12','หน่วย',21,'Y')," &
+              "('2101','เงินจอง','1','21','',0,'N'),('4001','ค่าซักรีด','1','10','ครั้ง',500,'Y')," &
+              "('5001','ค่าไฟส่วนกลาง','2','20','เดือน',300,'Y')")
+    End Sub
+
+    ''' <summary>Contract CT00001 of room A101 (Frm_arcard), taxed apart at 7%.</summary>
+    Private Shared Sub Contract()
+        Query("Insert Into Arcardhead (Arcarddoc,Roomcode,Doccode,Doctitle,Docname,Cardstatus,Taxtype,Taxrate) Values ('CT00001','A101','AR00001','นาย','สมชาย','N','2',7)")
+    End Sub
+
+    ''' <summary>Contract CT00001 of room A101 (Frm_arcard) and its processed invoice IV00001 for the
+    ''' period (Frm_calccard): rent 3000 and 10 units of water at 21, no tax.</summary>
+    Private Shared Sub Invoice(ByVal mPayitem As String)
+        Contract()
+        Query("Insert Into Arcarddetail (Arcarddoc,Items,Roomcode,Payitem,Calccarddoc,Paystatus,Totalall,Totalremain) Values ('CT00001',1,'A101',@p,'IV00001','N',3210,3210)", "@p", mPayitem)
+        Query("Insert Into Calccardhead (Docno,Days,Payitem,Dateline,Roomcode,Arcarddoc,Doccode,Doctitle,Docname,Taxtype,Taxrate,Totalamount,Totalall,Calccardstatus) " &
+              "Values ('IV00001',CurDate(),@p,CurDate(),'A101','CT00001','AR00001','นาย','สมชาย','3',7,3210,3210,'N')", "@p", mPayitem)
+        Query("Insert Into Calccarddetail (Docno,Payitem,Items,Acccode,Accdes,Acctype,Paytype,Taxcalc,Quan,Price,Sumprice,Amount) Values " &
+              "('IV00001',@p,1,'1001','ค่าเช่าห้อง','1','11','Y',1,3000,3000,3000),('IV00001',@p,2,'1002','ค่าน้ำ','1','12','Y',10,21,210,210)", "@p", mPayitem)
+    End Sub
+
+    ''' <summary>Rent receipt screen with the invoice of room A101 called up and numbered, as the user
+    ''' fills it: run numbers, then the room code.</summary>
+    Private Shared Function BillingForInvoice() As Frm_billing
+        Accounts()
+        Dim f As Frm_billing = Open(Of Frm_billing)("ToolsBtnBilling")
+        Invoice(f.TxtYear.Text & "-" & f.ComboMonth.Text)
+        Press(f, "BtnRundoc")
+        Press(f, "BtnRuntaxdoc")
+        f.TxtRoomcode.Text = "A101"
+        CallPrivate(f, "TxtRoomcode_Leave", f, EventArgs.Empty)
+        Return f
+    End Function
+
+    ''' <summary>Types a document number and leaves the box, which loads that document.</summary>
+    Private Shared Sub Recall(ByVal mScreen As Form, ByVal mDocno As String)
+        CType(Member(mScreen, "TxtDocno"), TextBox).Text = mDocno
+        CallPrivate(mScreen, "TxtDocno_Leave", mScreen, EventArgs.Empty)
+    End Sub
+
+    ''' <summary>Presses the screen's button that opens the search dialog T and, once it shows, runs
+    ''' mPick in it (which searches and double-clicks a row, closing it).</summary>
+    Private Shared Sub Seek(Of T As Form)(ByVal mScreen As Form, ByVal mButton As String, ByVal mPick As Action(Of T))
+        Dim mError As Exception = Nothing
+        Dim mTimer As New Timer With {.Interval = 50}
+        AddHandler mTimer.Tick, Sub(o, e)
+                                    Dim mSeek As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible)
+                                    If mSeek Is Nothing Then Return
+                                    mTimer.Stop()
+                                    Try
+                                        mPick(mSeek)
+                                    Catch ex As Exception
+                                        mError = ex
+                                    End Try
+                                    If Not mSeek.IsDisposed AndAlso mSeek.Visible Then mSeek.Close()
+                                End Sub
+        mTimer.Start()
+        Press(mScreen, mButton)
+        mTimer.Dispose()
+        If mError IsNot Nothing Then Throw mError
+    End Sub
+
+    ''' <summary>Double-clicks a row of a search dialog's grid; returns how many rows it listed.</summary>
+    Private Shared Function Pick(ByVal mSeek As Form, ByVal mRow As Integer) As Integer
+        Dim mGrid As DevExpress.XtraGrid.Views.Grid.GridView = Member(mSeek, "GridView")
+        Dim mCount As Integer = mGrid.RowCount
+        mGrid.FocusedRowHandle = mRow
+        CallPrivate(mSeek, "GridView_DoubleClick", mGrid, EventArgs.Empty)
+        Return mCount
+    End Function
+
+    Private Shared Function Msg(ByVal mScreen As Form, ByVal mName As String) As String
+        Return CStr(Member(mScreen, mName))
+    End Function
+#End Region
+
+#Region "Job 37: rent receipts"
+    <Fact>
+    Public Sub Billing_ReceiptForAnInvoice_SavesTotalsAndPrintsTheAmountInWords()
+        Start()
+        Dim f As Frm_billing = BillingForInvoice()
+        Assert.Equal("IV00001", f.TxtRefdoctrans.Text)
+        Press(f, "ToolStripSave")
+
+        Dim h As DataRow = Query("Select * From Billinghead").Rows(0)
+        Assert.Equal({"RE00001", "IV00001", "CT00001", "TM00001", "N"}, {h("Docno"), h("Refdoctrans"), h("Arcarddoc"), h("Taxdoc"), h("Billingstatus")})
+        Assert.Equal(3210D, CDec(h("Totalall")))
+        Assert.Equal(2L, Scalar("Select Count(*) From Billingdetail Where Docno='RE00001'"))
+        Assert.Equal("RE00001", Scalar("Select Paydoc From Arcarddetail Where Paystatus='Y'"))
+        Assert.Equal(3210D, CDec(Scalar("Select Totalrecvmoney From Accdatahead Where Refdoc='RE00001' And Frmsrc='Frm_billing' And Bookcode='B01'")))
+        Assert.Equal(1, Scalar("Select Billingdocrun From Docno"))
+
+        ' Found again through the search dialog, then printed.
+        Dim mListed As Integer
+        Seek(Of Frm_seekbilling)(f, "BtnSeek", Sub(s) mListed = Pick(s, 0))
+        Assert.Equal(1, mListed)
+        Assert.Equal("RE00001", f.TxtDocno.Text)
+        Press(f, "ToolStripPrint")
+        Dim r As StiReport = StiReport.LastShown
+        Assert.EndsWith("Rep_billingtemp.mrt", r.ReportFile)
+        Assert.Equal("สามพันสองร้อยสิบบาทถ้วน", r("Thaibaht"))
+        Assert.Equal(2, r.Data(0).Tables("View_billing").Rows.Count)
+        r.Window.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Billing_RemainingReserveIsTakenOffTheReceiptAndKeptOnEdit()
+        Start()
+        ' Reserve money of 1000 taken for the contract earlier (Frm_reservemoney).
+        Query("Insert Into Reservemoney (Docno,Refdoc,Days,Roomcode,Arcarddoc,Recvreserve,Payreserve) Values ('RS00001','',CurDate(),'A101','CT00001',1000,0)")
+        Query("Update Docno Set Reservedocrun=1")
+        Dim f As Frm_billing = BillingForInvoice()
+        Assert.Equal(1000D, CDec(f.TxtTotalreserve.Value))
+        Assert.Equal(2210D, CDec(f.TxtTotalall.Value))
+        Press(f, "ToolStripSave")
+
+        Assert.Equal(2210D, CDec(Scalar("Select Totalall From Billinghead Where Docno='RE00001'")))
+        Dim r As DataRow = Query("Select * From Reservemoney Where Refdoc='RE00001'").Rows(0)
+        Assert.Equal({"RS00002", "2101"}, {r("Docno"), r("Acccode")})
+        Assert.Equal(1000D, CDec(r("Payreserve")))
+        Assert.Equal(0D, CDec(Scalar("Select Totalreservemoney From Arcardhead Where Arcarddoc='CT00001'")))
+        Assert.Equal(3210D, CDec(Scalar("Select Totalpaymoney From Arcarddetail Where Arcarddoc='CT00001'")))
+
+        ' Saved again in Edit mode: the reserve receipt keeps its own number.
+        Recall(f, "RE00001")
+        Press(f, "ToolStripSave")
+        Assert.Equal(Msg(f, "mEditMsg"), LastMessage())
+        Assert.Equal("RS00002", Scalar("Select Docno From Reservemoney Where Refdoc='RE00001'"))
+        Assert.Equal(1000D, CDec(Scalar("Select Totalpayreserve From Arcardhead Where Arcarddoc='CT00001'")))
+    End Sub
+
+    <Fact>
+    Public Sub Billing_RefusesIncompleteRepeatedOrAlreadyPaidReceipts()
+        Start()
+        Accounts()
+        Dim f As Frm_billing = Open(Of Frm_billing)("ToolsBtnBilling")
+        Invoice(f.TxtYear.Text & "-" & f.ComboMonth.Text)
+        Press(f, "ToolStripSave")
+        Assert.Equal(Msg(f, "mWarningMsg"), LastMessage())
+        f.TxtDocno.Text = "RE00001"
+        Press(f, "ToolStripSave")
+        Assert.Equal(Msg(f, "mWarningMsg6"), LastMessage())
+        f.TxtTaxdoc.Text = "TM00001"
+        Press(f, "ToolStripSave")
+        Assert.Equal(Msg(f, "mWarningMsg5"), LastMessage())
+        Query("Delete From Bookcode")
+        Press(f, "ToolStripClear")
+        f.TxtDocno.Text = "RE00001"
+        f.TxtTaxdoc.Text = "TM00001"
+        Press(f, "ToolStripSave")
+        Assert.Equal(Msg(f, "mWarningMsg8"), LastMessage())
+        Assert.Equal(0L, Scalar("Select Count(*) From Billinghead"))
+        f.Close()
+
+        ' Another workstation saves receipt RE00001 for the month while this one has the invoice up.
+        Dim g As Frm_billing = BillingForInvoice()
+        Query("Insert Into Billinghead (Docno,Refdoctype,Roomcode,Arcarddoc,Payitem,Billingstatus) Values ('RE00001','1','A101','CT00001',@p,'N')", "@p", g.TxtYear.Text & "-" & g.ComboMonth.Text)
+        Press(g, "ToolStripSave")
+        Assert.Equal(Msg(g, "mDupMsg"), LastMessage())
+        g.TxtDocno.Text = "RE00002"
+        Press(g, "ToolStripSave")
+        Assert.Equal(Msg(g, "mWarningMsg3") & " (RE00001)", LastMessage())
+        CallPrivate(g, "TxtRoomcode_Leave", g, EventArgs.Empty)
+        Assert.Equal(Msg(g, "mWarningMsg3") & " (RE00001)", LastMessage())
+        Assert.Equal("", g.TxtRefdoctrans.Text)
+        Assert.Equal(1L, Scalar("Select Count(*) From Billinghead"))
+        g.Close()
+
+        ' A user whose permission row forbids adding and editing.
+        Query("Insert Into Permission (Usercode,Formname,Canopen,Canadd,Canedit,Candelete,Canprint,Candesign) Values ('001','Frm_billing','Y','N','N','Y','Y','Y')")
+        Dim p As Frm_billing = Open(Of Frm_billing)("ToolsBtnBilling")
+        Assert.False(p.ToolStripSave.Enabled)
+        p.TxtDocno.Text = "RE00002"
+        Messages.Clear()
+        CallPrivate(p, "SaveData")
+        Assert.Empty(Messages)
+    End Sub
+
+    <Fact>
+    Public Sub Billing_CancellingAReceiptReopensTheInvoicedMonth()
+        Start()
+        Dim f As Frm_billing = BillingForInvoice()
+        Press(f, "ToolStripSave")
+        Recall(f, "RE00001")
+        Press(f, "ToolStripDel")
+        Assert.Equal(Msg(f, "mDeleteMsg"), LastMessage())
+
+        Assert.Equal("C", Scalar("Select Billingstatus From Billinghead Where Docno='RE00001'"))
+        Assert.Equal("C", Scalar("Select Accstatus From Accdatahead Where Refdoc='RE00001'"))
+        Dim d As DataRow = Query("Select * From Arcarddetail Where Arcarddoc='CT00001'").Rows(0)
+        Assert.Equal({"N", ""}, {d("Paystatus"), d("Paydoc")})
+        Assert.Equal(3210D, CDec(d("Totalremain")))
+
+        ' The cancelled receipt can neither be saved nor printed again, and the month can be received anew.
+        Recall(f, "RE00001")
+        Assert.Equal("เอกสารถูกยกเลิก", f.LbStatus.Text)
+        Dim mShown As StiReport = StiReport.LastShown
+        Messages.Clear()
+        Press(f, "ToolStripSave")
+        Press(f, "ToolStripPrint")
+        Assert.Empty(Messages)
+        Assert.Same(mShown, StiReport.LastShown)
+        Press(f, "ToolStripClear")
+        f.TxtRoomcode.Text = "A101"
+        CallPrivate(f, "TxtRoomcode_Leave", f, EventArgs.Empty)
+        Assert.Equal("IV00001", f.TxtRefdoctrans.Text)
+    End Sub
+#End Region
+
+#Region "Job 38: other receipts"
+    ''' <summary>Other receipt screen numbered, with contract CT00001 called up by its room and a
+    ''' line of two laundry charges typed into the grid.</summary>
+    Private Shared Function OtherReceipt() As Frm_billingother
+        Accounts()
+        Contract()
+        Dim f As Frm_billingother = Open(Of Frm_billingother)("ToolsBtnBillingother")
+        Press(f, "BtnRundoc")
+        Press(f, "BtnRuntaxdoc")
+        f.TxtRoomcode.Text = "A101"
+        CallPrivate(f, "TxtRoomcode_Leave", f, EventArgs.Empty)
+        f.GridView.FocusedRowHandle = 0
+        f.GridView.SetFocusedRowCellValue("Acccode", "4001")
+        f.GridView.SetFocusedRowCellValue("Quan", 2)
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub OtherReceipt_ChargesTheLinesWithTaxAndPrints()
+        Start()
+        Dim f As Frm_billingother = OtherReceipt()
+        Assert.Equal("CT00001", f.TxtArcarddoc.Text)
+        Press(f, "ToolStripSave")
+
+        Dim h As DataRow = Query("Select * From Billinghead").Rows(0)
+        Assert.Equal({"RE00001", "2", "TX00001", "CT00001", "N"}, {h("Docno"), h("Refdoctype"), h("Taxdoc"), h("Arcarddoc"), h("Billingstatus")})
+        Assert.Equal({1000D, 70D, 1070D}, {CDec(h("Totaltrade")), CDec(h("Totaltax")), CDec(h("Totalall"))})
+        Assert.Equal(1000D, CDec(Scalar("Select Sumprice From Billingdetail Where Docno='RE00001' And Acccode='4001'")))
+        Assert.Equal(1070D, CDec(Scalar("Select Totalrecvmoney From Accdatahead Where Refdoc='RE00001' And Frmsrc='Frm_billingother'")))
+
+        Dim mListed As Integer
+        Seek(Of Frm_seekbillingother)(f, "BtnSeek", Sub(s) mListed = Pick(s, 0))
+        Assert.Equal(1, mListed)
+        Assert.Equal(1070D, CDec(f.TxtTotalall.Value))
+        Press(f, "ToolStripPrint")
+        Dim r As StiReport = StiReport.LastShown
+        Assert.EndsWith("Rep_billingtaxother.mrt", r.ReportFile)
+        Assert.Equal("หนึ่งพันเจ็ดสิบบาทถ้วน", r("Thaibaht"))
+        r.Window.Close()
+    End Sub
+
+    <Fact>
+    Public Sub OtherReceipt_RefusesEmptyOrRepeatedOnesKeepsThePeriodOnEditAndCancels()
+        Start()
+        Dim f As Frm_billingother = OtherReceipt()
+        f.GridView.SetFocusedRowCellValue("Acccode", "")
+        Press(f, "ToolStripSave")
+        Assert.Equal(Msg(f, "mWarningMsg5"), LastMessage())
+        ' An earlier month than the current one, in the screen's two-digit form.
+        Dim mMonth As Integer = If(Date.Now.Month = 3, 4, 3)
+        f.ComboMonth.SelectedIndex = mMonth - 1
+        f.GridView.SetFocusedRowCellValue("Acccode", "4001")
+        Press(f, "ToolStripSave")
+        Dim mPayitem As String = CStr(Scalar("Select Payitem From Billinghead Where Docno='RE00001'"))
+        Assert.EndsWith("-0" & mMonth, mPayitem)
+
+        Query("Update Docno Set Billingdocrun=0")
+        Press(f, "BtnRundoc")
+        Press(f, "BtnRuntaxdoc")
+        f.GridView.SetFocusedRowCellValue("Acccode", "4001")
+        Press(f, "ToolStripSave")
+        Assert.Equal(Msg(f, "mDupMsg"), LastMessage())
+
+        ' Recalled and saved again: the receipt stays in its month.
+        Recall(f, "RE00001")
+        Press(f, "ToolStripSave")
+        Assert.Equal(Msg(f, "mEditMsg"), LastMessage())
+        Assert.Equal(mPayitem, Scalar("Select Payitem From Billinghead Where Docno='RE00001'"))
+
+        Recall(f, "RE00001")
+        Press(f, "ToolStripDel")
+        Assert.Equal("C", Scalar("Select Billingstatus From Billinghead Where Docno='RE00001'"))
+        Assert.Equal("C", Scalar("Select Accstatus From Accdatahead Where Refdoc='RE00001'"))
+        Recall(f, "RE00001")
+        Assert.Equal("เอกสารถูกยกเลิก", f.LbStatus.Text)
+        Messages.Clear()
+        Press(f, "ToolStripSave")
+        Press(f, "ToolStripDel")
+        Assert.Empty(Messages)
+    End Sub
+#End Region
+
+#Region "Job 39: other payments"
+    ''' <summary>Payment screen numbered, paying a supplier three months of common electricity.</summary>
+    Private Shared Function Payment() As Frm_pay
+        Accounts()
+        Dim f As Frm_pay = Open(Of Frm_pay)("ToolsBtnPay")
+        Press(f, "BtnRundoc")
+        f.ComboDoctype.SelectedIndex = 0
+        f.TxtDocname.Text = "การไฟฟ้า"
+        f.GridView.FocusedRowHandle = 0
+        f.GridView.SetFocusedRowCellValue("Acccode", "5001")
+        f.GridView.SetFocusedRowCellValue("Quan", 3)
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub OtherPayment_PaysOutTheLinesAndPrints()
+        Start()
+        Dim f As Frm_pay = Payment()
+        Press(f, "ToolStripSave")
+
+        Dim h As DataRow = Query("Select * From Payhead").Rows(0)
+        Assert.Equal({"PY00001", "1", "1", "การไฟฟ้า", "N"}, {h("Docno"), h("Doctype"), h("Taxtype"), h("Docname"), h("Billingstatus")})
+        Assert.Equal({841.12D, 58.88D, 900D}, {CDec(h("Totaltrade")), CDec(h("Totaltax")), CDec(h("Totalall"))})
+        Assert.Equal(900D, CDec(Scalar("Select Sumprice From Paydetail Where Docno='PY00001' And Acccode='5001'")))
+        Dim a As DataRow = Query("Select * From Accdatahead Where Refdoc='PY00001' And Frmsrc='Frm_pay'").Rows(0)
+        Assert.Equal({0D, 900D}, {CDec(a("Totalrecvmoney")), CDec(a("Totalpaymoney"))})
+        Assert.Equal(1, Scalar("Select Paydocrun From Docno"))
+
+        Dim mListed As Integer
+        Seek(Of Frm_seekpay)(f, "BtnSeek", Sub(s) mListed = Pick(s, 0))
+        Assert.Equal(1, mListed)
+        Assert.Equal("PY00001", f.TxtDocno.Text)
+        Press(f, "ToolStripPrint")
+        Dim r As StiReport = StiReport.LastShown
+        Assert.Equal("เก้าร้อยบาทถ้วน", r("Thaibaht"))
+        Assert.Equal(1, r.Data(0).Tables("View_pay").Rows.Count)
+        r.Window.Close()
+    End Sub
+
+    <Fact>
+    Public Sub OtherPayment_RefusesEmptyOrRepeatedOnesKeepsCreditOnEditAndCancels()
+        Start()
+        Accounts()
+        Dim f As Frm_pay = Open(Of Frm_pay)("ToolsBtnPay")
+        Press(f, "ToolStripSave")
+        Assert.Equal(Msg(f, "mWarningMsg"), LastMessage())
+        Press(f, "BtnRundoc")
+        Press(f, "ToolStripSave")
+        Assert.Equal(Msg(f, "mWarningMsg6"), LastMessage())
+        f.Close()
+
+        f = Payment()
+        f.ComboSaletype.SelectedIndex = 1
+        Press(f, "ToolStripSave")
+        Assert.Equal("2", Scalar("Select Saletype From Payhead Where Docno='PY00001'"))
+        Query("Update Docno Set Paydocrun=0")
+        Press(f, "BtnRundoc")
+        f.GridView.SetFocusedRowCellValue("Acccode", "5001")
+        Press(f, "ToolStripSave")
+        Assert.Equal(Msg(f, "mDupMsg"), LastMessage())
+
+        ' Recalled and saved again: the payment stays on credit.
+        Recall(f, "PY00001")
+        Press(f, "ToolStripSave")
+        Assert.Equal(Msg(f, "mEditMsg"), LastMessage())
+        Assert.Equal("2", Scalar("Select Saletype From Payhead Where Docno='PY00001'"))
+
+        Recall(f, "PY00001")
+        Press(f, "ToolStripDel")
+        Assert.Equal("C", Scalar("Select Billingstatus From Payhead Where Docno='PY00001'"))
+        Assert.Equal("C", Scalar("Select Accstatus From Accdatahead Where Refdoc='PY00001'"))
+        Recall(f, "PY00001")
+        Assert.Equal("", f.TxtDocno.Text)
+    End Sub
+#End Region
+
+#Region "Job 40: daily account entries"
+    ''' <summary>Account entry screen numbered, the cash book chosen in its search dialog, and a
+    ''' received line (laundry 500) and a paid line (electricity 300) typed into the grid.</summary>
+    Private Shared Function AccountEntry() As Frm_accdata
+        Accounts()
+        Dim f As Frm_accdata = Open(Of Frm_accdata)("ToolsBtnAccdata")
+        Press(f, "BtnRundoc")
+        Seek(Of Frm_seekbookcode)(f, "BtnBookcode", Sub(s) Pick(s, 0))
+        f.GridView.FocusedRowHandle = 0
+        f.GridView.SetFocusedRowCellValue("Acccode", "4001")
+        f.GridView.FocusedRowHandle = 1
+        f.GridView.SetFocusedRowCellValue("Acccode", "5001")
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub AccountEntry_BooksReceivedAndPaidLinesAndPrints()
+        Start()
+        Dim f As Frm_accdata = AccountEntry()
+        Assert.Equal("เงินสด", f.TxtBookdes.Text)
+        Press(f, "ToolStripSave")
+
+        Dim h As DataRow = Query("Select * From Accdatahead").Rows(0)
+        Assert.Equal({"AC00001", "B01", "Frm_accdata", "N"}, {h("Docno"), h("Bookcode"), h("Frmsrc"), h("Accstatus")})
+        Assert.Equal({500D, 300D}, {CDec(h("Totalrecvmoney")), CDec(h("Totalpaymoney"))})
+        Assert.Equal(300D, CDec(Scalar("Select Paymoney From Accdatadetail Where Docno='AC00001' And Acccode='5001'")))
+
+        Dim mListed As Integer
+        Seek(Of Frm_seekaccdata)(f, "BtnSeek", Sub(s) mListed = Pick(s, 0))
+        Assert.Equal(1, mListed)
+        Assert.Equal(500D, CDec(f.TxtTotalrecvmoney.Value))
+        Press(f, "ToolStripPrint")
+        Dim r As StiReport = StiReport.LastShown
+        Assert.Equal(2, r.Data(0).Tables("View_accdata").Rows.Count)
+        r.Window.Close()
+        Assert.Equal("P", Scalar("Select Actions From Programlog Where Formname='Frm_accdata' Order By Times Desc, Actions Desc Limit 1"))
+    End Sub
+
+    <Fact>
+    Public Sub AccountEntry_RefusesNoNumberNoBookOrRepeatsEditsAndCancels()
+        Start()
+        Accounts()
+        Dim f As Frm_accdata = Open(Of Frm_accdata)("ToolsBtnAccdata")
+        Press(f, "ToolStripSave")
+        Assert.Equal(Msg(f, "mWarningMsg"), LastMessage())
+        Press(f, "BtnRundoc")
+        Press(f, "ToolStripSave")
+        Assert.Equal(Msg(f, "mWarningMsg6"), LastMessage())
+        Assert.Equal(0L, Scalar("Select Count(*) From Accdatahead"))
+        f.Close()
+
+        f = AccountEntry()
+        Press(f, "ToolStripSave")
+        Query("Update Docno Set Accdatadocrun=0")
+        Press(f, "BtnRundoc")
+        f.TxtBookcode.Text = "B01"
+        Press(f, "ToolStripSave")
+        Assert.Equal(Msg(f, "mDupMsg"), LastMessage())
+
+        ' Recalled, the paid line raised to 450 and saved again.
+        Recall(f, "AC00001")
+        f.GridView.FocusedRowHandle = 1
+        f.GridView.SetFocusedRowCellValue("Paymoney", 450)
+        Press(f, "ToolStripSave")
+        Assert.Equal(Msg(f, "mEditMsg"), LastMessage())
+        Assert.Equal(450D, CDec(Scalar("Select Totalpaymoney From Accdatahead Where Docno='AC00001'")))
+        Assert.Equal(2L, Scalar("Select Count(*) From Accdatadetail Where Docno='AC00001'"))
+
+        Recall(f, "AC00001")
+        Press(f, "ToolStripDel")
+        Assert.Equal(Msg(f, "mDeleteMsg"), LastMessage())
+        Assert.Equal("C", Scalar("Select Accstatus From Accdatahead Where Docno='AC00001'"))
+        Dim mListed As Integer = -1
+        Seek(Of Frm_seekaccdata)(f, "BtnSeek", Sub(s) mListed = Pick(s, 0))
+        Assert.Equal(0, mListed)
+    End Sub
+#End Region
+End Class
