@@ -4,6 +4,12 @@
 ''' </summary>
 Public Class ContractTests
 
+    ''' <summary>Opens a screen from its button on Frm_main's daily-work ribbon tab, as a user picks the tab, then the button.</summary>
+    Private Shared Function Daily(Of T As Form)(ByVal mButton As String) As T
+        Press(Main, "RibbonTabItem2")
+        Return Open(Of T)(mButton)
+    End Function
+
     ''' <summary>Types a text into a box and leaves it, as a user tabs on.</summary>
     Private Shared Sub Type(ByVal mForm As Form, ByVal mBox As String, ByVal mText As String)
         CType(Member(mForm, mBox), Control).Text = mText
@@ -46,8 +52,7 @@ Public Class ContractTests
         Room("R101", "EMP")
         Query("Insert Into Arcode (Arcode, Artitle, Arname, Araddr1, Artel) Values ('T01', 'Mr.', 'Somchai', '1 Road', '0812345678')")
         Query("Insert Into Acccode (Acccode, Accdes, Acctype, Paytype, Paymoney, Taxcalc) Values ('A01', 'Rent', '1', '10', 3500, 'Y')")
-        CallPrivate(Main, "ToolsBtnArcard_Click", Main, EventArgs.Empty)
-        Dim f As Frm_arcard = Screen(Of Frm_arcard)()
+        Dim f As Frm_arcard = Daily(Of Frm_arcard)("ToolsBtnArcard")
         Type(f, "TxtRoomcode", "R101")
         Press(f, "BtnRundoc")
         Type(f, "TxtDoccode", "T01")
@@ -129,12 +134,16 @@ Public Class ContractTests
     End Sub
 
     <Fact>
-    Public Sub Arcard_CancelIsRefusedWhileUnpaid_ExceptAsCancelledContract_AndFreesTheRoom()
+    Public Sub Arcard_CancelDialogChoosesHow_RefusedWhileUnpaid_ExceptAsCancelledContract_AndFreesTheRoom()
         Start()
         Dim f As Frm_arcard = NewContract()
         Press(f, "ToolStripSave")
         Query("Insert Into Arcarddetail (Arcarddoc, Items, Roomcode, Payitem, Paystatus) Values ('CT00001', 1, 'R101', '2569-01', 'N')")
         Type(f, "TxtArcarddoc", "CT00001")
+        OnDialog(Of Frm_chkcancelcard)(Sub(d) Press(d, "ToolStripExit"))
+        Messages.Clear()
+        Press(f, "ToolStripDel")
+        Assert.Empty(Messages)
         OnDialog(Of Frm_chkcancelcard)(Sub(d) Press(d, "ToolStripDel"))
         Press(f, "ToolStripDel")
         Assert.Equal(Member(f, "mWarningMsg4"), LastMessage())
@@ -189,8 +198,7 @@ Public Class ContractTests
         OpenContract("CT00001", "R101")
         Query("Insert Into Bookcode (Bookcode, Bookdes, Bookname, Bookacc) Values ('B01', 'Cash', 'Cash box', '-')")
         Query("Insert Into Acccode (Acccode, Accdes, Acctype, Paytype) Values ('M01', 'Received', '1', @r), ('M02', 'Paid back', '2', @p)", "@r", mRecvtype, "@p", mPaytype)
-        CallPrivate(Main, "ToolsBtn" & mKind & "money_Click", Main, EventArgs.Empty)
-        Return Screen(Of T)()
+        Return Daily(Of T)("ToolsBtn" & mKind & "money")
     End Function
 
     ''' <summary>Fills a new document of room R101 with an amount received or paid back, and saves it.</summary>
@@ -253,8 +261,7 @@ Public Class ContractTests
     Private Shared Sub MoneyRefusals(Of T As Form)(ByVal mKind As String, ByVal mDocno As String)
         Start()
         OpenContract("CT00001", "R101")
-        CallPrivate(Main, "ToolsBtn" & mKind & "money_Click", Main, EventArgs.Empty)
-        Dim f As T = Screen(Of T)()
+        Dim f As T = Daily(Of T)("ToolsBtn" & mKind & "money")
         SaveMoney(f, "TxtRecv" & mKind.ToLower, 2000)
         Assert.Equal(Member(f, "mWarningMsg6"), LastMessage())
         Query("Insert Into Bookcode (Bookcode, Bookdes, Bookname, Bookacc) Values ('B01', 'Cash', 'Cash box', '-')")
@@ -315,8 +322,7 @@ Public Class ContractTests
 
     ''' <summary>Opens the room transfer screen with the contract of R101 as source and mTarget as target.</summary>
     Private Shared Function Transfer(ByVal mTarget As String) As Frm_transferroom
-        CallPrivate(Main, "ToolsBtnTransferroom_Click", Main, EventArgs.Empty)
-        Dim f As Frm_transferroom = Screen(Of Frm_transferroom)()
+        Dim f As Frm_transferroom = Daily(Of Frm_transferroom)("ToolsBtnTransferroom")
         Type(f, "TxtRoomcodesr", "R101")
         Type(f, "TxtRoomcodetr", mTarget)
         Return f
