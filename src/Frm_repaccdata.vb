@@ -266,9 +266,10 @@ Public Class Frm_repaccdata
             Dim yy As Integer
             Dim mm As Integer
             Dim Nday As DateTime
-            ' Opening balances are summed from this fixed date, 1 January 2550 of the Buddhist era
-            ' (2007), whatever the machine's date order and calendar.
-            Nday = New Date(2007, 1, 1)
+            ' Opening balances are summed from this fixed date. CDate parses the string with the
+            ' current culture's date order and calendar, so the date it yields depends on the
+            ' machine settings.
+            Nday = CDate("01/01/2550")
             ' The day before the start date closes the opening-balance range, so entries on the
             ' start date count only in the report body. For example, a start of 15/03 sums entries
             ' up to 14/03.

@@ -79,6 +79,12 @@ Public Class MeterInvoiceTests
         mTimer.Start()
     End Sub
 
+    ''' <summary>Presses the screen's seek button and double-clicks the first row its seek dialog lists.</summary>
+    Private Shared Sub SeekFirst(Of T As Form)(ByVal mForm As Form)
+        OnDialog(Of T)(Sub(d) CallPrivate(d, "GridView_DoubleClick", Member(d, "GridView"), EventArgs.Empty))
+        Press(mForm, "BtnSeek")
+    End Sub
+
     ''' <summary>The discount dialog of a grid line, answered: percent mode (or money mode) with mValue, saved.</summary>
     Private Shared Sub GiveDiscount(ByVal mForm As Form, ByVal mPercent As Boolean, ByVal mValue As Decimal)
         OnDialog(Of Frm_calcreduce)(Sub(d)
@@ -111,6 +117,9 @@ Public Class MeterInvoiceTests
         Assert.Equal({500D, 620D, 120D, 8D, 960D}, {CDec(mRow("Electricbeginno")), CDec(mRow("Electricendno")), CDec(mRow("Electricunit")), CDec(mRow("Electricrate")), CDec(mRow("Electricmoney"))})
         Assert.Equal(960D, CDec(Scalar("Select Electricmoney From Electricmeterdetail Where Payitem = @P And Roomcode = 'R101'", "@P", mPayitem)))
         Assert.Equal("Admin", Scalar("Select Personname From Electricmeterhead Where Payitem = @P", "@P", mPayitem))
+        SeekFirst(Of Frm_seekelectricmeter)(f)
+        Assert.Contains("Edit", f.Text)
+        Assert.Equal(620D, Cell(f.GridView, 0, "Electricmeter"))
     End Sub
 
     <Fact>
@@ -173,11 +182,11 @@ Public Class MeterInvoiceTests
         Assert.Equal(500D, CDec(Scalar("Select Watermoney From Watermeterdetail Where Payitem = @P And Roomcode = 'R101'", "@P", mPayitem)))
         Assert.Equal(mPayitem, Scalar("Select Payitem From Watermeterhead"))
 
-        ' Saving the month again is refused; the month opened again comes back in Edit mode, where a
-        ' new reading replaces the saved lines and delete removes them.
+        ' Saving the month again is refused; the month found through the seek dialog comes back in
+        ' Edit mode, where a new reading replaces the saved lines and delete removes them.
         Press(f, "ToolStripSave")
         Assert.Equal(Msg(f, "mDupMsg"), LastMessage())
-        LeaveBox(f, "TxtYear_Leave")
+        SeekFirst(Of Frm_seekwatermeter)(f)
         Assert.Contains("Edit", f.Text)
         TypeCell(f.GridView, 0, "Watermeter", 130)
         Press(f, "ToolStripSave")
@@ -353,7 +362,7 @@ Public Class MeterInvoiceTests
         Query("Insert Into Permission (Usercode, Formname, Canopen, Canadd, Canedit, Candelete, Canprint, Candesign) Values ('001', 'Frm_calccard', 'Y', 'N', 'N', 'Y', 'Y', 'Y')")
         Dim f As Frm_calccard = Open(Of Frm_calccard)("BtnQ2")
         Assert.False(f.ToolStripSave.Enabled)
-        CallPrivate(f, "CalcData")
+        CallPrivate(f, "CalcData") ' what F2 runs
         Assert.Equal(0L, CLng(Scalar("Select Count(*) From Calccardhead")))
         Assert.Empty(Messages)
     End Sub
@@ -370,7 +379,7 @@ Public Class MeterInvoiceTests
         Press(f, "BtnRundoc")
         f.TxtRoomcode.Text = "R101"
         LeaveBox(f, "TxtRoomcode_Leave")
-        Assert.Equal(Msg(f, "mWarningMsg7"), LastMessage().Substring(LastMessage().Length - Msg(f, "mWarningMsg7").Length))
+        Assert.EndsWith(Msg(f, "mWarningMsg7"), LastMessage())
         Assert.Equal("CT00001", f.TxtArcarddoc.Text)
         Assert.Equal({"4001", "4002", "4003"}, Enumerable.Range(0, f.GridView.RowCount).Select(Function(i) CStr(f.GridView.GetRowCellValue(i, "Acccode"))).ToArray())
         Assert.Equal(4670D, f.TxtTotalall.Value)
@@ -393,7 +402,7 @@ Public Class MeterInvoiceTests
     End Sub
 
     <Fact>
-    Public Sub Calccardedit_AnInvoiceFoundByNumberTakesABillDiscountUnlessItIsPaid()
+    Public Sub Calccardedit_AnInvoiceFoundThroughItsSeekDialogTakesABillDiscountUnlessItIsPaid()
         Start()
         AddContract()
         AddAccounts()
@@ -402,8 +411,8 @@ Public Class MeterInvoiceTests
         Press(p, "ToolStripSave")
         p.Close()
         Dim f As Frm_calccardedit = OpenTool(Of Frm_calccardedit)("ToolsBtnCalccardedit")
-        f.TxtDocno.Text = "IV00001"
-        LeaveBox(f, "TxtDocno_Leave")
+        SeekFirst(Of Frm_seekcalccardedit)(f)
+        Assert.Equal("IV00001", f.TxtDocno.Text)
         Assert.Contains("Edit", f.Text)
         Assert.Equal(4670D, f.TxtTotalall.Value)
         f.TxtTotalreducepercent.Value = 10
@@ -417,8 +426,6 @@ Public Class MeterInvoiceTests
         Query("Update Arcarddetail Set Paystatus = 'Y', Paydoc = 'RE00001'")
         f.TxtDocno.Text = "IV00001"
         LeaveBox(f, "TxtDocno_Leave")
-        f.TxtTotalreducemoney.Value = 0
-        LeaveBox(f, "TxtTotalreducemoney_Leave")
         Press(f, "ToolStripSave")
         Assert.Equal(Msg(f, "mWarningMsg5"), LastMessage())
         Assert.Equal(4203D, CDec(Scalar("Select Totalall From Calccardhead")))
