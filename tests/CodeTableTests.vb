@@ -49,6 +49,7 @@ Public Class CodeTableTests
         mView.SetRowCellValue(mRow, mField, mValue)
     End Sub
 
+    ''' <summary>The picture file that PickPicture makes and picks.</summary>
     Private ReadOnly mPicture As String = Path.Combine(Path.GetTempPath(), "torririo_codetable_pic.png")
 
     ''' <summary>
@@ -82,9 +83,10 @@ Public Class CodeTableTests
     ''' </summary>
     Private Sub ChooseInSeek(Of T As Form)(ByVal mCaller As Form, ByVal mButton As String, ByVal mField As String, ByVal mCode As String)
         Dim mTimer As New Timer With {.Interval = 50}
+        Dim mSeek As T = Nothing
         AddHandler mTimer.Tick,
             Sub()
-                Dim mSeek As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible)
+                mSeek = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible)
                 If mSeek Is Nothing Then Exit Sub
                 mTimer.Dispose()
                 Press(mSeek, "BtnSeek")
@@ -97,8 +99,12 @@ Public Class CodeTableTests
         mTimer.Start()
         Press(mCaller, mButton)
         mTimer.Dispose()
+        ' A dialog closed after ShowDialog stays undisposed; left to the finalizer thread, Mono's
+        ' Form.Dispose lays out its owner there, racing the test's own thread.
+        If mSeek IsNot Nothing Then mSeek.Dispose()
     End Sub
 
+    ''' <summary>The rows of a query, each as its values joined by "|".</summary>
     Private Function Rows(ByVal mSql As String) As String()
         Return Query(mSql).Rows.Cast(Of DataRow)().Select(Function(r) String.Join("|", r.ItemArray)).ToArray()
     End Function

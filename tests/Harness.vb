@@ -42,6 +42,10 @@ Public Module Harness
         myUserName = "Admin"
         Reply = "Yes"
         Messages.Clear()
+        ' Forms that were closed and never disposed are finalized here, not on the finalizer
+        ' thread while a test lays out a screen (Mono's Windows Forms is not safe for that).
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
         ResetDatabase()
     End Sub
 
