@@ -183,16 +183,16 @@ Public Class CodeTableTests
     Public Sub Roomtypecode_RowEditedAndDeleted_EmptyCodeRefused_PermissionObeyed()
         Start()
         Dim mTypes As Frm_roomtypecode = SaveCodeTwice(Of Frm_roomtypecode)("mnuRoomtypecode", "RT1", "Standard")
-        mTypes.TxtRoomtypecode.Text = "RT2"
-        mTypes.TxtRoomtypedes.Text = "Deluxe"
+        mTypes.TxtCode.Text = "RT2"
+        mTypes.TxtDes.Text = "Deluxe"
         Press(mTypes, "ToolStripSave")
         mTypes.GridView.FocusedRowHandle = 1
         CallPrivate(mTypes.GridView, "Grid_DoubleClick", mTypes.GridView, EventArgs.Empty)
-        Assert.Equal("RT2", mTypes.TxtRoomtypecode.Text)
-        mTypes.TxtRoomtypedes.Text = "Suite"
+        Assert.Equal("RT2", mTypes.TxtCode.Text)
+        mTypes.TxtDes.Text = "Suite"
         Press(mTypes, "ToolStripSave")
         Assert.Equal({"RT1|Standard", "RT2|Suite"}, Rows("Select * From Roomtypecode Order By Roomtypecode"))
-        mTypes.TxtRoomtypecode.Text = "RT1"
+        mTypes.TxtCode.Text = "RT1"
         Press(mTypes, "ToolStripDel")
         Assert.Equal({"RT2|Suite"}, Rows("Select * From Roomtypecode"))
         Assert.Equal(1, mTypes.GridView.RowCount)
