@@ -38,7 +38,7 @@ Partial Public Class Frm_accdata
             MessageBox.Show(mWarningMsg, "Message", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
-        If Trim(LbBookcode.Text).Length = 0 Then
+        If Trim(TxtBookcode.Text).Length = 0 Then
             MessageBox.Show(mWarningMsg6, "Message", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If

@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports Stimulsoft.Report
 
 ''' <summary>
@@ -56,12 +55,14 @@ Public Class ReceiptTests
     End Sub
 
     ''' <summary>Presses the screen's button that opens the search dialog T and, once it shows, runs
-    ''' mPick in it (which searches and double-clicks a row, closing it).</summary>
+    ''' mPick in it (which searches and double-clicks a row, closing it). The closed dialog is
+    ''' disposed, so that no finalizer tears it down later.</summary>
     Private Shared Sub Seek(Of T As Form)(ByVal mScreen As Form, ByVal mButton As String, ByVal mPick As Action(Of T))
         Dim mError As Exception = Nothing
+        Dim mSeek As T = Nothing
         Dim mTimer As New Timer With {.Interval = 50}
         AddHandler mTimer.Tick, Sub(o, e)
-                                    Dim mSeek As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible)
+                                    mSeek = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible)
                                     If mSeek Is Nothing Then Return
                                     mTimer.Stop()
                                     Try
@@ -74,6 +75,7 @@ Public Class ReceiptTests
         mTimer.Start()
         Press(mScreen, mButton)
         mTimer.Dispose()
+        If mSeek IsNot Nothing Then mSeek.Dispose()
         If mError IsNot Nothing Then Throw mError
     End Sub
 
@@ -183,13 +185,13 @@ Public Class ReceiptTests
         Assert.Equal(1L, Scalar("Select Count(*) From Billinghead"))
         g.Close()
 
-        ' A user whose permission row forbids adding and editing.
+        ' A user whose permission row forbids adding and editing: no Save button, and F2 does nothing.
         Query("Insert Into Permission (Usercode,Formname,Canopen,Canadd,Canedit,Candelete,Canprint,Candesign) Values ('001','Frm_billing','Y','N','N','Y','Y','Y')")
         Dim p As Frm_billing = Open(Of Frm_billing)("ToolsBtnBilling")
         Assert.False(p.ToolStripSave.Enabled)
         p.TxtDocno.Text = "RE00002"
         Messages.Clear()
-        CallPrivate(p, "SaveData")
+        CallPrivate(p, "Frm_billing_KeyDown", p, New KeyEventArgs(Keys.F2))
         Assert.Empty(Messages)
     End Sub
 
@@ -272,7 +274,7 @@ Public Class ReceiptTests
         f.GridView.SetFocusedRowCellValue("Acccode", "")
         Press(f, "ToolStripSave")
         Assert.Equal(Msg(f, "mWarningMsg5"), LastMessage())
-        ' An earlier month than the current one, in the screen's two-digit form.
+        ' A month other than the current one and below 10, which the screen writes as "03".
         Dim mMonth As Integer = If(Date.Now.Month = 3, 4, 3)
         f.ComboMonth.SelectedIndex = mMonth - 1
         f.GridView.SetFocusedRowCellValue("Acccode", "4001")
@@ -417,7 +419,7 @@ Public Class ReceiptTests
         Dim r As StiReport = StiReport.LastShown
         Assert.Equal(2, r.Data(0).Tables("View_accdata").Rows.Count)
         r.Window.Close()
-        Assert.Equal("P", Scalar("Select Actions From Programlog Where Formname='Frm_accdata' Order By Times Desc, Actions Desc Limit 1"))
+        Assert.Equal(1L, Scalar("Select Count(*) From Programlog Where Formname='Frm_accdata' And Actions='P'"))
     End Sub
 
     <Fact>
@@ -457,6 +459,196 @@ Public Class ReceiptTests
         Dim mListed As Integer = -1
         Seek(Of Frm_seekaccdata)(f, "BtnSeek", Sub(s) mListed = Pick(s, 0))
         Assert.Equal(0, mListed)
+    End Sub
+#End Region
+
+#Region "Job 41: room maintenance"
+    ''' <summary>Maintenance screen numbered, the room called up by its contract number and the
+    ''' technician by his person code, with the repair and its cost typed in.</summary>
+    Private Shared Function Maintenance() As Frm_maintainroom
+        Contract()
+        Query("Insert Into Personcode (Personcode,Persontitle,Personname) Values ('T01','นาย','ช่างแอร์')")
+        Dim f As Frm_maintainroom = Open(Of Frm_maintainroom)("ToolsBtnMaintainroom")
+        Press(f, "BtnRundoc")
+        f.TxtArcarddoc.Text = "CT00001"
+        CallPrivate(f, "TxtRefdoc_Leave", f, EventArgs.Empty)
+        f.TxtTechcode.Text = "T01"
+        CallPrivate(f, "TxtServicecode_Leave", f, EventArgs.Empty)
+        f.TxtMaintaindes1.Text = "แอร์ไม่เย็น"
+        f.TxtTotalall.Value = 800
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub Maintenance_RecordsARepairOfTheContractsRoomAndPrints()
+        Start()
+        Dim f As Frm_maintainroom = Maintenance()
+        Assert.Equal("A101", f.TxtRoomcode.Text)
+        Press(f, "ToolStripSave")
+
+        Dim m As DataRow = Query("Select * From Maintainroom").Rows(0)
+        Assert.Equal({"MT00001", "A101", "CT00001", "แอร์ไม่เย็น", "ช่างแอร์", "001", "1", "1"},
+                     {m("Docno"), m("Roomcode"), m("Arcarddoc"), m("Maintaindes1"), m("Techname"), m("Personcode"), m("Refbilltype"), m("Maintainstatus")})
+        Assert.Equal(800D, CDec(m("Totalall")))
+
+        Dim mListed As Integer
+        Seek(Of Frm_seekmaintainroom)(f, "BtnSeek", Sub(s) mListed = Pick(s, 0))
+        Assert.Equal(1, mListed)
+        Assert.Equal("แอร์ไม่เย็น", f.TxtMaintaindes1.Text)
+        Press(f, "ToolStripPrint")
+        Dim r As StiReport = StiReport.LastShown
+        Assert.Equal("แปดร้อยบาทถ้วน", r("Thaibaht"))
+        Assert.Equal(1, r.Data(0).Tables("Maintainroom").Rows.Count)
+        r.Window.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Maintenance_RefusesNoNumberNoRoomOrRepeatsUpdatesTheStatusAndDeletes()
+        Start()
+        Dim f As Frm_maintainroom = Maintenance()
+        f.TxtDocno.Text = ""
+        Press(f, "ToolStripSave")
+        Assert.Equal(Msg(f, "mWarningMsg"), LastMessage())
+        Press(f, "BtnRundoc")
+        f.TxtRoomcode.Text = ""
+        Press(f, "ToolStripSave")
+        Assert.Equal(Msg(f, "mWarningMsg1"), LastMessage())
+        Assert.Equal(0L, Scalar("Select Count(*) From Maintainroom"))
+        f.TxtRoomcode.Text = "A101"
+        Press(f, "ToolStripSave")
+        Query("Update Docno Set Maintaindocrun=0")
+        Press(f, "BtnRundoc")
+        f.TxtRoomcode.Text = "A101"
+        Press(f, "ToolStripSave")
+        Assert.Equal(Msg(f, "mDupMsg"), LastMessage())
+
+        ' Recalled and marked repaired: the search for waiting repairs no longer lists it.
+        Recall(f, "MT00001")
+        f.ComboMaintainstatus.SelectedIndex = 1
+        Press(f, "ToolStripSave")
+        Assert.Equal(Msg(f, "mEditMsg"), LastMessage())
+        Assert.Equal("2", Scalar("Select Maintainstatus From Maintainroom Where Docno='MT00001'"))
+        Dim mListed As Integer = -1
+        Seek(Of Frm_seekmaintainroom)(f, "BtnSeek", Sub(s) mListed = Pick(s, 0))
+        Assert.Equal(0, mListed)
+
+        Recall(f, "MT00001")
+        Press(f, "ToolStripDel")
+        Assert.Equal(Msg(f, "mDeleteMsg"), LastMessage())
+        Assert.Equal(0L, Scalar("Select Count(*) From Maintainroom"))
+    End Sub
+#End Region
+
+#Region "Job 42: complaints"
+    ''' <summary>Complaint screen numbered, the room called up by its code (which brings its contract)
+    ''' and the person who handles it by his code, with the complaint typed in.</summary>
+    Private Shared Function Complaint() As Frm_arcomplain
+        Query("Insert Into Roomcode (Roomcode,Roomname,Roomstatus,Refdoc) Values ('A101','ห้อง A101','OCC','CT00001')")
+        Query("Insert Into Personcode (Personcode,Persontitle,Personname) Values ('M01','นาง','ผู้จัดการ')")
+        Dim f As Frm_arcomplain = Open(Of Frm_arcomplain)("ToolsBtnArcomplain")
+        Press(f, "BtnRundoc")
+        f.TxtRoomcode.Text = "A101"
+        CallPrivate(f, "TxtRoomcode_Leave", f, EventArgs.Empty)
+        f.TxtManagecode.Text = "M01"
+        CallPrivate(f, "TxtServicecode_Leave", f, EventArgs.Empty)
+        f.TxtComplaindes1.Text = "ห้องข้างเคียงเสียงดัง"
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub Complaint_RecordsItForTheRoomAndPrints()
+        Start()
+        Dim f As Frm_arcomplain = Complaint()
+        Assert.Equal("CT00001", f.TxtArcarddoc.Text)
+        Press(f, "ToolStripSave")
+
+        Dim c As DataRow = Query("Select * From Arcomplain").Rows(0)
+        Assert.Equal({"CP00001", "A101", "CT00001", "ห้องข้างเคียงเสียงดัง", "001", "ผู้จัดการ", "1"},
+                     {c("Docno"), c("Roomcode"), c("Arcarddoc"), c("Complaindes1"), c("Personcode"), c("Managename"), c("Managestatus")})
+        Assert.Equal(1, Scalar("Select Arcomplaindocrun From Docno"))
+
+        Dim mListed As Integer
+        Seek(Of Frm_seekarcomplain)(f, "BtnSeek", Sub(s) mListed = Pick(s, 0))
+        Assert.Equal(1, mListed)
+        Assert.Equal("ห้องข้างเคียงเสียงดัง", f.TxtComplaindes1.Text)
+        Press(f, "ToolStripPrint")
+        Dim r As StiReport = StiReport.LastShown
+        Assert.EndsWith("Rep_arcomplain.mrt", r.ReportFile)
+        Assert.Equal(1, r.Data(0).Tables("Arcomplain").Rows.Count)
+        r.Window.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Complaint_RefusesNoNumberRoomOrContractOrRepeatsUpdatesAndDeletes()
+        Start()
+        Dim f As Frm_arcomplain = Complaint()
+        f.TxtDocno.Text = ""
+        Press(f, "ToolStripSave")
+        Assert.Equal(Msg(f, "mWarningMsg"), LastMessage())
+        Press(f, "BtnRundoc")
+        f.TxtRoomcode.Text = ""
+        Press(f, "ToolStripSave")
+        Assert.Equal(Msg(f, "mWarningMsg6"), LastMessage())
+        f.TxtRoomcode.Text = "A101"
+        f.TxtArcarddoc.Text = ""
+        Press(f, "ToolStripSave")
+        Assert.Equal(Msg(f, "mWarningMsg7"), LastMessage())
+        Assert.Equal(0L, Scalar("Select Count(*) From Arcomplain"))
+        CallPrivate(f, "TxtRoomcode_Leave", f, EventArgs.Empty)
+        Press(f, "ToolStripSave")
+        Query("Update Docno Set Arcomplaindocrun=0")
+        Press(f, "BtnRundoc")
+        f.TxtRoomcode.Text = "A101"
+        CallPrivate(f, "TxtRoomcode_Leave", f, EventArgs.Empty)
+        Press(f, "ToolStripSave")
+        Assert.Equal(Msg(f, "mDupMsg"), LastMessage())
+
+        Recall(f, "CP00001")
+        f.ComboManagestatus.SelectedIndex = 1
+        f.TxtManagedes.Text = "ตักเตือนแล้ว"
+        Press(f, "ToolStripSave")
+        Assert.Equal(Msg(f, "mEditMsg"), LastMessage())
+        Assert.Equal({"2", "ตักเตือนแล้ว"}, Query("Select Managestatus, Managedes From Arcomplain Where Docno='CP00001'").Rows(0).ItemArray)
+
+        Recall(f, "CP00001")
+        Press(f, "ToolStripDel")
+        Assert.Equal(Msg(f, "mDeleteMsg"), LastMessage())
+        Assert.Equal(0L, Scalar("Select Count(*) From Arcomplain"))
+    End Sub
+#End Region
+
+#Region "Job 43: dashboard"
+    <Fact>
+    Public Sub Dashboard_ShowsTheYearsIncomeProfitAndRoomsByStatus()
+        Start()
+        Query("Insert Into Roomcode (Roomcode,Roomstatus) Values ('A101','OCC'),('A102','EMP'),('A103','EMP'),('A104','RSV')")
+        ' Account entries as the receipt, payment and account screens book them: this month a receipt
+        ' of 3210 and a payment of 900, a cancelled receipt, and last year a payment of 400.
+        Query("Insert Into Accdatahead (Docno,Days,Accstatus) Values ('AC00001',CurDate(),'N'),('AC00002',CurDate(),'N'),('AC00003',CurDate(),'C'),('AC00004',CurDate() - Interval 1 Year,'N')")
+        Query("Insert Into Accdatadetail (Docno,Docitems,Acccode,Recvmoney,Paymoney) Values " &
+              "('AC00001',1,'1001',3000,0),('AC00001',2,'1002',210,0),('AC00002',1,'5001',0,900),('AC00003',1,'4001',5000,0),('AC00004',1,'5001',0,400)")
+        Dim f As Frm_showanalysis = Open(Of Frm_showanalysis)("BtnQ5")
+
+        Assert.Equal("รวมรายได้ทั้งสิ้น : " & Format(3210D, "n"), f.LbTotalSaleyear.Text)
+        Dim mPoint As DevExpress.XtraCharts.SeriesPoint = f.ChartSaleYear.Series(0).Points(Date.Now.Month - 1)
+        Assert.Equal(Date.Now.ToString("MM"), mPoint.Argument)
+        Assert.Equal(3210.0, mPoint.Values(0))
+        Assert.Equal("รวมขาย : " & Format(3210D, "n"), f.LbTotalall.Text)
+        Assert.Equal("รวมทุน : " & Format(900D, "n"), f.LbTotalcost.Text)
+        Assert.Equal("กำไร  : " & Format(2310D, "n"), f.LbTotalprofit.Text)
+        Dim mMonths As DataTable = f.GridControlProfit.DataSource
+        Assert.Equal(12, mMonths.Rows.Count)
+        Assert.Equal(2310D, CDec(mMonths.Rows(Date.Now.Month - 1)("Profits")))
+        Assert.Equal({"4", "1", "2", "1"}, {f.LbALL.Text, f.LbOCC.Text, f.LbEMP.Text, f.LbRSV.Text})
+
+        ' Empty rooms only, and last year's profit and loss.
+        f.ComboRoomstatus.SelectedIndex = 1
+        Press(f, "BtnGenRoom")
+        Assert.Equal({"A102", "A103"}, CType(f.GridControl.DataSource, DataTable).Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("Roomcode"))).ToArray())
+        f.TxtYearprofit.Text = CStr(CInt(f.TxtYearprofit.Text) - 1)
+        Press(f, "BtnGenprofit")
+        Assert.Equal("ขาดทุน  : " & Format(-400D, "n"), f.LbTotalprofit.Text)
+        Assert.Equal(Drawing.Color.Red, f.LbTotalprofit.ForeColor)
     End Sub
 #End Region
 End Class
