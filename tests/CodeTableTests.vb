@@ -82,26 +82,15 @@ Public Class CodeTableTests
     ''' does: its Seek button, the row whose mField is mCode focused, the grid double-clicked.
     ''' </summary>
     Private Sub ChooseInSeek(Of T As Form)(ByVal mCaller As Form, ByVal mButton As String, ByVal mField As String, ByVal mCode As String)
-        Dim mTimer As New Timer With {.Interval = 50}
-        Dim mSeek As T = Nothing
-        AddHandler mTimer.Tick,
-            Sub()
-                mSeek = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible)
-                If mSeek Is Nothing Then Exit Sub
-                mTimer.Dispose()
+        WithDialog(Of T)(Sub() Press(mCaller, mButton),
+            Sub(mSeek)
                 Press(mSeek, "BtnSeek")
                 Dim mView As GridView = Member(mSeek, "GridView")
                 For i As Integer = 0 To mView.RowCount - 1
                     If CStr(mView.GetRowCellValue(i, mField)) = mCode Then mView.FocusedRowHandle = i
                 Next
                 CallPrivate(mView, "Grid_DoubleClick", mView, EventArgs.Empty)
-            End Sub
-        mTimer.Start()
-        Press(mCaller, mButton)
-        mTimer.Dispose()
-        ' A dialog closed after ShowDialog stays undisposed; left to the finalizer thread, Mono's
-        ' Form.Dispose lays out its owner there, racing the test's own thread.
-        If mSeek IsNot Nothing Then mSeek.Dispose()
+            End Sub)
     End Sub
 
     ''' <summary>The rows of a query, each as its values joined by "|".</summary>
@@ -147,9 +136,7 @@ Public Class CodeTableTests
         SaveCodeTwice(Of Frm_groupdoc)("mnuGroupdoc", "G1", "Monthly")
         Assert.Equal(DupMsg, LastMessage())
         Assert.Equal({"G1|Monthly"}, Rows("Select * From Groupdoc"))
-        ' ToolsBtnArcard sits on a ribbon panel that is not shown: its handler is called as its click raises it.
-        CallPrivate(Main, "ToolsBtnArcard_Click", Main, EventArgs.Empty)
-        Assert.Contains("G1 = Monthly", Items(Screen(Of Frm_arcard)(), "ComboGroupdoc"))
+        Assert.Contains("G1 = Monthly", Items(Open(Of Frm_arcard)("ToolsBtnArcard"), "ComboGroupdoc"))
         ' The receipt report's document-group filter takes it from Frm_seekgroupdoc.
         Dim mReport As Frm_repbilling = Open(Of Frm_repbilling)("mnuRepbilling")
         mReport.RadioButton9.Checked = True

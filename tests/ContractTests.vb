@@ -4,28 +4,10 @@
 ''' </summary>
 Public Class ContractTests
 
-    ''' <summary>Opens a screen from its button on Frm_main's daily-work ribbon tab, as a user picks the tab, then the button.</summary>
-    Private Shared Function Daily(Of T As Form)(ByVal mButton As String) As T
-        Press(Main, "RibbonTabItem2")
-        Return Open(Of T)(mButton)
-    End Function
-
     ''' <summary>Types a text into a box and leaves it, as a user tabs on.</summary>
     Private Shared Sub Type(ByVal mForm As Form, ByVal mBox As String, ByVal mText As String)
         CType(Member(mForm, mBox), Control).Text = mText
         CallPrivate(mForm, mBox & "_Leave", mForm, EventArgs.Empty)
-    End Sub
-
-    ''' <summary>Does mAction on the dialog of type T that the next ShowDialog opens.</summary>
-    Private Shared Sub OnDialog(Of T As Form)(ByVal mAction As Action(Of T))
-        Dim mTimer As New Timer With {.Interval = 50}
-        AddHandler mTimer.Tick, Sub()
-                                    Dim mDialog As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(d) d.Visible)
-                                    If mDialog Is Nothing Then Exit Sub
-                                    mTimer.Dispose()
-                                    mAction(mDialog)
-                                End Sub
-        mTimer.Start()
     End Sub
 
     ''' <summary>Picks the row of a seek dialog that its search shows first, as a double click does.</summary>
@@ -52,7 +34,7 @@ Public Class ContractTests
         Room("R101", "EMP")
         Query("Insert Into Arcode (Arcode, Artitle, Arname, Araddr1, Artel) Values ('T01', 'Mr.', 'Somchai', '1 Road', '0812345678')")
         Query("Insert Into Acccode (Acccode, Accdes, Acctype, Paytype, Paymoney, Taxcalc) Values ('A01', 'Rent', '1', '10', 3500, 'Y')")
-        Dim f As Frm_arcard = Daily(Of Frm_arcard)("ToolsBtnArcard")
+        Dim f As Frm_arcard = Open(Of Frm_arcard)("ToolsBtnArcard")
         Type(f, "TxtRoomcode", "R101")
         Press(f, "BtnRundoc")
         Type(f, "TxtDoccode", "T01")
@@ -120,8 +102,7 @@ Public Class ContractTests
         Start()
         Press(NewContract(), "ToolStripSave")
         Dim f As Frm_arcard = Screen(Of Frm_arcard)()
-        OnDialog(Of Frm_seekarcard)(Sub(d) Pick(d, "R101"))
-        Press(f, "BtnSeek")
+        WithDialog(Of Frm_seekarcard)(Sub() Press(f, "BtnSeek"), Sub(d) Pick(d, "R101"))
         Assert.Equal("CT00001", f.TxtArcarddoc.Text)
         Assert.Equal("E", ChkMode(f.Text))
         f.TxtDocname.Text = "Somsri"
@@ -140,19 +121,16 @@ Public Class ContractTests
         Press(f, "ToolStripSave")
         Query("Insert Into Arcarddetail (Arcarddoc, Items, Roomcode, Payitem, Paystatus) Values ('CT00001', 1, 'R101', '2569-01', 'N')")
         Type(f, "TxtArcarddoc", "CT00001")
-        OnDialog(Of Frm_chkcancelcard)(Sub(d) Press(d, "ToolStripExit"))
         Messages.Clear()
-        Press(f, "ToolStripDel")
+        WithDialog(Of Frm_chkcancelcard)(Sub() Press(f, "ToolStripDel"), Sub(d) Press(d, "ToolStripExit"))
         Assert.Empty(Messages)
-        OnDialog(Of Frm_chkcancelcard)(Sub(d) Press(d, "ToolStripDel"))
-        Press(f, "ToolStripDel")
+        WithDialog(Of Frm_chkcancelcard)(Sub() Press(f, "ToolStripDel"), Sub(d) Press(d, "ToolStripDel"))
         Assert.Equal(Member(f, "mWarningMsg4"), LastMessage())
         Assert.Equal("N", Scalar("Select Cardstatus From Arcardhead"))
-        OnDialog(Of Frm_chkcancelcard)(Sub(d)
+        WithDialog(Of Frm_chkcancelcard)(Sub() Press(f, "ToolStripDel"), Sub(d)
                                            d.RadioButton3.Checked = True
                                            Press(d, "ToolStripDel")
                                        End Sub)
-        Press(f, "ToolStripDel")
         Assert.Equal("C", Scalar("Select Cardstatus From Arcardhead"))
         Dim mRoom As DataRow = Query("Select * From Roomcode Where Roomcode='R101'").Rows(0)
         Assert.Equal("EMP", mRoom("Roomstatus"))
@@ -198,7 +176,7 @@ Public Class ContractTests
         OpenContract("CT00001", "R101")
         Query("Insert Into Bookcode (Bookcode, Bookdes, Bookname, Bookacc) Values ('B01', 'Cash', 'Cash box', '-')")
         Query("Insert Into Acccode (Acccode, Accdes, Acctype, Paytype) Values ('M01', 'Received', '1', @r), ('M02', 'Paid back', '2', @p)", "@r", mRecvtype, "@p", mPaytype)
-        Return Daily(Of T)("ToolsBtn" & mKind & "money")
+        Return Open(Of T)("ToolsBtn" & mKind & "money")
     End Function
 
     ''' <summary>Fills a new document of room R101 with an amount received or paid back, and saves it.</summary>
@@ -240,11 +218,10 @@ Public Class ContractTests
         SaveMoney(f, "TxtRecv" & mKind.ToLower, 2000)
         SaveMoney(f, "TxtPay" & mKind.ToLower, 500)
         Assert.Equal("2000/500/1500", Totals(mKind.ToLower))
-        OnDialog(Of TSeek)(Sub(d)
+        WithDialog(Of TSeek)(Sub() Press(f, "BtnSeek"), Sub(d)
                                CType(Member(d, "RadioButton5"), RadioButton).Checked = True
                                Pick(d, "00002")
                            End Sub)
-        Press(f, "BtnSeek")
         Assert.Equal("M02", CType(Member(f, "LbAcccode"), Control).Text)
         CType(Member(f, "TxtPay" & mKind.ToLower), DevExpress.XtraEditors.CalcEdit).Value = 700
         Press(f, "ToolStripSave")
@@ -261,7 +238,7 @@ Public Class ContractTests
     Private Shared Sub MoneyRefusals(Of T As Form)(ByVal mKind As String, ByVal mDocno As String)
         Start()
         OpenContract("CT00001", "R101")
-        Dim f As T = Daily(Of T)("ToolsBtn" & mKind & "money")
+        Dim f As T = Open(Of T)("ToolsBtn" & mKind & "money")
         SaveMoney(f, "TxtRecv" & mKind.ToLower, 2000)
         Assert.Equal(Member(f, "mWarningMsg6"), LastMessage())
         Query("Insert Into Bookcode (Bookcode, Bookdes, Bookname, Bookacc) Values ('B01', 'Cash', 'Cash box', '-')")
@@ -322,7 +299,7 @@ Public Class ContractTests
 
     ''' <summary>Opens the room transfer screen with the contract of R101 as source and mTarget as target.</summary>
     Private Shared Function Transfer(ByVal mTarget As String) As Frm_transferroom
-        Dim f As Frm_transferroom = Daily(Of Frm_transferroom)("ToolsBtnTransferroom")
+        Dim f As Frm_transferroom = Open(Of Frm_transferroom)("ToolsBtnTransferroom")
         Type(f, "TxtRoomcodesr", "R101")
         Type(f, "TxtRoomcodetr", mTarget)
         Return f

@@ -131,6 +131,55 @@ Public Module Harness
         Pump()
     End Sub
 
+    ''' <summary>
+    ''' Runs mOpen, which may show a modal T (a ShowDialog that the program makes), acts on that
+    ''' dialog once it is up and closes it if mAct left it open; False when no T was shown.
+    ''' </summary>
+    Public Function WithDialog(Of T As Form)(ByVal mOpen As Action, ByVal mAct As Action(Of T), Optional ByVal mTypeName As String = Nothing) As Boolean
+        Dim mDone As Boolean = False
+        Dim mDialog As T = Nothing
+        Dim mQuiet As Integer = 0
+        Dim mFailure As Runtime.ExceptionServices.ExceptionDispatchInfo = Nothing
+        Dim mTimer As New Timer With {.Interval = 50}
+        AddHandler mTimer.Tick,
+            Sub()
+                Dim mForm As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible AndAlso (mTypeName Is Nothing OrElse f.GetType().Name = mTypeName))
+                ' A message box that the dialog shows while it loads is answered first, and the
+                ' load goes on after it: the dialog is taken at the second quiet tick.
+                If mForm Is Nothing OrElse Application.OpenForms.Cast(Of Form)().Any(Function(b) b.GetType().Name = "MessageBoxForm") Then
+                    mQuiet = 0
+                    Exit Sub
+                End If
+                mQuiet += 1
+                If mDone OrElse mQuiet < 2 Then Exit Sub
+                mDone = True
+                mDialog = mForm
+                Try
+                    mAct(mForm)
+                Catch ex As Exception
+                    mFailure = Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(ex)
+                Finally
+                    If mForm.Visible Then mForm.Close()
+                End Try
+            End Sub
+        mTimer.Start()
+        Try
+            mOpen()
+        Finally
+            mTimer.Dispose()
+            ' A closed dialog is hidden, not disposed: dispose it while its owner lives.
+            If mDialog IsNot Nothing Then mDialog.Dispose()
+        End Try
+        ' A failure inside the dialog is reported here, outside the dialog's message loop.
+        If mFailure IsNot Nothing Then mFailure.Throw()
+        Return mDone
+    End Function
+
+    ''' <summary>A message text of the screen (its mWarningMsg... field).</summary>
+    Public Function Msg(ByVal mForm As Form, ByVal mField As String) As String
+        Return CStr(Member(mForm, mField))
+    End Function
+
     ''' <summary>A field of the form (a control or component) by name, whatever its access.</summary>
     Public Function Member(ByVal mObject As Object, ByVal mName As String) As Object
         Dim mType As Type = mObject.GetType()

@@ -38,12 +38,6 @@ Public Class MeterInvoiceTests
         Return (Date.Today.Year + 543) & "-" & Date.Today.Month.ToString("00")
     End Function
 
-    ''' <summary>Opens a screen from its Frm_main ribbon button (the button's Click handler, as a press raises it).</summary>
-    Private Shared Function OpenTool(Of T As Form)(ByVal mButton As String) As T
-        CallPrivate(Main, mButton & "_Click", Main, EventArgs.Empty)
-        Return Screen(Of T)()
-    End Function
-
     ''' <summary>Types a value into a cell of the grid, as a user does (the view raises CellValueChanged).</summary>
     Private Shared Sub TypeCell(ByVal mView As GridView, ByVal mRow As Integer, ByVal mField As String, ByVal mValue As Object)
         mView.FocusedRowHandle = mRow
@@ -61,39 +55,19 @@ Public Class MeterInvoiceTests
         Pump()
     End Sub
 
-    ''' <summary>A message text of the screen (its mWarningMsg... field).</summary>
-    Private Shared Function Msg(ByVal mForm As Form, ByVal mField As String) As String
-        Return CStr(Member(mForm, mField))
-    End Function
-
-    ''' <summary>Runs mAction on the modal dialog of type T once it shows, as the user working in it.</summary>
-    Private Shared Sub OnDialog(Of T As Form)(ByVal mAction As Action(Of T))
-        Dim mTimer As New Timer With {.Interval = 40}
-        AddHandler mTimer.Tick, Sub()
-                                    Dim mDialog As T = Application.OpenForms.OfType(Of T)().FirstOrDefault()
-                                    If mDialog Is Nothing OrElse Not mDialog.Visible Then Exit Sub
-                                    mTimer.Stop()
-                                    mTimer.Dispose()
-                                    mAction(mDialog)
-                                End Sub
-        mTimer.Start()
-    End Sub
-
     ''' <summary>Presses the screen's seek button and double-clicks the first row its seek dialog lists.</summary>
     Private Shared Sub SeekFirst(Of T As Form)(ByVal mForm As Form)
-        OnDialog(Of T)(Sub(d) CallPrivate(d, "GridView_DoubleClick", Member(d, "GridView"), EventArgs.Empty))
-        Press(mForm, "BtnSeek")
+        WithDialog(Of T)(Sub() Press(mForm, "BtnSeek"), Sub(d) CallPrivate(d, "GridView_DoubleClick", Member(d, "GridView"), EventArgs.Empty))
     End Sub
 
     ''' <summary>The discount dialog of a grid line, answered: percent mode (or money mode) with mValue, saved.</summary>
     Private Shared Sub GiveDiscount(ByVal mForm As Form, ByVal mPercent As Boolean, ByVal mValue As Decimal)
-        OnDialog(Of Frm_calcreduce)(Sub(d)
+        WithDialog(Of Frm_calcreduce)(Sub() CallPrivate(mForm, "RpReduce_ButtonClick", Member(mForm, "RpReduce"), Nothing), Sub(d)
                                         d.RadioButton1.Checked = mPercent
                                         d.RadioButton2.Checked = Not mPercent
                                         d.Calc.Value = mValue
                                         Press(d, "ToolStripSave")
                                     End Sub)
-        CallPrivate(mForm, "RpReduce_ButtonClick", Member(mForm, "RpReduce"), Nothing)
         Pump()
     End Sub
 #End Region
@@ -103,7 +77,7 @@ Public Class MeterInvoiceTests
     Public Sub Electricmeter_SavesUnitsTimesTheContractRate()
         Start()
         AddContract()
-        Dim f As Frm_electricmeter = OpenTool(Of Frm_electricmeter)("ToolsBtnElectricmeter")
+        Dim f As Frm_electricmeter = Open(Of Frm_electricmeter)("ToolsBtnElectricmeter")
         TypeCell(f.GridView, 0, "Roomcode", "R101")
         Assert.Equal("CT00001", f.GridView.GetRowCellValue(0, "Arcarddoc"))
         Assert.Equal(500D, Cell(f.GridView, 0, "OldElectricmeter"))
@@ -128,7 +102,7 @@ Public Class MeterInvoiceTests
         AddContract(mElectrictype:="3")
         Query("Insert Into Conditionhead (Conditioncode, Conditiondes, Conditiontype, Conditionpaytype) Values ('E1', 'Step', '2', '3')")
         Query("Insert Into Conditiondetail (Conditioncode, Items, Beginquan, Endquan, Paymoney) Values ('E1', 1, 0, 50, 100), ('E1', 2, 51, 9999, 6)")
-        Dim f As Frm_electricmeter = OpenTool(Of Frm_electricmeter)("ToolsBtnElectricmeter")
+        Dim f As Frm_electricmeter = Open(Of Frm_electricmeter)("ToolsBtnElectricmeter")
         TypeCell(f.GridView, 0, "Roomcode", "R101")
         TypeCell(f.GridView, 0, "Electricmeter", 530)
         Assert.Equal(100D, Cell(f.GridView, 0, "Electricmoney"))
@@ -142,7 +116,7 @@ Public Class MeterInvoiceTests
         Start()
         AddContract()
         AddContract("CT00002", "R102", mElectrictype:="4")
-        Dim f As Frm_electricmeter = OpenTool(Of Frm_electricmeter)("ToolsBtnElectricmeter")
+        Dim f As Frm_electricmeter = Open(Of Frm_electricmeter)("ToolsBtnElectricmeter")
         TypeCell(f.GridView, 0, "Roomcode", "R101")
         TypeCell(f.GridView, 0, "Electricmeter", 400)
         Assert.Equal(Msg(f, "mWarningMsg5"), LastMessage())
@@ -167,7 +141,7 @@ Public Class MeterInvoiceTests
         AddContract()
         Query("Insert Into Conditionhead (Conditioncode, Conditiondes, Conditiontype, Conditionpaytype) Values ('W1', 'Water', '1', '1')")
         Query("Insert Into Conditiondetail (Conditioncode, Items, Beginquan, Endquan, Paymoney) Values ('W1', 1, 0, 10, 15), ('W1', 2, 11, 999, 20)")
-        Dim f As Frm_watermeter = OpenTool(Of Frm_watermeter)("ToolsBtnWatermeter")
+        Dim f As Frm_watermeter = Open(Of Frm_watermeter)("ToolsBtnWatermeter")
         TypeCell(f.GridView, 0, "Roomcode", "R101")
         Assert.Equal("CT00001", f.GridView.GetRowCellValue(0, "Arcarddoc"))
         Assert.Equal(100D, Cell(f.GridView, 0, "OldWatermeter"))
@@ -201,7 +175,7 @@ Public Class MeterInvoiceTests
         Start()
         AddContract(mWatertype:="1")
         Query("Insert Into Arcardwater (Arcarddoc, Roomcode, Items, Payitem, Waterbeginno, Waterendno, Waterunit, Waterrate, Watermoney) Values ('CT00001', 'R101', 0, '2500-01', 9900, 9990, 90, 18, 1620)")
-        Dim f As Frm_watermeter = OpenTool(Of Frm_watermeter)("ToolsBtnWatermeter")
+        Dim f As Frm_watermeter = Open(Of Frm_watermeter)("ToolsBtnWatermeter")
         TypeCell(f.GridView, 0, "Roomcode", "R101")
         Assert.Equal(9990D, Cell(f.GridView, 0, "OldWatermeter"))
         TypeCell(f.GridView, 0, "Watermeter", 15)
@@ -222,7 +196,7 @@ Public Class MeterInvoiceTests
         Start()
         AddContract()
         AddAccounts()
-        Dim f As Frm_otherpay = OpenTool(Of Frm_otherpay)("ToolsBtnOtherpay")
+        Dim f As Frm_otherpay = Open(Of Frm_otherpay)("ToolsBtnOtherpay")
         Assert.Equal({1, 2}, {CInt(f.GridView.GetRowCellValue(0, "Items")), CInt(f.GridView.GetRowCellValue(1, "Items"))})
         Press(f, "BtnRundoc")
         Assert.Equal("OP00001", f.TxtDocno.Text)
@@ -250,7 +224,7 @@ Public Class MeterInvoiceTests
         Start()
         AddContract()
         AddAccounts()
-        Dim f As Frm_otherpay = OpenTool(Of Frm_otherpay)("ToolsBtnOtherpay")
+        Dim f As Frm_otherpay = Open(Of Frm_otherpay)("ToolsBtnOtherpay")
         Press(f, "ToolStripSave")
         Assert.Equal(Msg(f, "mWarningMsg1"), LastMessage())
         f.TxtDocno.Text = "X1"
@@ -272,19 +246,18 @@ Public Class MeterInvoiceTests
         Start()
         AddContract()
         AddAccounts()
-        Dim f As Frm_otherpay = OpenTool(Of Frm_otherpay)("ToolsBtnOtherpay")
+        Dim f As Frm_otherpay = Open(Of Frm_otherpay)("ToolsBtnOtherpay")
         f.TxtDocno.Text = "X1"
         f.TxtRoomcode.Text = "R101"
         LeaveBox(f, "TxtRoomcode_Leave")
         TypeCell(f.GridView, 0, "Acccode", "4100")
         Press(f, "ToolStripSave")
-        OnDialog(Of Frm_seekotherpay)(Sub(d)
+        WithDialog(Of Frm_seekotherpay)(Sub() Press(f, "BtnSeek"), Sub(d)
                                           d.RadioButton5.Checked = True
                                           d.TxtSeek.Text = "X1"
                                           Press(d, "BtnSeek")
                                           CallPrivate(d, "GridView_DoubleClick", d.GridView, EventArgs.Empty)
                                       End Sub)
-        Press(f, "BtnSeek")
         Assert.Equal("X1", f.TxtDocno.Text)
         Assert.Contains("Edit", f.Text)
         TypeCell(f.GridView, 0, "Price", 200)
@@ -375,7 +348,7 @@ Public Class MeterInvoiceTests
         AddContract()
         AddAccounts()
         AddReadings()
-        Dim f As Frm_calccardedit = OpenTool(Of Frm_calccardedit)("ToolsBtnCalccardedit")
+        Dim f As Frm_calccardedit = Open(Of Frm_calccardedit)("ToolsBtnCalccardedit")
         Press(f, "BtnRundoc")
         f.TxtRoomcode.Text = "R101"
         LeaveBox(f, "TxtRoomcode_Leave")
@@ -410,7 +383,7 @@ Public Class MeterInvoiceTests
         Dim p As Frm_calccard = Open(Of Frm_calccard)("BtnQ2")
         Press(p, "ToolStripSave")
         p.Close()
-        Dim f As Frm_calccardedit = OpenTool(Of Frm_calccardedit)("ToolsBtnCalccardedit")
+        Dim f As Frm_calccardedit = Open(Of Frm_calccardedit)("ToolsBtnCalccardedit")
         SeekFirst(Of Frm_seekcalccardedit)(f)
         Assert.Equal("IV00001", f.TxtDocno.Text)
         Assert.Contains("Edit", f.Text)
@@ -437,7 +410,7 @@ Public Class MeterInvoiceTests
         AddContract()
         AddAccounts()
         AddReadings()
-        Dim f As Frm_calccardedit = OpenTool(Of Frm_calccardedit)("ToolsBtnCalccardedit")
+        Dim f As Frm_calccardedit = Open(Of Frm_calccardedit)("ToolsBtnCalccardedit")
         Press(f, "ToolStripSave")
         Assert.Equal(Msg(f, "mWarningMsg"), LastMessage())
         f.TxtDocno.Text = "X1"

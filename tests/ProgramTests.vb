@@ -3,50 +3,6 @@ Imports System.IO
 ''' <summary>Jobs 1-6: start, login, connection settings, language, about and the licence forms; the shared module's rules.</summary>
 Public Class ProgramTests
 
-    ''' <summary>
-    ''' Runs mOpen, which may show a modal T (a ShowDialog that the program makes), acts on that
-    ''' dialog once it is up and closes it if mAct left it open; False when no T was shown.
-    ''' </summary>
-    Friend Shared Function WithDialog(Of T As Form)(ByVal mOpen As Action, ByVal mAct As Action(Of T), Optional ByVal mTypeName As String = Nothing) As Boolean
-        Dim mDone As Boolean = False
-        Dim mDialog As T = Nothing
-        Dim mQuiet As Integer = 0
-        Dim mFailure As Runtime.ExceptionServices.ExceptionDispatchInfo = Nothing
-        Dim mTimer As New Timer With {.Interval = 50}
-        AddHandler mTimer.Tick,
-            Sub()
-                Dim mForm As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible AndAlso (mTypeName Is Nothing OrElse f.GetType().Name = mTypeName))
-                ' A message box that the dialog shows while it loads is answered first, and the
-                ' load goes on after it: the dialog is taken at the second quiet tick.
-                If mForm Is Nothing OrElse Application.OpenForms.Cast(Of Form)().Any(Function(b) b.GetType().Name = "MessageBoxForm") Then
-                    mQuiet = 0
-                    Exit Sub
-                End If
-                mQuiet += 1
-                If mDone OrElse mQuiet < 2 Then Exit Sub
-                mDone = True
-                mDialog = mForm
-                Try
-                    mAct(mForm)
-                Catch ex As Exception
-                    mFailure = Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(ex)
-                Finally
-                    If mForm.Visible Then mForm.Close()
-                End Try
-            End Sub
-        mTimer.Start()
-        Try
-            mOpen()
-        Finally
-            mTimer.Dispose()
-            ' A closed dialog is hidden, not disposed: dispose it while its owner lives.
-            If mDialog IsNot Nothing Then mDialog.Dispose()
-        End Try
-        ' A failure inside the dialog is reported here, outside the dialog's message loop.
-        If mFailure IsNot Nothing Then mFailure.Throw()
-        Return mDone
-    End Function
-
     ''' <summary>Answers the file dialog that mOpen shows with mPath, as a user types the name and presses Open or Save.</summary>
     Friend Shared Sub WithFile(ByVal mDialog As FileDialog, ByVal mPath As String, ByVal mOpen As Action)
         Assert.True(WithDialog(Of Form)(mOpen,
@@ -56,12 +12,6 @@ Public Class ProgramTests
                 CType(GetType(FileDialog).GetField("openSaveButton", mFlags).GetValue(mDialog), Button).PerformClick()
             End Sub, "DialogForm"))
     End Sub
-
-    ''' <summary>Opens a screen from a button of the ribbon's Tools tab, as a user chooses the tab first.</summary>
-    Friend Shared Function Tools(Of T As Form)(ByVal mButton As String) As T
-        Press(Main, "RibbonTabItem6")
-        Return Open(Of T)(mButton)
-    End Function
 
     ''' <summary>A file of the program's folder (Language\x.ns as Path.Combine parts).</summary>
     Friend Shared Function ProgramFile(ParamArray mParts() As String) As String
@@ -250,7 +200,7 @@ Public Class ProgramTests
         Dim mFile As String = ProgramFile("Language", "Frm_programlog.ns")
         File.Delete(mFile)
         Try
-            Dim f As Frm_programlog = Tools(Of Frm_programlog)("ToolsBtnProgramlog")
+            Dim f As Frm_programlog = Open(Of Frm_programlog)("ToolsBtnProgramlog")
             Assert.True(WithDialog(Of Frm_language)(Sub() CallPrivate(f, "Frm_programlog_KeyDown", f, New KeyEventArgs(Keys.Control Or Keys.L)),
                 Sub(l)
                     Dim mRow As DataGridViewRow = l.GridLang.Rows.Cast(Of DataGridViewRow)().First(
@@ -260,7 +210,7 @@ Public Class ProgramTests
                     Assert.False(l.Visible)
                 End Sub))
             f.Close()
-            f = Tools(Of Frm_programlog)("ToolsBtnProgramlog")
+            f = Open(Of Frm_programlog)("ToolsBtnProgramlog")
             Assert.Equal("Show  all", f.ToolStripShow.Text)
             ' A screen without a language file: nothing to edit.
             Assert.True(WithDialog(Of Frm_language)(Sub() CallPrivate(Main, "Frm_main_KeyDown", Main, New KeyEventArgs(Keys.Control Or Keys.L)),

@@ -54,31 +54,6 @@ Public Class ReceiptTests
         CallPrivate(mScreen, "TxtDocno_Leave", mScreen, EventArgs.Empty)
     End Sub
 
-    ''' <summary>Presses the screen's button that opens the search dialog T and, once it shows, runs
-    ''' mPick in it (which searches and double-clicks a row, closing it). The closed dialog is
-    ''' disposed, so that no finalizer tears it down later.</summary>
-    Private Shared Sub Seek(Of T As Form)(ByVal mScreen As Form, ByVal mButton As String, ByVal mPick As Action(Of T))
-        Dim mError As Exception = Nothing
-        Dim mSeek As T = Nothing
-        Dim mTimer As New Timer With {.Interval = 50}
-        AddHandler mTimer.Tick, Sub(o, e)
-                                    mSeek = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible)
-                                    If mSeek Is Nothing Then Return
-                                    mTimer.Stop()
-                                    Try
-                                        mPick(mSeek)
-                                    Catch ex As Exception
-                                        mError = ex
-                                    End Try
-                                    If Not mSeek.IsDisposed AndAlso mSeek.Visible Then mSeek.Close()
-                                End Sub
-        mTimer.Start()
-        Press(mScreen, mButton)
-        mTimer.Dispose()
-        If mSeek IsNot Nothing Then mSeek.Dispose()
-        If mError IsNot Nothing Then Throw mError
-    End Sub
-
     ''' <summary>Double-clicks a row of a search dialog's grid; returns how many rows it listed.</summary>
     Private Shared Function Pick(ByVal mSeek As Form, ByVal mRow As Integer) As Integer
         Dim mGrid As DevExpress.XtraGrid.Views.Grid.GridView = Member(mSeek, "GridView")
@@ -88,9 +63,6 @@ Public Class ReceiptTests
         Return mCount
     End Function
 
-    Private Shared Function Msg(ByVal mScreen As Form, ByVal mName As String) As String
-        Return CStr(Member(mScreen, mName))
-    End Function
 #End Region
 
 #Region "Job 37: rent receipts"
@@ -111,7 +83,7 @@ Public Class ReceiptTests
 
         ' Found again through the search dialog, then printed.
         Dim mListed As Integer
-        Seek(Of Frm_seekbilling)(f, "BtnSeek", Sub(s) mListed = Pick(s, 0))
+        WithDialog(Of Frm_seekbilling)(Sub() Press(f, "BtnSeek"), Sub(s) mListed = Pick(s, 0))
         Assert.Equal(1, mListed)
         Assert.Equal("RE00001", f.TxtDocno.Text)
         Press(f, "ToolStripPrint")
@@ -257,7 +229,7 @@ Public Class ReceiptTests
         Assert.Equal(1070D, CDec(Scalar("Select Totalrecvmoney From Accdatahead Where Refdoc='RE00001' And Frmsrc='Frm_billingother'")))
 
         Dim mListed As Integer
-        Seek(Of Frm_seekbillingother)(f, "BtnSeek", Sub(s) mListed = Pick(s, 0))
+        WithDialog(Of Frm_seekbillingother)(Sub() Press(f, "BtnSeek"), Sub(s) mListed = Pick(s, 0))
         Assert.Equal(1, mListed)
         Assert.Equal(1070D, CDec(f.TxtTotalall.Value))
         Press(f, "ToolStripPrint")
@@ -337,7 +309,7 @@ Public Class ReceiptTests
         Assert.Equal(1, Scalar("Select Paydocrun From Docno"))
 
         Dim mListed As Integer
-        Seek(Of Frm_seekpay)(f, "BtnSeek", Sub(s) mListed = Pick(s, 0))
+        WithDialog(Of Frm_seekpay)(Sub() Press(f, "BtnSeek"), Sub(s) mListed = Pick(s, 0))
         Assert.Equal(1, mListed)
         Assert.Equal("PY00001", f.TxtDocno.Text)
         Press(f, "ToolStripPrint")
@@ -391,7 +363,7 @@ Public Class ReceiptTests
         Accounts()
         Dim f As Frm_accdata = Open(Of Frm_accdata)("ToolsBtnAccdata")
         Press(f, "BtnRundoc")
-        Seek(Of Frm_seekbookcode)(f, "BtnBookcode", Sub(s) Pick(s, 0))
+        WithDialog(Of Frm_seekbookcode)(Sub() Press(f, "BtnBookcode"), Sub(s) Pick(s, 0))
         f.GridView.FocusedRowHandle = 0
         f.GridView.SetFocusedRowCellValue("Acccode", "4001")
         f.GridView.FocusedRowHandle = 1
@@ -412,7 +384,7 @@ Public Class ReceiptTests
         Assert.Equal(300D, CDec(Scalar("Select Paymoney From Accdatadetail Where Docno='AC00001' And Acccode='5001'")))
 
         Dim mListed As Integer
-        Seek(Of Frm_seekaccdata)(f, "BtnSeek", Sub(s) mListed = Pick(s, 0))
+        WithDialog(Of Frm_seekaccdata)(Sub() Press(f, "BtnSeek"), Sub(s) mListed = Pick(s, 0))
         Assert.Equal(1, mListed)
         Assert.Equal(500D, CDec(f.TxtTotalrecvmoney.Value))
         Press(f, "ToolStripPrint")
@@ -457,7 +429,7 @@ Public Class ReceiptTests
         Assert.Equal(Msg(f, "mDeleteMsg"), LastMessage())
         Assert.Equal("C", Scalar("Select Accstatus From Accdatahead Where Docno='AC00001'"))
         Dim mListed As Integer = -1
-        Seek(Of Frm_seekaccdata)(f, "BtnSeek", Sub(s) mListed = Pick(s, 0))
+        WithDialog(Of Frm_seekaccdata)(Sub() Press(f, "BtnSeek"), Sub(s) mListed = Pick(s, 0))
         Assert.Equal(0, mListed)
     End Sub
 #End Region
@@ -492,7 +464,7 @@ Public Class ReceiptTests
         Assert.Equal(800D, CDec(m("Totalall")))
 
         Dim mListed As Integer
-        Seek(Of Frm_seekmaintainroom)(f, "BtnSeek", Sub(s) mListed = Pick(s, 0))
+        WithDialog(Of Frm_seekmaintainroom)(Sub() Press(f, "BtnSeek"), Sub(s) mListed = Pick(s, 0))
         Assert.Equal(1, mListed)
         Assert.Equal("แอร์ไม่เย็น", f.TxtMaintaindes1.Text)
         Press(f, "ToolStripPrint")
@@ -529,7 +501,7 @@ Public Class ReceiptTests
         Assert.Equal(Msg(f, "mEditMsg"), LastMessage())
         Assert.Equal("2", Scalar("Select Maintainstatus From Maintainroom Where Docno='MT00001'"))
         Dim mListed As Integer = -1
-        Seek(Of Frm_seekmaintainroom)(f, "BtnSeek", Sub(s) mListed = Pick(s, 0))
+        WithDialog(Of Frm_seekmaintainroom)(Sub() Press(f, "BtnSeek"), Sub(s) mListed = Pick(s, 0))
         Assert.Equal(0, mListed)
 
         Recall(f, "MT00001")
@@ -568,7 +540,7 @@ Public Class ReceiptTests
         Assert.Equal(1, Scalar("Select Arcomplaindocrun From Docno"))
 
         Dim mListed As Integer
-        Seek(Of Frm_seekarcomplain)(f, "BtnSeek", Sub(s) mListed = Pick(s, 0))
+        WithDialog(Of Frm_seekarcomplain)(Sub() Press(f, "BtnSeek"), Sub(s) mListed = Pick(s, 0))
         Assert.Equal(1, mListed)
         Assert.Equal("ห้องข้างเคียงเสียงดัง", f.TxtComplaindes1.Text)
         Press(f, "ToolStripPrint")

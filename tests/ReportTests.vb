@@ -30,12 +30,6 @@ Public Class ReportTests
         Return Rows(rpt).Sum(Function(r) CDec(r(mName)))
     End Function
 
-    ''' <summary>Opens a report screen from one of Frm_main's ribbon buttons (its Click handler, as a press raises it).</summary>
-    Private Shared Function OpenFromRibbon(Of T As Form)(ByVal mButton As String) As T
-        CallPrivate(Main, mButton & "_Click", Main, EventArgs.Empty)
-        Return Screen(Of T)()
-    End Function
-
     ''' <summary>Receipts as Frm_billing (Refdoctype 1) and Frm_billingother (2) save them, with their lines.</summary>
     Private Shared Sub AddReceipts()
         Query("Insert Into Billinghead (Docno, Days, Refdoctype, Roomcode, Arcarddoc, Payitem, Doccode, Docname, Taxtype, Totalall, Billingstatus) Values " &
@@ -412,7 +406,7 @@ Public Class ReportTests
         Start()
         Query("Insert Into Maintainroom (Docno, Days, Roomcode, Maintaindes1, Maintainstatus, Totalall) Values " &
               "('MT01', '2024-03-03', 'R101', 'Tap', '1', 150), ('MT02', '2024-03-04', 'R102', 'Door', '2', 300), ('MT03', '2024-02-28', 'R101', 'Lamp', '2', 90)")
-        Dim f As Frm_repmaintainroom = OpenFromRibbon(Of Frm_repmaintainroom)("ToolsBtnRepmaintainroom")
+        Dim f As Frm_repmaintainroom = Open(Of Frm_repmaintainroom)("ToolsBtnRepmaintainroom")
         March(f)
         Dim rpt As StiReport = PrintReport(f)
         Assert.Equal({"MT01", "MT02"}, Column(rpt, "Docno"))
@@ -424,7 +418,7 @@ Public Class ReportTests
         Start()
         Query("Insert Into Maintainroom (Docno, Days, Roomcode, Techcode, Maintainstatus) Values " &
               "('MT01', '2024-03-03', 'R101', 'T1', '1'), ('MT02', '2024-03-04', 'R102', 'T1', '2'), ('MT03', '2024-03-05', 'R103', 'T2', '2')")
-        Dim f As Frm_repmaintainroom = OpenFromRibbon(Of Frm_repmaintainroom)("ToolsBtnRepmaintainroom")
+        Dim f As Frm_repmaintainroom = Open(Of Frm_repmaintainroom)("ToolsBtnRepmaintainroom")
         f.RadioButton4.Checked = True
         March(f)
         f.ComboStatus.SelectedIndex = 1
@@ -444,7 +438,7 @@ Public Class ReportTests
         Start()
         Query("Insert Into Arcomplain (Docno, Days, Roomcode, Complaindes1, Managestatus) Values " &
               "('CP01', '2024-03-03', 'R101', 'Noise', '1'), ('CP02', '2024-04-01', 'R102', 'Smell', '1')")
-        Dim f As Frm_reparcomplain = OpenFromRibbon(Of Frm_reparcomplain)("ToolsBtnReparcomplain")
+        Dim f As Frm_reparcomplain = Open(Of Frm_reparcomplain)("ToolsBtnReparcomplain")
         March(f)
         Dim rpt As StiReport = PrintReport(f)
         Assert.Equal({"CP01"}, Column(rpt, "Docno"))
@@ -455,7 +449,7 @@ Public Class ReportTests
     Public Sub Reparcomplain_ComplaintsOfOneStatus()
         Start()
         Query("Insert Into Arcomplain (Docno, Days, Roomcode, Managestatus) Values ('CP01', '2024-03-03', 'R101', '1'), ('CP02', '2024-03-04', 'R102', '2')")
-        Dim f As Frm_reparcomplain = OpenFromRibbon(Of Frm_reparcomplain)("ToolsBtnReparcomplain")
+        Dim f As Frm_reparcomplain = Open(Of Frm_reparcomplain)("ToolsBtnReparcomplain")
         f.RadioButton4.Checked = True
         March(f)
         f.ComboManagestatus.SelectedIndex = 1

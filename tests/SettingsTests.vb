@@ -10,7 +10,7 @@ Public Class SettingsTests
         Dim mOption As String = ProgramTests.ProgramFile("ProgramOption.txt")
         Dim mSaved As String = File.ReadAllText(mOption)
         Try
-            Dim f As Frm_company = ProgramTests.Tools(Of Frm_company)("ToolsBtnCompany")
+            Dim f As Frm_company = Open(Of Frm_company)("ToolsBtnCompany")
             Assert.Equal("Sample Soft Co., Ltd.", f.TxtCompanyname.Text)
             Assert.Equal("5", f.ComboRunningdigit.Text)
             f.TxtCompanyname.Text = "Riverside Rooms"
@@ -29,7 +29,7 @@ Public Class SettingsTests
             Assert.Equal("0000042", RunDigit(42))
 
             ' Answered No: nothing is saved.
-            f = ProgramTests.Tools(Of Frm_company)("ToolsBtnCompany")
+            f = Open(Of Frm_company)("ToolsBtnCompany")
             f.TxtCompanyname.Text = "Not saved"
             Reply = "No"
             Press(f, "ToolStripSave")
@@ -44,7 +44,7 @@ Public Class SettingsTests
     <Fact>
     Public Sub Docno_SavesThePrefixAndNumberThatAScreenNumbersFrom()
         Start()
-        Dim f As Frm_docno = ProgramTests.Tools(Of Frm_docno)("ToolsBtnDocno")
+        Dim f As Frm_docno = Open(Of Frm_docno)("ToolsBtnDocno")
         Assert.Equal("AP", f.TxtApcoderef.Text)
         f.TxtApcoderef.Text = "SUP"
         f.TxtApcoderun.Value = 41D
@@ -64,7 +64,7 @@ Public Class SettingsTests
     <Fact>
     Public Sub Personcode_AddsEditsAndDeletesAUser_RefusesAnEmptyOrRepeatedCode()
         Start()
-        Dim f As Frm_personcode = ProgramTests.Tools(Of Frm_personcode)("ToolsBtnPersoncode")
+        Dim f As Frm_personcode = Open(Of Frm_personcode)("ToolsBtnPersoncode")
         Assert.Equal("A", ChkMode(f.Text))
         Press(f, "ToolStripSave")
         Assert.Equal("ไม่มีการป้อนรหัสพนักงาน โปรดตรวจสอบ !", LastMessage())
@@ -114,7 +114,7 @@ Public Class SettingsTests
 
     ''' <summary>Picks a screen for the focused permission row in the Formname column's search dialog.</summary>
     Private Shared Sub PickForm(ByVal f As Frm_permission, ByVal mName As String)
-        Assert.True(ProgramTests.WithDialog(Of Frm_seekpermission)(Sub() f.RpFormname.PerformClick(f.GridView, Nothing),
+        Assert.True(WithDialog(Of Frm_seekpermission)(Sub() f.RpFormname.PerformClick(f.GridView, Nothing),
             Sub(s)
                 s.TxtSeek.Text = mName
                 s.RadioButton4.Checked = True
@@ -127,7 +127,7 @@ Public Class SettingsTests
     <Fact>
     Public Sub Permission_SavedRowsAreWhatOpenPermissionAndTheScreensObey()
         Start()
-        Dim f As Frm_permission = ProgramTests.Tools(Of Frm_permission)("ToolsBtnPermit")
+        Dim f As Frm_permission = Open(Of Frm_permission)("ToolsBtnPermit")
         Dim mView As DevExpress.XtraGrid.Views.Grid.GridView = f.GridView
         Press(f, "ToolStripSave")
         Assert.Equal("ไม่มีการป้อนรหัสผู้ใช้งาน โปรดตรวจสอบ !", LastMessage())
@@ -155,12 +155,12 @@ Public Class SettingsTests
             Query("Select Formname, Formtext, Canopen, Canadd From Permission Where Usercode='001' Order By Formname").Rows.Cast(Of DataRow)().Select(
                 Function(r) String.Join(" ", r.ItemArray)).ToArray())
         Assert.Equal({"N", "Y", "Y"}, {OpenPermission("Frm_docno"), OpenPermission("Frm_company"), OpenPermission("Frm_personcode")})
-        Assert.Null(ProgramTests.Tools(Of Frm_docno)("ToolsBtnDocno"))
+        Assert.Null(Open(Of Frm_docno)("ToolsBtnDocno"))
         Press(Main, "RibbonTabItem3")
         Press(Main, "ToolsBtnCardcalc")
         Press(Main, "BtnQ2")
         Assert.Null(Screen(Of Frm_calccard)())
-        Dim c As Frm_company = ProgramTests.Tools(Of Frm_company)("ToolsBtnCompany")
+        Dim c As Frm_company = Open(Of Frm_company)("ToolsBtnCompany")
         Assert.False(c.ToolStripSave.Enabled)
 
         ' Read back on the permission screen when the code is entered.
@@ -181,7 +181,7 @@ Public Class SettingsTests
         End Using
         Query("Insert Into Programlog (Days,Times,Usercode,Username,Formname,Formtext,Docno,Actions) Values (@d,'08:00:00','002','Clerk','Frm_billing','Receipts','RE001','D')", "@d", Today.AddMonths(-2))
 
-        Dim f As Frm_programlog = ProgramTests.Tools(Of Frm_programlog)("ToolsBtnProgramlog")
+        Dim f As Frm_programlog = Open(Of Frm_programlog)("ToolsBtnProgramlog")
         Dim mRows As Func(Of String()) = Function() f.GridLog.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow).Select(
             Function(r) String.Join(" ", {"Usercode", "Username", "Formname", "Formtext", "Docno", "Actions"}.Select(Function(c) CStr(r.Cells(c).Value)))).ToArray()
         Assert.Equal({"001 Admin Frm_roomcode Rooms R101 E"}, mRows())
