@@ -277,6 +277,22 @@ Public Class Frm_codetable
 #End Region
 
 #Region "Save_Database"
+    ''' <summary>Whether the code in the field is in the table, read in the open transaction.</summary>
+    Private Function CodeExists() As Boolean
+        With myCmd
+            .CommandType = CommandType.Text
+            .CommandText = "Select * From " & mTable & " Where " & mCodefield & "=" & ParamName("Code")
+            .Connection = myConn
+            .Transaction = myTr
+            .Parameters.Clear()
+            AddParam("Code", TxtCode.Text)
+            mySqldr = .ExecuteReader
+        End With
+        mySqldr.Read()
+        CodeExists = mySqldr.HasRows
+        mySqldr.Close()
+    End Function
+
     Private Sub ToolStripSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripSave.Click
         Call SaveData()
     End Sub
@@ -304,24 +320,11 @@ Public Class Frm_codetable
         Try
             Call NewConnection()
             myTr = myConn.BeginTransaction(IsolationLevel.ReadCommitted)
-            mStr = "Select * From " & mTable & " Where " & mCodefield & "=" & ParamName("Code")
-            With myCmd
-                .CommandType = CommandType.Text
-                .CommandText = mStr
-                .Connection = myConn
-                .Transaction = myTr
-                .Parameters.Clear()
-                AddParam("Code", TxtCode.Text)
-                mySqldr = .ExecuteReader
-            End With
-            mySqldr.Read()
-            If mySqldr.HasRows = True Then
+            If CodeExists() = True Then
                 MessageBox.Show(mDupMsg, "Message", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                mySqldr.Close()
                 myConn.Close()
                 Exit Sub
             End If
-            mySqldr.Close()
             mStr = "Insert Into " & mTable & "(" & mCodefield & "," & mDesfield & ")"
             mStr &= " Values (" & ParamName("Code") & "," & ParamName("Des") & ")"
             With myCmd
@@ -370,24 +373,11 @@ Public Class Frm_codetable
         Try
             Call NewConnection()
             myTr = myConn.BeginTransaction(IsolationLevel.ReadCommitted)
-            mStr = "Select * From " & mTable & " Where " & mCodefield & "=" & ParamName("Code")
-            With myCmd
-                .CommandType = CommandType.Text
-                .CommandText = mStr
-                .Connection = myConn
-                .Transaction = myTr
-                .Parameters.Clear()
-                AddParam("Code", TxtCode.Text)
-                mySqldr = .ExecuteReader
-            End With
-            mySqldr.Read()
-            If mySqldr.HasRows = False Then
+            If CodeExists() = False Then
                 MessageBox.Show(mNotFoundMsg, "Message", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                mySqldr.Close()
                 myConn.Close()
                 Exit Sub
             End If
-            mySqldr.Close()
             ' The description marker comes first, so its value is added first (OleDb binds by
             ' position).
             mStr = "Update " & mTable & " Set " & mDesfield & "=" & ParamName("Des") & " "
@@ -442,24 +432,11 @@ Public Class Frm_codetable
         Try
             Call NewConnection()
             myTr = myConn.BeginTransaction(IsolationLevel.ReadCommitted)
-            mStr = "Select * From " & mTable & " Where " & mCodefield & "=" & ParamName("Code")
-            With myCmd
-                .CommandType = CommandType.Text
-                .CommandText = mStr
-                .Connection = myConn
-                .Transaction = myTr
-                .Parameters.Clear()
-                AddParam("Code", TxtCode.Text)
-                mySqldr = .ExecuteReader
-            End With
-            mySqldr.Read()
-            If mySqldr.HasRows = False Then
+            If CodeExists() = False Then
                 MessageBox.Show(mNotFoundMsg, "Message", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                mySqldr.Close()
                 myConn.Close()
                 Exit Sub
             End If
-            mySqldr.Close()
             mStr = "Delete From " & mTable & " Where " & mCodefield & "=" & ParamName("Code")
             With myCmd
                 .CommandType = CommandType.Text
