@@ -981,7 +981,10 @@ FROM (Electricmeterhead h INNER JOIN Electricmeterdetail d ON h.Payitem = d.Payi
 -- First rows: what no screen inserts. The program user 001 / Admin (password admin; Frm_login
 -- compares the Passwords column with what is typed), the one Company row that Frm_company
 -- updates (with the values Frm_main_Load starts with), and the one Docno row of document
--- prefixes and running numbers that Frm_docno updates and the document screens count up.
+-- prefixes and running numbers that Frm_docno updates and the document screens count up; the
+-- accounts of the fixed pay types 11-16 and 21-23 that invoice processing, the receipts and the
+-- money screens look up by pay type, as Frm_acccode writes them (each one where neither its code
+-- nor its pay type is taken; Frm_acccode edits them and makes no others of these pay types).
 
 INSERT INTO Personcode (Personcode, Persontitle, Personname, Prguser, Passwords)
 SELECT '001', '', 'Admin', 'Y', 'admin' FROM DUAL
@@ -1003,3 +1006,16 @@ INSERT INTO Docno (Arcoderef, Arcoderun, Apcoderef, Apcoderun, Arcarddocref, Arc
 SELECT 'AR', 0, 'AP', 0, 'CT', 0, 'IV', 0, 'RE', 0, 'TM', 0, 'TX', 0, 'MT', 0, 'CP', 0,
   'RS', 0, 'IS', 0, 'DP', 0, 'PY', 0, 'AC', 0, 'OP', 0 FROM DUAL
 WHERE NOT EXISTS (SELECT 1 FROM Docno);
+
+INSERT INTO Acccode (Acccode, Accdes, Acctype, Paytype, Usecount, Paymoney, Taxcalc)
+SELECT a.Acccode, a.Accdes, a.Acctype, a.Paytype, '', 0, 'Y' FROM (
+  SELECT '4001' AS Acccode, 'ค่าเช่า-ส่วนกลาง' AS Accdes, '1' AS Acctype, '11' AS Paytype
+  UNION ALL SELECT '4002', 'ค่าน้ำ', '1', '12'
+  UNION ALL SELECT '4003', 'ค่าไฟฟ้า', '1', '13'
+  UNION ALL SELECT '4004', 'รับเงินจอง', '1', '14'
+  UNION ALL SELECT '4005', 'รับเงินประกัน', '1', '15'
+  UNION ALL SELECT '4006', 'รับค่าเช่าล่วงหน้า', '1', '16'
+  UNION ALL SELECT '5001', 'จ่ายเงินจอง', '2', '21'
+  UNION ALL SELECT '5002', 'จ่ายเงินประกัน', '2', '22'
+  UNION ALL SELECT '5003', 'จ่ายค่าเช่าล่วงหน้า', '2', '23') a
+WHERE NOT EXISTS (SELECT 1 FROM Acccode c WHERE c.Acccode = a.Acccode OR c.Paytype = a.Paytype);

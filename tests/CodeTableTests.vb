@@ -301,38 +301,37 @@ Public Class CodeTableTests
         Start()
         Dim mAcc As Frm_acccode = Open(Of Frm_acccode)("mnuAcccode")
         mAcc.TxtAcccode.Text = "4100"
-        mAcc.TxtAccdes.Text = "Rent"
-        Pick(mAcc, "ComboPaytype1", "11")
+        mAcc.TxtAccdes.Text = "Parking"
         mAcc.TxtPaymoney.Value = 12.5D
         Press(mAcc, "ToolStripSave")
-        Assert.Equal({"Rent|1|11|12.50"}, Rows("Select Accdes, Acctype, Paytype, Paymoney From Acccode Where Acccode='4100'"))
-        ' Pay type 11 belongs to one account code only.
+        Assert.Equal({"Parking|1|10|12.50"}, Rows("Select Accdes, Acctype, Paytype, Paymoney From Acccode Where Acccode='4100'"))
+        ' Pay type 11 belongs to one account code only: the shipped rent account 4001.
         mAcc.TxtAcccode.Text = "4101"
         Pick(mAcc, "ComboPaytype1", "11")
         Press(mAcc, "ToolStripSave")
         Assert.Equal("ข้อมูลชนิดบัญชีซ้ำ โปรดตรวจสอบ !", LastMessage())
-        Assert.Equal(1L, Scalar("Select Count(*) From Acccode"))
+        Assert.Equal(10L, Scalar("Select Count(*) From Acccode"))
         ' Frm_seekacccode hands the chosen code back to Frm_acccode, which loads it.
         Press(mAcc, "ToolStripClear")
-        ChooseInSeek(Of Frm_seekacccode)(mAcc, "BtnSeek", "Acccode", "4100")
-        Assert.Equal("4100", myFormParameterStrA)
-        Assert.Equal("Rent", mAcc.TxtAccdes.Text)
+        ChooseInSeek(Of Frm_seekacccode)(mAcc, "BtnSeek", "Acccode", "4001")
+        Assert.Equal("4001", myFormParameterStrA)
+        Assert.Equal("ค่าเช่า-ส่วนกลาง", mAcc.TxtAccdes.Text)
         Assert.Equal("11", mAcc.LabelPaytype.Text)
         Press(mAcc, "ToolStripDel")
         Assert.Equal("ไม่สามารถลบข้อมูลนี้ได้เนื่องจาก เป็นเลขบัญชีหลัก !", LastMessage())
-        Assert.Equal(1L, Scalar("Select Count(*) From Acccode"))
+        Assert.Equal(10L, Scalar("Select Count(*) From Acccode"))
         ' An expense code of the general type 20 is renamed through Edit and can be deleted.
         Press(mAcc, "ToolStripClear")
         mAcc.TxtAcccode.Text = "5000"
         Pick(mAcc, "ComboAcctype", "2")
         Press(mAcc, "ToolStripSave")
         ChooseInSeek(Of Frm_seekacccode)(mAcc, "BtnSeek", "Acccode", "5000")
-        mAcc.TxtAcccode.Text = "5001"
+        mAcc.TxtAcccode.Text = "5100"
         Press(mAcc, "ToolStripSave")
-        Assert.Equal({"4100|11", "5001|20"}, Rows("Select Acccode, Paytype From Acccode Order By Acccode"))
-        ChooseInSeek(Of Frm_seekacccode)(mAcc, "BtnSeek", "Acccode", "5001")
+        Assert.Equal({"4100|10", "5100|20"}, Rows("Select Acccode, Paytype From Acccode Where Paytype In ('10', '20') Order By Acccode"))
+        ChooseInSeek(Of Frm_seekacccode)(mAcc, "BtnSeek", "Acccode", "5100")
         Press(mAcc, "ToolStripDel")
-        Assert.Equal({"4100|11"}, Rows("Select Acccode, Paytype From Acccode"))
+        Assert.Equal({"4100|10"}, Rows("Select Acccode, Paytype From Acccode Where Paytype In ('10', '20')"))
         NoErrorShown()
     End Sub
 #End Region

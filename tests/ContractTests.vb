@@ -170,12 +170,11 @@ Public Class ContractTests
 
     ''' <summary>
     ''' Opens a money screen (reservation, deposit or insurance) from its toolbar button, with a cash
-    ''' book and the receipt and refund accounts of its pay types, for the open contract of R101.
+    ''' book, for the open contract of R101; its receipt and refund accounts are the shipped ones.
     ''' </summary>
-    Private Shared Function MoneyScreen(Of T As Form)(ByVal mKind As String, ByVal mRecvtype As String, ByVal mPaytype As String) As T
+    Private Shared Function MoneyScreen(Of T As Form)(ByVal mKind As String) As T
         OpenContract("CT00001", "R101")
         Query("Insert Into Bookcode (Bookcode, Bookdes, Bookname, Bookacc) Values ('B01', 'Cash', 'Cash box', '-')")
-        Query("Insert Into Acccode (Acccode, Accdes, Acctype, Paytype) Values ('M01', 'Received', '1', @r), ('M02', 'Paid back', '2', @p)", "@r", mRecvtype, "@p", mPaytype)
         Return Open(Of T)("ToolsBtn" & mKind & "money")
     End Function
 
@@ -194,15 +193,16 @@ Public Class ContractTests
         Return String.Join("/", {"Totalrecv" & mKind, "Totalpay" & mKind, "Total" & mKind & "money"}.Select(Function(c) CDec(mRow(c)).ToString("0")))
     End Function
 
-    Private Shared Sub MoneyIsSavedOnTheContract(Of T As Form)(ByVal mKind As String, ByVal mRecvtype As String, ByVal mPaytype As String, ByVal mDocno As String)
+    ''' <summary>mRecvacc: the shipped account of the screen's receipt pay type (14, 15 or 16).</summary>
+    Private Shared Sub MoneyIsSavedOnTheContract(Of T As Form)(ByVal mKind As String, ByVal mRecvacc As String, ByVal mDocno As String)
         Start()
-        Dim f As T = MoneyScreen(Of T)(mKind, mRecvtype, mPaytype)
+        Dim f As T = MoneyScreen(Of T)(mKind)
         SaveMoney(f, "TxtRecv" & mKind.ToLower, 2000)
         Dim mRow As DataRow = Query("Select * From " & mKind & "money").Rows(0)
         Assert.Equal(mDocno, mRow("Docno"))
         Assert.Equal("CT00001", mRow("Arcarddoc"))
         Assert.Equal("Somchai", mRow("Docname"))
-        Assert.Equal("M01", mRow("Acccode"))
+        Assert.Equal(mRecvacc, mRow("Acccode"))
         Assert.Equal(2000D, CDec(mRow("Recv" & mKind.ToLower)))
         Dim mAcc As DataRow = Query("Select * From View_accdata Where Refdoc=@d", "@d", mDocno).Rows(0)
         Assert.Equal(f.Name, mAcc("Frmsrc"))
@@ -211,10 +211,11 @@ Public Class ContractTests
         Assert.Equal("2000/0/2000", Totals(mKind.ToLower))
     End Sub
 
-    ''' <summary>A refund is found again through the seek dialog, edited, then deleted; the contract's totals follow.</summary>
-    Private Shared Sub RefundIsEditedAndDeleted(Of T As Form, TSeek As Form)(ByVal mKind As String, ByVal mRecvtype As String, ByVal mPaytype As String)
+    ''' <summary>A refund is found again through the seek dialog, edited, then deleted; the contract's
+    ''' totals follow. mPayacc: the shipped account of the screen's refund pay type (21, 22 or 23).</summary>
+    Private Shared Sub RefundIsEditedAndDeleted(Of T As Form, TSeek As Form)(ByVal mKind As String, ByVal mPayacc As String)
         Start()
-        Dim f As T = MoneyScreen(Of T)(mKind, mRecvtype, mPaytype)
+        Dim f As T = MoneyScreen(Of T)(mKind)
         SaveMoney(f, "TxtRecv" & mKind.ToLower, 2000)
         SaveMoney(f, "TxtPay" & mKind.ToLower, 500)
         Assert.Equal("2000/500/1500", Totals(mKind.ToLower))
@@ -222,7 +223,7 @@ Public Class ContractTests
                                CType(Member(d, "RadioButton5"), RadioButton).Checked = True
                                Pick(d, "00002")
                            End Sub)
-        Assert.Equal("M02", CType(Member(f, "LbAcccode"), Control).Text)
+        Assert.Equal(mPayacc, CType(Member(f, "LbAcccode"), Control).Text)
         CType(Member(f, "TxtPay" & mKind.ToLower), DevExpress.XtraEditors.CalcEdit).Value = 700
         Press(f, "ToolStripSave")
         Assert.Equal("2000/700/1300", Totals(mKind.ToLower))
@@ -254,12 +255,12 @@ Public Class ContractTests
 
     <Fact>
     Public Sub Reservemoney_IsSavedOnTheContract()
-        MoneyIsSavedOnTheContract(Of Frm_reservemoney)("Reserve", "14", "21", "RS00001")
+        MoneyIsSavedOnTheContract(Of Frm_reservemoney)("Reserve", "4004", "RS00001")
     End Sub
 
     <Fact>
     Public Sub Reservemoney_RefundIsEditedAndDeleted()
-        RefundIsEditedAndDeleted(Of Frm_reservemoney, Frm_seekreservemoney)("Reserve", "14", "21")
+        RefundIsEditedAndDeleted(Of Frm_reservemoney, Frm_seekreservemoney)("Reserve", "5001")
     End Sub
 
     <Fact>
@@ -269,12 +270,12 @@ Public Class ContractTests
 
     <Fact>
     Public Sub Depositmoney_IsSavedOnTheContract()
-        MoneyIsSavedOnTheContract(Of Frm_depositmoney)("Deposit", "16", "23", "DP00001")
+        MoneyIsSavedOnTheContract(Of Frm_depositmoney)("Deposit", "4006", "DP00001")
     End Sub
 
     <Fact>
     Public Sub Depositmoney_RefundIsEditedAndDeleted()
-        RefundIsEditedAndDeleted(Of Frm_depositmoney, Frm_seekdepositmoney)("Deposit", "16", "23")
+        RefundIsEditedAndDeleted(Of Frm_depositmoney, Frm_seekdepositmoney)("Deposit", "5003")
     End Sub
 
     <Fact>
@@ -284,12 +285,12 @@ Public Class ContractTests
 
     <Fact>
     Public Sub Insuremoney_IsSavedOnTheContract()
-        MoneyIsSavedOnTheContract(Of Frm_insuremoney)("Insure", "15", "22", "IS00001")
+        MoneyIsSavedOnTheContract(Of Frm_insuremoney)("Insure", "4005", "IS00001")
     End Sub
 
     <Fact>
     Public Sub Insuremoney_RefundIsEditedAndDeleted()
-        RefundIsEditedAndDeleted(Of Frm_insuremoney, Frm_seekinsuremoney)("Insure", "15", "22")
+        RefundIsEditedAndDeleted(Of Frm_insuremoney, Frm_seekinsuremoney)("Insure", "5002")
     End Sub
 
     <Fact>

@@ -19,11 +19,11 @@ Public Class MeterInvoiceTests
               "@Watertype", mWatertype, "@Electrictype", mElectrictype)
     End Sub
 
-    ''' <summary>The income accounts that processing and the expense screens look up by Paytype.</summary>
+    ''' <summary>A charge account of pay type 10 as Frm_acccode saves it, for the expense screens;
+    ''' processing looks up the shipped rent, water and electricity accounts 4001-4003 by Paytype.</summary>
     Private Shared Sub AddAccounts()
         Query("Insert Into Acccode (Acccode, Accdes, Acctype, Paytype, Usecount, Paymoney, Taxcalc) Values " &
-              "('4001', 'Rent', '1', '11', '', 0, 'Y'), ('4002', 'Water', '1', '12', '', 0, 'N'), " &
-              "('4003', 'Electricity', '1', '13', '', 0, 'N'), ('4100', 'Key card', '1', '10', 'Card', 150, 'N')")
+              "('4100', 'Key card', '1', '10', 'Card', 150, 'N')")
     End Sub
 
     ''' <summary>This month's readings as the meter screens save them for the contract: water 100 to

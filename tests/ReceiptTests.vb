@@ -8,15 +8,13 @@ Imports Stimulsoft.Report
 Public Class ReceiptTests
 
 #Region "Rows the screens need first, and their search dialogs"
-    ''' <summary>The cash book and the account codes (Frm_bookcode / Frm_acccode rows): rent and water
-    ''' (rent receipts), reserve money (Paytype 21), laundry (other receipts, Paytype 10) and common
-    ''' electricity (payments, Acctype 2 Paytype 20).</summary>
+    ''' <summary>The cash book and the account codes (Frm_bookcode / Frm_acccode rows): laundry (other
+    ''' receipts, Paytype 10) and common electricity (payments, Acctype 2 Paytype 20). Rent receipts
+    ''' use the shipped accounts: rent 4001, water 4002 and reserve money paid back 5001 (Paytype 21).</summary>
     Private Shared Sub Accounts()
         Query("Insert Into Bookcode (Bookcode,Bookdes,Bookname,Bookacc) Values ('B01','เงินสด','Cash','-')")
         Query("Insert Into Acccode (Acccode,Accdes,Acctype,Paytype,Usecount,Paymoney,Taxcalc) Values " &
-              "('1001','ค่าเช่าห้อง','1','11','เดือน',3000,'Y'),('1002','ค่าน้ำ','1','12','หน่วย',21,'Y')," &
-              "('2101','เงินจอง','1','21','',0,'N'),('4001','ค่าซักรีด','1','10','ครั้ง',500,'Y')," &
-              "('5001','ค่าไฟส่วนกลาง','2','20','เดือน',300,'Y')")
+              "('4100','ค่าซักรีด','1','10','ครั้ง',500,'Y'),('5100','ค่าไฟส่วนกลาง','2','20','เดือน',300,'Y')")
     End Sub
 
     ''' <summary>Contract CT00001 of room A101 (Frm_arcard), taxed apart at 7%.</summary>
@@ -32,7 +30,7 @@ Public Class ReceiptTests
         Query("Insert Into Calccardhead (Docno,Days,Payitem,Dateline,Roomcode,Arcarddoc,Doccode,Doctitle,Docname,Taxtype,Taxrate,Totalamount,Totalall,Calccardstatus) " &
               "Values ('IV00001',CurDate(),@p,CurDate(),'A101','CT00001','AR00001','นาย','สมชาย','3',7,3210,3210,'N')", "@p", mPayitem)
         Query("Insert Into Calccarddetail (Docno,Payitem,Items,Acccode,Accdes,Acctype,Paytype,Taxcalc,Quan,Price,Sumprice,Amount) Values " &
-              "('IV00001',@p,1,'1001','ค่าเช่าห้อง','1','11','Y',1,3000,3000,3000),('IV00001',@p,2,'1002','ค่าน้ำ','1','12','Y',10,21,210,210)", "@p", mPayitem)
+              "('IV00001',@p,1,'4001','ค่าเช่า-ส่วนกลาง','1','11','Y',1,3000,3000,3000),('IV00001',@p,2,'4002','ค่าน้ำ','1','12','Y',10,21,210,210)", "@p", mPayitem)
     End Sub
 
     ''' <summary>Rent receipt screen with the invoice of room A101 called up and numbered, as the user
@@ -107,7 +105,7 @@ Public Class ReceiptTests
 
         Assert.Equal(2210D, CDec(Scalar("Select Totalall From Billinghead Where Docno='RE00001'")))
         Dim r As DataRow = Query("Select * From Reservemoney Where Refdoc='RE00001'").Rows(0)
-        Assert.Equal({"RS00002", "2101"}, {r("Docno"), r("Acccode")})
+        Assert.Equal({"RS00002", "5001"}, {r("Docno"), r("Acccode")})
         Assert.Equal(1000D, CDec(r("Payreserve")))
         Assert.Equal(0D, CDec(Scalar("Select Totalreservemoney From Arcardhead Where Arcarddoc='CT00001'")))
         Assert.Equal(3210D, CDec(Scalar("Select Totalpaymoney From Arcarddetail Where Arcarddoc='CT00001'")))
@@ -210,7 +208,7 @@ Public Class ReceiptTests
         f.TxtRoomcode.Text = "A101"
         CallPrivate(f, "TxtRoomcode_Leave", f, EventArgs.Empty)
         f.GridView.FocusedRowHandle = 0
-        f.GridView.SetFocusedRowCellValue("Acccode", "4001")
+        f.GridView.SetFocusedRowCellValue("Acccode", "4100")
         f.GridView.SetFocusedRowCellValue("Quan", 2)
         Return f
     End Function
@@ -225,7 +223,7 @@ Public Class ReceiptTests
         Dim h As DataRow = Query("Select * From Billinghead").Rows(0)
         Assert.Equal({"RE00001", "2", "TX00001", "CT00001", "N"}, {h("Docno"), h("Refdoctype"), h("Taxdoc"), h("Arcarddoc"), h("Billingstatus")})
         Assert.Equal({1000D, 70D, 1070D}, {CDec(h("Totaltrade")), CDec(h("Totaltax")), CDec(h("Totalall"))})
-        Assert.Equal(1000D, CDec(Scalar("Select Sumprice From Billingdetail Where Docno='RE00001' And Acccode='4001'")))
+        Assert.Equal(1000D, CDec(Scalar("Select Sumprice From Billingdetail Where Docno='RE00001' And Acccode='4100'")))
         Assert.Equal(1070D, CDec(Scalar("Select Totalrecvmoney From Accdatahead Where Refdoc='RE00001' And Frmsrc='Frm_billingother'")))
 
         Dim mListed As Integer
@@ -249,7 +247,7 @@ Public Class ReceiptTests
         ' A month other than the current one and below 10, which the screen writes as "03".
         Dim mMonth As Integer = If(Date.Now.Month = 3, 4, 3)
         f.ComboMonth.SelectedIndex = mMonth - 1
-        f.GridView.SetFocusedRowCellValue("Acccode", "4001")
+        f.GridView.SetFocusedRowCellValue("Acccode", "4100")
         Press(f, "ToolStripSave")
         Dim mPayitem As String = CStr(Scalar("Select Payitem From Billinghead Where Docno='RE00001'"))
         Assert.EndsWith("-0" & mMonth, mPayitem)
@@ -257,7 +255,7 @@ Public Class ReceiptTests
         Query("Update Docno Set Billingdocrun=0")
         Press(f, "BtnRundoc")
         Press(f, "BtnRuntaxdoc")
-        f.GridView.SetFocusedRowCellValue("Acccode", "4001")
+        f.GridView.SetFocusedRowCellValue("Acccode", "4100")
         Press(f, "ToolStripSave")
         Assert.Equal(Msg(f, "mDupMsg"), LastMessage())
 
@@ -289,7 +287,7 @@ Public Class ReceiptTests
         f.ComboDoctype.SelectedIndex = 0
         f.TxtDocname.Text = "การไฟฟ้า"
         f.GridView.FocusedRowHandle = 0
-        f.GridView.SetFocusedRowCellValue("Acccode", "5001")
+        f.GridView.SetFocusedRowCellValue("Acccode", "5100")
         f.GridView.SetFocusedRowCellValue("Quan", 3)
         Return f
     End Function
@@ -303,7 +301,7 @@ Public Class ReceiptTests
         Dim h As DataRow = Query("Select * From Payhead").Rows(0)
         Assert.Equal({"PY00001", "1", "1", "การไฟฟ้า", "N"}, {h("Docno"), h("Doctype"), h("Taxtype"), h("Docname"), h("Billingstatus")})
         Assert.Equal({841.12D, 58.88D, 900D}, {CDec(h("Totaltrade")), CDec(h("Totaltax")), CDec(h("Totalall"))})
-        Assert.Equal(900D, CDec(Scalar("Select Sumprice From Paydetail Where Docno='PY00001' And Acccode='5001'")))
+        Assert.Equal(900D, CDec(Scalar("Select Sumprice From Paydetail Where Docno='PY00001' And Acccode='5100'")))
         Dim a As DataRow = Query("Select * From Accdatahead Where Refdoc='PY00001' And Frmsrc='Frm_pay'").Rows(0)
         Assert.Equal({0D, 900D}, {CDec(a("Totalrecvmoney")), CDec(a("Totalpaymoney"))})
         Assert.Equal(1, Scalar("Select Paydocrun From Docno"))
@@ -337,7 +335,7 @@ Public Class ReceiptTests
         Assert.Equal("2", Scalar("Select Saletype From Payhead Where Docno='PY00001'"))
         Query("Update Docno Set Paydocrun=0")
         Press(f, "BtnRundoc")
-        f.GridView.SetFocusedRowCellValue("Acccode", "5001")
+        f.GridView.SetFocusedRowCellValue("Acccode", "5100")
         Press(f, "ToolStripSave")
         Assert.Equal(Msg(f, "mDupMsg"), LastMessage())
 
@@ -365,9 +363,9 @@ Public Class ReceiptTests
         Press(f, "BtnRundoc")
         WithDialog(Of Frm_seekbookcode)(Sub() Press(f, "BtnBookcode"), Sub(s) Pick(s, 0))
         f.GridView.FocusedRowHandle = 0
-        f.GridView.SetFocusedRowCellValue("Acccode", "4001")
+        f.GridView.SetFocusedRowCellValue("Acccode", "4100")
         f.GridView.FocusedRowHandle = 1
-        f.GridView.SetFocusedRowCellValue("Acccode", "5001")
+        f.GridView.SetFocusedRowCellValue("Acccode", "5100")
         Return f
     End Function
 
@@ -381,7 +379,7 @@ Public Class ReceiptTests
         Dim h As DataRow = Query("Select * From Accdatahead").Rows(0)
         Assert.Equal({"AC00001", "B01", "Frm_accdata", "N"}, {h("Docno"), h("Bookcode"), h("Frmsrc"), h("Accstatus")})
         Assert.Equal({500D, 300D}, {CDec(h("Totalrecvmoney")), CDec(h("Totalpaymoney"))})
-        Assert.Equal(300D, CDec(Scalar("Select Paymoney From Accdatadetail Where Docno='AC00001' And Acccode='5001'")))
+        Assert.Equal(300D, CDec(Scalar("Select Paymoney From Accdatadetail Where Docno='AC00001' And Acccode='5100'")))
 
         Dim mListed As Integer
         WithDialog(Of Frm_seekaccdata)(Sub() Press(f, "BtnSeek"), Sub(s) mListed = Pick(s, 0))
