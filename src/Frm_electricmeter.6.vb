@@ -314,9 +314,9 @@ Partial Public Class Frm_electricmeter
                 Catch
                 End Try
   Finally
-   ' This runs on every exit, including the duplicate exit, so the form always returns to edit
+   ' This runs on every exit, including the duplicate exit, so the form always returns to add
    ' mode.
-   Me.Text = SetMode(mFormtext, "Edit")
+   Me.Text = SetMode(mFormtext, "Add")
    myConn.Close()
   End Try
  End Sub

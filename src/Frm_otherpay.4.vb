@@ -162,8 +162,8 @@ Partial Public Class Frm_otherpay
                 TxtArcarddoc.Text = mySqldr.Item("Arcarddoc")
                 TxtDoccode.Text = mySqldr.Item("Doccode")
                 ' Payitem is read as a year in characters 1 to 4 and a month in characters 6 and
-                ' 7. CInt drops a leading zero, so "03" shows as 3 in the month list.
-                ComboMonth.Text = CInt(Mid(mySqldr.Item("Payitem"), 6, 2))
+                ' 7, so "xxxx-03" selects month index 2, the item "03".
+                ComboMonth.SelectedIndex = CInt(Mid(mySqldr.Item("Payitem"), 6, 2)) - 1
                 TxtYear.Text = Mid(mySqldr.Item("Payitem"), 1, 4)
                 TxtDoctitle.Text = mySqldr.Item("Doctitle")
                 TxtDocname.Text = mySqldr.Item("Docname")
@@ -175,8 +175,8 @@ Partial Public Class Frm_otherpay
                 TxtDocwebsite.Text = mySqldr.Item("Docwebsite")
                 TxtDocidcard.Text = mySqldr.Item("Docidcard")
                 TxtDocbranchcode.Text = mySqldr.Item("Docbranchcode")
-                ' The stored tax type is one higher than the combo text, so a stored 2 shows as 1.
-                ComboTaxtype.Text = CInt(mySqldr.Item("Taxtype")) - 1
+                ' The tax type counts from 1 and the combo index from 0, so a stored 2 selects index 1.
+                ComboTaxtype.SelectedIndex = CInt(mySqldr.Item("Taxtype")) - 1
                 TxtTaxrate.Value = mySqldr.Item("Taxrate")
 
                 TxtTotaltrade.Value = mySqldr.Item("Totaltrade")

@@ -78,19 +78,27 @@ Public Class MeterInvoiceTests
         Start()
         AddContract()
         Dim f As Frm_electricmeter = Open(Of Frm_electricmeter)("ToolsBtnElectricmeter")
+        ' Last month's readings first; the screen, cleared after the save, then takes this month's.
+        Dim mLast As Date = Date.Today.AddMonths(-1)
+        f.TxtYear.Text = CInt(f.TxtYear.Text) - Date.Today.Year + mLast.Year
+        f.ComboMonth.SelectedIndex = mLast.Month - 1
         TypeCell(f.GridView, 0, "Roomcode", "R101")
         Assert.Equal("CT00001", f.GridView.GetRowCellValue(0, "Arcarddoc"))
         Assert.Equal(500D, Cell(f.GridView, 0, "OldElectricmeter"))
         TypeCell(f.GridView, 0, "Electricmeter", 620)
         Assert.Equal(120D, Cell(f.GridView, 0, "Electricmeterunit"))
         Assert.Equal(960D, Cell(f.GridView, 0, "Electricmoney"))
-        Press(f, "ToolStripSave")
         Dim mPayitem As String = f.TxtYear.Text & "-" & f.ComboMonth.Text
+        Press(f, "ToolStripSave")
         Dim mRow As DataRow = Query("Select * From Arcardelectric Where Arcarddoc = 'CT00001'").Rows(0)
         Assert.Equal(mPayitem, mRow("Payitem"))
         Assert.Equal({500D, 620D, 120D, 8D, 960D}, {CDec(mRow("Electricbeginno")), CDec(mRow("Electricendno")), CDec(mRow("Electricunit")), CDec(mRow("Electricrate")), CDec(mRow("Electricmoney"))})
         Assert.Equal(960D, CDec(Scalar("Select Electricmoney From Electricmeterdetail Where Payitem = @P And Roomcode = 'R101'", "@P", mPayitem)))
         Assert.Equal("Admin", Scalar("Select Personname From Electricmeterhead Where Payitem = @P", "@P", mPayitem))
+        TypeCell(f.GridView, 0, "Roomcode", "R101")
+        TypeCell(f.GridView, 0, "Electricmeter", 700)
+        Press(f, "ToolStripSave")
+        Assert.Equal(80D, CDec(Scalar("Select Electricunit From Arcardelectric Where Payitem = @P", "@P", f.TxtYear.Text & "-" & f.ComboMonth.Text)))
         SeekFirst(Of Frm_seekelectricmeter)(f)
         Assert.Contains("Edit", f.Text)
         Assert.Equal(620D, Cell(f.GridView, 0, "Electricmeter"))
@@ -250,6 +258,10 @@ Public Class MeterInvoiceTests
         f.TxtDocno.Text = "X1"
         f.TxtRoomcode.Text = "R101"
         LeaveBox(f, "TxtRoomcode_Leave")
+        ' Next month, VAT excluded: neither is the screen's default.
+        f.ComboMonth.SelectedIndex = Date.Today.Month Mod 12
+        f.ComboTaxtype.SelectedIndex = 1
+        Dim mPayitem As String = f.TxtYear.Text & "-" & f.ComboMonth.Text
         TypeCell(f.GridView, 0, "Acccode", "4100")
         Press(f, "ToolStripSave")
         WithDialog(Of Frm_seekotherpay)(Sub() Press(f, "BtnSeek"), Sub(d)
@@ -264,6 +276,7 @@ Public Class MeterInvoiceTests
         Press(f, "ToolStripSave")
         Assert.Equal(200D, CDec(Scalar("Select Totalamount From Otherpayhead Where Docno = 'X1'")))
         Assert.Equal(200D, CDec(Scalar("Select Amount From Otherpaydetail Where Docno = 'X1'")))
+        Assert.Equal({mPayitem, "2"}, {Scalar("Select Payitem From Otherpayhead"), Scalar("Select Taxtype From Otherpayhead")})
         f.TxtDocno.Text = "X1"
         LeaveBox(f, "TxtDocno_Leave")
         Press(f, "ToolStripDel")
