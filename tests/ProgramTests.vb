@@ -134,7 +134,13 @@ Public Class ProgramTests
         Start()
         Dim mFile As String = ProgramFile("ProgramOption.txt")
         Dim mSaved As String = File.ReadAllText(mFile)
+        ' The main window's tab, ribbon button, menu item, quick button and message, as its
+        ' language timer shows them from Language\Frm_main.ns.
+        Dim mItems As Func(Of String()) = Function() {"RibbonTabItem1", "ToolsBtnArcard", "mnuRoomtypecode", "BtnQ5"}.Select(Function(n) CStr(Member(Main, n).Text)).Concat({Msg(Main, "mConnectMsg")}).ToArray()
         Try
+            ' The timer's first tick (every 1.5 s) takes note of the language shown at the start.
+            CallPrivate(Main, "TimerShowLang_Tick", Main, EventArgs.Empty)
+            Dim mThai() As String = mItems()
             Assert.True(WithDialog(Of Frm_setlanguage)(Sub() Press(Main, "ControlBtnLang"),
                 Sub(f)
                     Assert.True(f.RadioTH.Checked)
@@ -143,6 +149,8 @@ Public Class ProgramTests
                 End Sub))
             Assert.Equal("EN", myLanguage)
             Assert.Equal({"Language=EN", "MaxWatermeter=4", "MaxElectricmeter=4"}, File.ReadAllLines(mFile))
+            CallPrivate(Main, "TimerShowLang_Tick", Main, EventArgs.Empty)
+            Assert.Equal({"Codes", "Rental contract cards", "Room types", "Analysis", "Cannot connect to the database. Please check ! "}, mItems())
             ' Cancel keeps the choice.
             Assert.True(WithDialog(Of Frm_setlanguage)(Sub() Press(Main, "ControlBtnLang"),
                 Sub(f)
@@ -153,9 +161,15 @@ Public Class ProgramTests
             myLanguage = "TH"
             CallPrivate(Main, "ReadProgramOptionFile")
             Assert.Equal("EN", myLanguage)
+            ' Back to TH: the TH column gives the window its Thai texts again.
+            myLanguage = "TH"
+            CallPrivate(Main, "TimerShowLang_Tick", Main, EventArgs.Empty)
+            Assert.Equal(mThai, mItems())
+            Assert.Equal({"ระบบการตั้งรหัส", "ไม่สามารถติดต่อกับฐานข้อมูล โปรดตรวจสอบ ! "}, {mThai(0), mThai(4)})
         Finally
             File.WriteAllText(mFile, mSaved)
             myLanguage = "TH"
+            CallPrivate(Main, "TimerShowLang_Tick", Main, EventArgs.Empty)
         End Try
     End Sub
 
@@ -190,6 +204,8 @@ Public Class ProgramTests
             Assert.Equal(mEdited, File.ReadAllLines(mFile))
         Finally
             myLanguage = "TH"
+            ' The main window's language timer shows TH again (it may have ticked while EN was set).
+            CallPrivate(Main, "TimerShowLang_Tick", Main, EventArgs.Empty)
             File.Delete(mFile)
         End Try
     End Sub
@@ -212,10 +228,18 @@ Public Class ProgramTests
             f.Close()
             f = Open(Of Frm_programlog)("ToolsBtnProgramlog")
             Assert.Equal("Show  all", f.ToolStripShow.Text)
-            ' A screen without a language file: nothing to edit.
+            ' The main window's file ships: Ctrl+L on it lists every line of Language\Frm_main.ns.
+            Messages.Clear()
             Assert.True(WithDialog(Of Frm_language)(Sub() CallPrivate(Main, "Frm_main_KeyDown", Main, New KeyEventArgs(Keys.Control Or Keys.L)),
-                Sub(l) Assert.False(l.ToolStripSave.Enabled)))
-            Assert.Equal("ไม่พบข้อมูล โปรดตรวจสอบ !", LastMessage())
+                Sub(l)
+                    Assert.EndsWith(" : Frm_main", l.Text)
+                    Assert.True(l.ToolStripSave.Enabled)
+                    Assert.Equal(File.ReadAllLines(ProgramFile("Language", "Frm_main.ns")).Length, l.GridLang.Rows.Count)
+                    Dim mRow As DataGridViewRow = l.GridLang.Rows.Cast(Of DataGridViewRow)().First(
+                        Function(r) CStr(r.Cells(l.ColGroup.Index).Value) = "MNU" AndAlso CStr(r.Cells(l.ColKey.Index).Value) = "mnuRoomtypecode")
+                    Assert.Equal({"บันทึกรหัสประเภทห้องพัก", "Room types", "Room types"}, {CStr(mRow.Cells(l.ColTH.Index).Value), CStr(mRow.Cells(l.ColEN.Index).Value), CStr(mRow.Cells(l.ColOT.Index).Value)})
+                End Sub))
+            Assert.Empty(Messages)
         Finally
             File.Delete(mFile)
         End Try
