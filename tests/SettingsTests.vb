@@ -199,11 +199,40 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
-    Public Sub Backup_OnMySQLStartsTheBackupProgram_AndSaysWhenItIsMissing()
+    Public Sub Backup_OnMySQLStartsTheBackupProgram_WhichDumpsTheDatabase()
         Start()
-        Press(Main, "RibbonTabItem6")
-        Press(Main, "ToolsBtnBackup")
-        Assert.StartsWith("ไม่สามารถจัดการข้อมูล เนื่องจาก ", LastMessage())
+        Query("Insert Into Floorcode (Floorcode, Floordes) Values ('F9', 'ชั้นเก้า ริมน้ำ')")
+        Dim mFolder As String = ProgramTests.ProgramFile("Backup")
+        Dim mBefore() As String = Directory.GetFiles(mFolder, "*.sql")
+        Dim mDump As String = ""
+        Try
+            Press(Main, "RibbonTabItem6")
+            Press(Main, "ToolsBtnBackup")
+            ' The backup program runs on its own: wait (at most a minute) until its dump is complete.
+            Dim mUntil As Date = Now.AddMinutes(1)
+            Do While Not mDump.Contains("-- Dump completed") AndAlso LastMessage() = "" AndAlso Now < mUntil
+                Threading.Thread.Sleep(200)
+                Pump()
+                Dim mFile As String = Directory.GetFiles(mFolder, "*.sql").Except(mBefore).FirstOrDefault()
+                If mFile IsNot Nothing Then mDump = File.ReadAllText(mFile)
+            Loop
+        Finally
+            ' Its message box (the file it wrote) is in its own process, which Mono names mono-sgen:
+            ' the one whose command line runs this program's MySqlBackup.exe is ended here.
+            For Each mProcess As Diagnostics.Process In Diagnostics.Process.GetProcessesByName("mono-sgen")
+                Try
+                    Dim mCommand As String = File.ReadAllText("/proc/" & mProcess.Id & "/cmdline")
+                    If mCommand.Contains(Application.StartupPath) AndAlso mCommand.Contains("MySqlBackup.exe") Then mProcess.Kill()
+                Catch ex As IOException
+                    ' A process that ended meanwhile.
+                End Try
+            Next
+            For Each mFile As String In Directory.GetFiles(mFolder, "*.sql").Except(mBefore)
+                File.Delete(mFile)
+            Next
+        End Try
+        Assert.Equal("", LastMessage())
         Assert.Null(Screen(Of Frm_backup)())
+        Assert.Contains("('F9','ชั้นเก้า ริมน้ำ')", mDump)
     End Sub
 End Class
