@@ -8,11 +8,13 @@ Partial Public Class Frm_accdata
 
     ''' <summary>
     ''' Doubles every single quote so text can sit inside a quoted SQL literal, so it's becomes
-    ''' it''s. Nothing and DBNull become an empty string.
+    ''' it''s. On MySQL every backslash is doubled as well. Nothing and DBNull become an empty string.
     ''' </summary>
     Private Function SqlText(ByVal value As Object) As String
         If value Is Nothing OrElse IsDBNull(value) Then Return ""
-        Return CStr(value).Replace("'", "''")
+        Dim s As String = CStr(value)
+        If myDatabasetype = 2 Then s = s.Replace("\", "\\")
+        Return s.Replace("'", "''")
     End Function
 
     ''' <summary>
@@ -158,7 +160,7 @@ Partial Public Class Frm_accdata
             ' The loop walks the grid by moving the focused row, which is why it starts with
             ' MoveFirst and calls MoveNext on every pass, including skipped rows.
             For j = 0 To GridView.RowCount - 1
-                If Trim(GridView.GetFocusedRowCellValue(GridView.Columns("Acccode"))).Length > 0 Then
+                If Trim(SqlText(GridView.GetFocusedRowCellValue(GridView.Columns("Acccode")))).Length > 0 Then
                     mSQL = "Insert Into Accdatadetail ( Docno, Docitems, Acccode, Accdes, Acctype, Paytype, Part, Recvmoney, Paymoney) "
                     mSQL &= " Values ('" & SqlText(TxtDocno.Text) & "',"
                     ' Docitems is the grid position, not a count of saved lines. If the second row
@@ -169,8 +171,8 @@ Partial Public Class Frm_accdata
                     mSQL &= "'" & SqlText(GridView.GetFocusedRowCellValue(GridView.Columns("Acctype"))) & "',"
                     mSQL &= "'" & SqlText(GridView.GetFocusedRowCellValue(GridView.Columns("Paytype"))) & "',"
                     mSQL &= "'" & SqlText(GridView.GetFocusedRowCellValue(GridView.Columns("Part"))) & "',"
-                    mSQL &= "" & GridView.GetFocusedRowCellValue(GridView.Columns("Recvmoney")) & ","
-                    mSQL &= "" & GridView.GetFocusedRowCellValue(GridView.Columns("Paymoney")) & ")"
+                    mSQL &= "" & SqlAmount(GridView.GetFocusedRowCellValue(GridView.Columns("Recvmoney"))) & ","
+                    mSQL &= "" & SqlAmount(GridView.GetFocusedRowCellValue(GridView.Columns("Paymoney"))) & ")"
                     With myCmd
                         .CommandType = CommandType.Text
                         .CommandText = mSQL
