@@ -207,6 +207,7 @@ Public Class Frm_acccode
 
                 If mCanopen = "N" Then
                     myConn.Close()
+                    Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
                 End If
             End If
 
@@ -627,6 +628,13 @@ Public Class Frm_acccode
 
             If mySqldr.HasRows = False Then
                 MessageBox.Show(mNotFoundMsg, "Message", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                mySqldr.Close()
+                myConn.Close()
+                Exit Sub
+            End If
+
+            If Trim(mySqldr.Item("Paytype").ToString) <> "10" And Trim(mySqldr.Item("Paytype").ToString) <> "20" Then
+                MessageBox.Show(mNoDeleteMsg, "Message", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 mySqldr.Close()
                 myConn.Close()
                 Exit Sub
