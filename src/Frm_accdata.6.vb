@@ -25,6 +25,14 @@ Partial Public Class Frm_accdata
     End Function
 
     ''' <summary>
+    ''' Returns 0 for an empty amount cell (Nothing or DBNull), otherwise the value as text.
+    ''' </summary>
+    Private Function SqlAmount(ByVal value As Object) As String
+        If value Is Nothing OrElse IsDBNull(value) Then Return "0"
+        Return CStr(value)
+    End Function
+
+    ''' <summary>
     ''' Saves the edited voucher. The header update, the replacement of the detail lines and the log
     ''' entry share one transaction, so they commit or roll back together.
     ''' </summary>
@@ -152,7 +160,7 @@ Partial Public Class Frm_accdata
             GridView.MoveFirst()
             For i = 0 To Me.GridView.RowCount - 1
                 ' Rows with no account code are skipped.
-                If Trim(GridView.GetFocusedRowCellValue(GridView.Columns("Acccode"))).Length > 0 Then
+                If Trim(SqlValue(GridView.GetFocusedRowCellValue(GridView.Columns("Acccode")))).Length > 0 Then
                     Sql = "Insert Into Accdatadetail ( Docno, Docitems, Acccode, Accdes, Acctype, Paytype, Part, Recvmoney, Paymoney) "
 
                     Sql &= " Values ('" & SqlValue(TxtDocno.Text) & "',"
@@ -170,8 +178,8 @@ Partial Public Class Frm_accdata
                     Sql &= "'" & SqlValue(GridView.GetFocusedRowCellValue(GridView.Columns("Paytype"))) & "',"
 
                     Sql &= "'" & SqlValue(GridView.GetFocusedRowCellValue(GridView.Columns("Part"))) & "',"
-                    Sql &= "" & GridView.GetFocusedRowCellValue(GridView.Columns("Recvmoney")) & ","
-                    Sql &= "" & GridView.GetFocusedRowCellValue(GridView.Columns("Paymoney")) & ")"
+                    Sql &= "" & SqlAmount(GridView.GetFocusedRowCellValue(GridView.Columns("Recvmoney"))) & ","
+                    Sql &= "" & SqlAmount(GridView.GetFocusedRowCellValue(GridView.Columns("Paymoney"))) & ")"
 
 
                     With myCmd
