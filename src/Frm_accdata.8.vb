@@ -77,10 +77,13 @@ Partial Public Class Frm_accdata
     End Sub
     Private Sub BtnRemoveItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnRemoveItem.Click
         GridView.DeleteRow(GridView.FocusedRowHandle)
-        ' Totals are recalculated only while rows remain. Deleting the last row leaves the
-        ' previous totals shown.
+        ' Totals are recalculated only while rows remain. Deleting the last row sets both
+        ' totals to 0.
         If GridView.RowCount > 0 Then
             Calcmoney()
+        Else
+            TxtTotalrecvmoney.Value = 0
+            TxtTotalpaymoney.Value = 0
         End If
     End Sub
     Sub Calcmoney()
