@@ -287,6 +287,7 @@ Partial Public Class Frm_apcode
                 ComboApgroupcode.Items.Add(mySqldr.Item("Apgroupcode") & " = " & mySqldr.Item("Apgroupdes"))
             End While
             mySqldr.Close()
+            myConn.Close()
 
             ' An empty group table leaves the list empty with no selection.
             If ComboApgroupcode.Items.Count > 0 Then ComboApgroupcode.SelectedIndex = 0
