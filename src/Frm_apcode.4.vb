@@ -121,7 +121,9 @@ Partial Public Class Frm_apcode
         mImageData = imageObj
         Dim mMS As New MemoryStream(mImageData)
         Using (mMS)
-            Return (Image.FromStream(mMS))
+            Using mImg As Image = Image.FromStream(mMS)
+                Return New Bitmap(mImg)
+            End Using
         End Using
     End Function
 
