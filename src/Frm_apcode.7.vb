@@ -230,6 +230,7 @@ Partial Public Class Frm_apcode
         Dim frm As Frm_seekapcode = New Frm_seekapcode
         frm.Location = New System.Drawing.Point(myScreenX, myScreenY)
         frm.ShowDialog(Me)
+        frm.Dispose()
 
         ' The seek dialog's choice is read back from myFormParameterStrA. A blank value leaves the
         ' form unchanged.
@@ -245,7 +246,9 @@ Partial Public Class Frm_apcode
         mPathfile = OpenFileDialog.FileName
         ' When the dialog is cancelled, FileName is empty and the current picture is kept.
         If mPathfile.Length > 0 Then
+            Dim mOldImage As Image = Picture.Image
             Picture.Image = Image.FromFile(mPathfile)
+            If mOldImage IsNot Nothing Then mOldImage.Dispose()
         End If
         ' FileName is reset so that a later cancel returns "" rather than the previously chosen
         ' file.
@@ -258,7 +261,9 @@ Partial Public Class Frm_apcode
         If MessageBox.Show(mDeletePicture, "Message", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.No Then
             Exit Sub
         Else
+            Dim mOldImage As Image = Picture.Image
             Picture.Image = Nothing
+            If mOldImage IsNot Nothing Then mOldImage.Dispose()
             mPathfile = ""
         End If
     End Sub
@@ -266,9 +271,9 @@ Partial Public Class Frm_apcode
     Private Sub BtnSmartCard_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnSmartCard.Click
         '== Open Smartcard Reader
         Try
-            ' The reader is not started again when the ID field already holds the ID in id.txt. If
-            ' id.txt is missing, the exception is caught below and the reader is not launched.
-            If Trim(TxtApidcard.Text).Length > 0 Then
+            ' The reader is not started again when the ID field already holds the ID in id.txt. The
+            ' check is skipped while id.txt does not exist yet.
+            If Trim(TxtApidcard.Text).Length > 0 AndAlso File.Exists(Application.StartupPath & "\id.txt") Then
                 If Trim(TxtApidcard.Text) = CheckLastNantionIDText() Then
                     Exit Sub
                 End If
@@ -276,6 +281,7 @@ Partial Public Class Frm_apcode
             Picture.Image = Nothing
             Dim mPath As String = Application.StartupPath & "\Prisarix Smart Card Reader.exe"
             Dim myProcess As Process = Process.Start(mPath)
+            If myProcess IsNot Nothing Then myProcess.Dispose()
             ' The reader runs as a separate process and nothing waits for it to exit. The timer
             ' waits mySmartcardTime milliseconds and then reads its output. The interval must be
             ' greater than zero.
@@ -309,11 +315,15 @@ Partial Public Class Frm_apcode
     Private Sub TimerSmartcard_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerSmartcard.Tick
         '== Timer.Tick
         TimerSmartcard.Enabled = False
-        ReadTextNationID()
-        '== Open Picture
-        If Trim(TxtApidcard.Text).Length > 0 Then
-            OpenImageNationIDFile()
-        End If
+        Try
+            ReadTextNationID()
+            '== Open Picture
+            If Trim(TxtApidcard.Text).Length > 0 Then
+                OpenImageNationIDFile()
+            End If
+        Catch myException As Exception
+            MessageBox.Show(mErrorMsg & myException.Message, "Message", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        End Try
     End Sub
     Private Sub ReadTextNationID()
         Dim mIdTxt As String = Application.StartupPath & "\id.txt"
@@ -347,16 +357,20 @@ Partial Public Class Frm_apcode
     End Sub
     Private Sub OpenImageNationIDFile()
         ' The photo is expected in the startup folder as "Img" plus the ID plus ".jpg". For
-        ' example, ID 123 gives Img123.jpg. A missing file makes ReadAllBytes throw.
+        ' example, ID 123 gives Img123.jpg. A missing file leaves the path empty.
         mPathfile = Application.StartupPath & "\Img" & Trim(TxtApidcard.Text) & ".jpg"
         Dim mFilebyte As Byte()
-        If mPathfile.Length > 0 Then
+        If File.Exists(mPathfile) Then
             mFilebyte = System.IO.File.ReadAllBytes(mPathfile)
-            Picture.Image = Image.FromFile(mPathfile)
+            Dim mOldImage As Image = Picture.Image
+            Picture.Image = Image.FromStream(New MemoryStream(mFilebyte))
+            If mOldImage IsNot Nothing Then mOldImage.Dispose()
             If Trim(mPathfile).Length > 0 Then
                 ' mByte keeps the raw bytes of the photo just shown.
                 mByte = System.IO.File.ReadAllBytes(mPathfile)
             End If
+        Else
+            mPathfile = ""
         End If
     End Sub
     Private Sub FindApidcard(ByVal SeekCode As String)
