@@ -25,10 +25,10 @@ Partial Public Class Frm_arcard
         If (mSumDay / 365) Mod 1 > 0 Then
             mYear = CInt(mSumDay / 365 - (mSumDay / 365) Mod 1)
         End If
-        If (mSumDay Mod 365) / 30 Mod 1 > 0 Then
+        If (mSumDay Mod 365) >= 30 Then
             mMonth = CInt((mSumDay Mod 365) / 30 - ((mSumDay Mod 365) / 30) Mod 1)
         End If
-        If (mSumDay Mod 365) / 30 Mod 1 > 0 Then
+        If (mSumDay Mod 365) > 0 Then
             mDay = (mSumDay Mod 365) - (mMonth * 30)
         End If
         If mYear > 0 And mMonth > 0 And mDay > 0 Then
@@ -43,6 +43,8 @@ Partial Public Class Frm_arcard
             Result = mDay & " วัน(Day) "
         ElseIf mYear > 0 And mMonth = 0 And mDay = 0 Then
             Result = mYear & " ปี(Year) "
+        ElseIf mYear = 0 And mMonth > 0 And mDay = 0 Then
+            Result = mMonth & " เดือน(Month) "
         ElseIf mYear = 0 And mMonth = 0 And mDay = 0 Then
             ' Falls back to the calendar-year count from DateDiff, which counts year boundaries
             ' crossed.
