@@ -615,6 +615,7 @@ Partial Public Class Frm_arcard
                         TxtBuildcode.Text = ""
                         TxtFloorcode.Text = ""
                         mySqldr.Close()
+                        myConn.Close()
                         Exit Sub
                     End If
 
