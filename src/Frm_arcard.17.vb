@@ -47,6 +47,7 @@ Partial Public Class Frm_arcard
                 ComboGroupdoc.Items.Add(mySqldr("Groupdoc") & " = " & mySqldr("Groupdocdes"))
             Loop
             mySqldr.Close()
+            myConn.Close()
             If ComboGroupdoc.Items.Count > 0 Then
                 ComboGroupdoc.SelectedIndex = 0
             End If
