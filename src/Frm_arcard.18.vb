@@ -17,13 +17,13 @@ Partial Public Class Frm_arcard
                     End If
 
                 Case "Quan"
-                    Dim MyValue As Decimal = e.Value
+                    Dim MyValue As Decimal = If(IsDBNull(e.Value), 0D, e.Value)
                     If Not Trim(MyValue) = "-" Then
                         Calcmoney()
                     End If
 
                 Case "Price"
-                    Dim MyString1 As Decimal = e.Value
+                    Dim MyString1 As Decimal = If(IsDBNull(e.Value), 0D, e.Value)
                     If Not Trim(MyString1) = "-" Then
                         Calcmoney()
                     End If
@@ -40,7 +40,7 @@ Partial Public Class Frm_arcard
     ''' Works only on the focused row. For example, Quan 3 and Price 250 give Sumprice 750.
     ''' </summary>
     Sub Calcmoney()
-        GridView.GetFocusedDataRow().Item("Sumprice") = GridView.GetFocusedDataRow().Item("Quan") * GridView.GetFocusedDataRow().Item("Price")
+        GridView.GetFocusedDataRow().Item("Sumprice") = If(IsDBNull(GridView.GetFocusedDataRow().Item("Quan")), 0D, GridView.GetFocusedDataRow().Item("Quan")) * If(IsDBNull(GridView.GetFocusedDataRow().Item("Price")), 0D, GridView.GetFocusedDataRow().Item("Price"))
     End Sub
 
 
@@ -66,7 +66,7 @@ Partial Public Class Frm_arcard
     Private Sub BtnOpenAr_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnOpenAr.Click
 
         ' Rows with an empty Arcode do nothing.
-        If GridViewGuest.GetRowCellValue(GridViewGuest.FocusedRowHandle, GridViewGuest.Columns("Arcode")) <> "" Then
+        If Convert.ToString(GridViewGuest.GetRowCellValue(GridViewGuest.FocusedRowHandle, GridViewGuest.Columns("Arcode"))) <> "" Then
 
             Dim mResult As String
             mResult = OpenPermission("Frm_arcode")
@@ -96,7 +96,7 @@ Partial Public Class Frm_arcard
 
         Dim Mquan As Decimal
         For i As Integer = 0 To GridView.RowCount - 1
-            Mquan = GridView.GetRowCellValue(i, GridView.Columns("Quan"))
+            Mquan = If(IsDBNull(GridView.GetRowCellValue(i, GridView.Columns("Quan"))), 0D, GridView.GetRowCellValue(i, GridView.Columns("Quan")))
             ' Only rows with Paytype "11" take the new rent. Other rows keep their price and
             ' total.
             If GridView.GetRowCellValue(i, GridView.Columns("Paytype")) = "11" Then
@@ -117,6 +117,7 @@ Partial Public Class Frm_arcard
         ' buttons.
         mFrm.LbChktype.Text = "W"
         mFrm.ShowDialog(Me)
+        mFrm.Dispose()
         ' A blank result leaves the current text unchanged.
         If Trim(myFormParameterStrA).Length > 0 Then
             TxtWatercondition.Text = myFormParameterStrA
@@ -129,6 +130,7 @@ Partial Public Class Frm_arcard
         mFrm.Location = New Point(129, 101)
         mFrm.LbChktype.Text = "E"
         mFrm.ShowDialog(Me)
+        mFrm.Dispose()
         If Trim(myFormParameterStrA).Length > 0 Then
             TxtElectriccondition.Text = myFormParameterStrA
         End If
