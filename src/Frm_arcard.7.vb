@@ -63,6 +63,7 @@ Partial Public Class Frm_arcard
                 ComboNationcode.Items.Add(mySqldr.Item("Nationcode"))
             Loop
             mySqldr.Close()
+            myConn.Close()
 
             If ComboNationcode.Items.Count > 0 Then
                 ComboNationcode.SelectedIndex = 0
@@ -134,6 +135,7 @@ Partial Public Class Frm_arcard
                 ComboOcccode.Items.Add(mySqldr.Item("Occcode"))
             Loop
             mySqldr.Close()
+            myConn.Close()
 
             If ComboOcccode.Items.Count > 0 Then
                 ComboOcccode.SelectedIndex = 0
