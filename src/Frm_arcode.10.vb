@@ -67,14 +67,15 @@ Partial Public Class Frm_arcode
         Dim tRunPath As String
         Dim tStartsm As Process
         Try
-            If Trim(TxtAridcard.Text).Length > 0 Then
+            If Trim(TxtAridcard.Text).Length > 0 AndAlso File.Exists(Application.StartupPath & "\id.txt") Then
                 ' If the ID on screen matches the last one written to id.txt, the reader is not
-                ' started again. A missing id.txt throws here and is reported by the Catch below.
+                ' started again. The check is skipped while id.txt does not exist yet.
                 If Trim(TxtAridcard.Text) = CheckLastNantionIDText() Then Exit Sub
             End If
             Picture.Image = Nothing
             tRunPath = Application.StartupPath & "\Prisarix Smart Card Reader.exe"
             tStartsm = Process.Start(tRunPath)
+            If tStartsm IsNot Nothing Then tStartsm.Dispose()
             ' The timer gives the reader program time to write id.txt and the photo. Tick turns it
             ' off again, so it fires once per click.
             TimerSmartcard.Interval = mySmartcardTime
@@ -102,9 +103,13 @@ Partial Public Class Frm_arcode
     End Function
     Private Sub TimerSmartcard_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerSmartcard.Tick
         TimerSmartcard.Enabled = False
-        ReadTextNationID()
-        ' The photo is loaded only when a card ID was read.
-        If Trim(TxtAridcard.Text).Length > 0 Then OpenImageNationIDFile()
+        Try
+            ReadTextNationID()
+            ' The photo is loaded only when a card ID was read.
+            If Trim(TxtAridcard.Text).Length > 0 Then OpenImageNationIDFile()
+        Catch ex As Exception
+            MessageBox.Show(mErrorMsg & ex.Message, "Message", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        End Try
     End Sub
     Private Sub ReadTextNationID()
         Dim tPathFile As String = Application.StartupPath & "\id.txt"
@@ -138,10 +143,15 @@ Partial Public Class Frm_arcode
         ' The reader's photo is expected as Img plus the ID number plus .jpg in the startup
         ' folder.
         mPathfile = Application.StartupPath & "\Img" & Trim(TxtAridcard.Text) & ".jpg"
-        If mPathfile.Length > 0 Then
+        If File.Exists(mPathfile) Then
             Dim bytes As Byte() = File.ReadAllBytes(mPathfile)
-            Picture.Image = Image.FromFile(mPathfile)
+            Dim tOldImage As Image = Picture.Image
+            Picture.Image = Image.FromStream(New MemoryStream(bytes))
+            If tOldImage IsNot Nothing Then tOldImage.Dispose()
             If Trim(mPathfile).Length > 0 Then mByte = File.ReadAllBytes(mPathfile)
+        Else
+            ' No photo from the reader: a save must not read the missing file.
+            mPathfile = ""
         End If
     End Sub
     Private Sub FindAridcard(ByVal SeekCode As String)
