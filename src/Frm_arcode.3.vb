@@ -133,6 +133,7 @@ Partial Public Class Frm_arcode
                 ComboArgroupcode.Items.Add(mySqldr.Item("Argroupcode") & " = " & mySqldr.Item("Argroupdes"))
             End While
             mySqldr.Close()
+            myConn.Close()
             ' There is no blank entry here, so a non-empty table always leaves a group selected.
             If ComboArgroupcode.Items.Count > 0 Then ComboArgroupcode.SelectedIndex = 0
         Catch myErr As Exception
@@ -211,6 +212,7 @@ Partial Public Class Frm_arcode
                 ComboNationcode.Items.Add(mySqldr.Item("Nationcode"))
             End While
             mySqldr.Close()
+            myConn.Close()
             If ComboNationcode.Items.Count > 0 Then ComboNationcode.SelectedIndex = 0
         Catch myErr As Exception
             MessageBox.Show(mErrorMsg & myErr.Message, "Message", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -269,6 +271,7 @@ Partial Public Class Frm_arcode
                 ComboOcccode.Items.Add(mySqldr.Item("Occcode"))
             End While
             mySqldr.Close()
+            myConn.Close()
             If ComboOcccode.Items.Count > 0 Then ComboOcccode.SelectedIndex = 0
         Catch myErr As Exception
             MessageBox.Show(mErrorMsg & myErr.Message, "Message", MessageBoxButtons.OK, MessageBoxIcon.Warning)
