@@ -204,7 +204,7 @@ Partial Public Class Frm_arcode
             ' are not saved.
             GridView.MoveFirst()
             For i = 0 To GridView.RowCount - 1
-                If Trim(GridView.GetFocusedRowCellValue("Contractname")).Length > 0 Then
+                If Trim("" & GridView.GetFocusedRowCellValue("Contractname")).Length > 0 Then
                     myModule.myCmd.Parameters.Clear()
                     mStr = "Insert Into Arcontract(Arcode,Items,Contractidcard,Contracttitle,Contractname,Contractrelation,Contractaddr1,Contractaddr2,"
                     mStr = mStr & " Contracttel,Contractemail,Contractcomment) "
@@ -248,7 +248,7 @@ Partial Public Class Frm_arcode
 
             GridViewCar.MoveFirst()
             For i = 0 To GridViewCar.RowCount - 1
-                If Trim(GridViewCar.GetFocusedRowCellValue("Carregno")).Length > 0 Then
+                If Trim("" & GridViewCar.GetFocusedRowCellValue("Carregno")).Length > 0 Then
                     myModule.myCmd.Parameters.Clear()
                     mStr = "Insert Into Arcar(Arcode,Items,Cartype,Carregno,Carbrand,Carclass,"
                     mStr = mStr & " Carcolor,Caroccupant,Cardocref,Cardocpath) "
@@ -256,7 +256,7 @@ Partial Public Class Frm_arcode
                     mStr = mStr & "" & AddParam(i + 1) & ","
                     ' Only the first character of the car type is stored, the same as Arlevel
                     ' above.
-                    mStr = mStr & AddParam("" & Mid(GridViewCar.GetFocusedRowCellValue("Cartype"), 1, 1)) & ","
+                    mStr = mStr & AddParam("" & Mid("" & GridViewCar.GetFocusedRowCellValue("Cartype"), 1, 1)) & ","
                     mStr = mStr & AddParam("" & GridViewCar.GetFocusedRowCellValue("Carregno")) & ","
                     mStr = mStr & AddParam("" & GridViewCar.GetFocusedRowCellValue("Carbrand")) & ","
                     mStr = mStr & AddParam("" & GridViewCar.GetFocusedRowCellValue("Carclass")) & ","
