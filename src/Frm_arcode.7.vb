@@ -160,6 +160,7 @@ Partial Public Class Frm_arcode
         myForm.Location = New Point(myModule.myScreenX, myModule.myScreenY)
 
         myForm.ShowDialog(Me) ' 開啟搜尋 form
+        myForm.Dispose()
 
         ' The search dialog returns its selection through myFormParameterStrA. A blank value
         ' leaves the form unchanged.
