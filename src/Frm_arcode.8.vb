@@ -214,7 +214,9 @@ Partial Public Class Frm_arcode
         Dim bytes() As Byte = CType(imageObj, Byte())
         Dim ms As MemoryStream = New MemoryStream(bytes)
         Using ms
-            Return Image.FromStream(ms)
+            Using img As Image = Image.FromStream(ms)
+                Return New Bitmap(img)
+            End Using
         End Using
     End Function
 
