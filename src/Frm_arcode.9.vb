@@ -174,7 +174,9 @@ Partial Public Class Frm_arcode
         mPathfile = OpenFileDialog.FileName
         If mPathfile.Length > 0 Then
             ' Image.FromFile keeps the file open for as long as the image is alive.
+            Dim mOldImage As Image = Picture.Image
             Picture.Image = Image.FromFile(mPathfile)
+            If mOldImage IsNot Nothing Then mOldImage.Dispose()
         End If
         ' The dialog is shared with the car document picker, so the name is cleared for the next
         ' caller.
@@ -189,7 +191,9 @@ Partial Public Class Frm_arcode
             Exit Sub
         End If
         ' The picture and its path are cleared together, so neither refers to a removed image.
+        Dim mOldImage As Image = Picture.Image
         Picture.Image = Nothing
+        If mOldImage IsNot Nothing Then mOldImage.Dispose()
         mPathfile = ""
     End Sub
 
