@@ -118,6 +118,8 @@ Public Class Frm_backup
 
         Catch ex As Exception
             MessageBox.Show(mErrorMsg & ex.Message, "Message", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        Finally
+            If BackupConSQLServer IsNot Nothing Then BackupConSQLServer.Close()
         End Try
     End Sub
 
@@ -131,6 +133,7 @@ Public Class Frm_backup
         ' handling here, so failures reach the event handler.
         BackupConSQLServer = New SqlConnection(mStrConn)
         BackupConSQLServer.Open()
+        Try
 
         ' The list is cleared so that choosing a server again does not duplicate entries.
         ComboDatabase.Items.Clear()
@@ -141,6 +144,9 @@ Public Class Frm_backup
             ComboDatabase.Items.Add(BackupDrSQLServer(0))
         End While
         BackupDrSQLServer.Close()
+        Finally
+            BackupConSQLServer.Close()
+        End Try
     End Sub
 
     Private Sub BtnSQLServerBackup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnSQLServerBackup.Click
@@ -248,16 +254,19 @@ Public Class Frm_backup
 
                 ' USE MASTER moves this session off the database being restored. WITH REPLACE lets
                 ' the backup overwrite the existing database.
+                Try
                 sSQL = "USE MASTER RESTORE DATABASE [" & ComboDatabase.Text.Replace("]", "]]") & "] FROM DISK=@RestoreFile WITH REPLACE "
                 BackupCmdSQLServer = New SqlCommand(sSQL, myConn)
                 BackupCmdSQLServer.Parameters.AddWithValue("@RestoreFile", OpenFileDialog.FileName)
                 BackupCmdSQLServer.CommandTimeout = 0
                 BackupCmdSQLServer.ExecuteNonQuery()
 
+                Finally
                 sSQL = String.Format("ALTER DATABASE [" & ComboDatabase.Text.Replace("]", "]]") & "] SET MULTI_USER ")
                 BackupCmdSQLServer = New SqlCommand(sSQL, myConn)
                 BackupCmdSQLServer.CommandTimeout = 0
                 BackupCmdSQLServer.ExecuteNonQuery()
+                End Try
                 Cursor.Current = Cursors.Default
             End If
 
@@ -269,6 +278,8 @@ Public Class Frm_backup
 
         Catch ex As Exception
             MessageBox.Show(mErrorMsg & ex.Message, "Message", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            myConn.Close()
+        Finally
             myConn.Close()
         End Try
     End Sub
