@@ -64,8 +64,8 @@ Partial Public Class Frm_billing
                 TxtRoomcode.Text = mySqldr.Item("Roomcode")
                 TxtArcarddoc.Text = mySqldr.Item("Arcarddoc")
                 ' Payitem is read as "YYYY-MM": characters 1-4 give the year and 6-7 the month, so
-                ' "2567-03" gives year 2567 and month 3, with CInt dropping the leading zero.
-                ComboMonth.Text = CInt(Mid(mySqldr.Item("Payitem"), 6, 2))
+                ' "2567-03" gives year 2567 and month "03", keeping the leading zero.
+                ComboMonth.Text = Mid(mySqldr.Item("Payitem"), 6, 2)
                 TxtYear.Text = Mid(mySqldr.Item("Payitem"), 1, 4)
                 TxtDateline.DateTime = mySqldr.Item("Dateline")
                 TxtDoctitle.Text = mySqldr.Item("Doctitle")
