@@ -185,6 +185,7 @@ Partial Public Class Frm_billing
                 mySqldr.Close()
             End If
 
+            myConn.Close()
             Return mData
 
         Catch ex As Exception
