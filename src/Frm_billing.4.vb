@@ -410,7 +410,7 @@ Partial Public Class Frm_billing
             mySQL = mySQL & "Totalinsure=" & TxtTotalinsure.Value & ","
             mySQL = mySQL & "Totalreducepercent=" & TxtTotalreducepercent.Value & ","
             mySQL = mySQL & "Totalreducemoney=" & TxtTotalreducemoney.Value & ","
-            mySQL = mySQL & "Totalall=" & TxtTotalamount.Value & ","
+            mySQL = mySQL & "Totalall=" & TxtTotalall.Value & ","
             ' Totalpaymoney adds the five paid amounts together. A deposit of 500, nothing for
             ' reserve, insurance or discount, and 3000 due gives 3500. Totalremain is then forced
             ' to 0 and Paystatus to 'Y'.
