@@ -105,7 +105,7 @@ Partial Public Class Frm_billing
                 .Connection = myConn
                 .Transaction = myTr
                 .Parameters.Clear()
-                .Parameters.AddWithValue("@Payitem", TxtYear.Text & "-" & ComboMonth.Text)
+                .Parameters.AddWithValue("@Payitem", TxtYear.Text & "-" & Mid(ComboMonth.Text, 1, 2))
                 .Parameters.AddWithValue("@Roomcode", TxtRoomcode.Text)
             End With
 
