@@ -113,6 +113,7 @@ Partial Public Class Frm_billingother
         ' The discount base is price times quantity: price 120 and quantity 3 give 360.
         FrmSub.TxtAmount.Value = GridView.GetFocusedRowCellValue("Price") * GridView.GetFocusedRowCellValue("Quan")
         FrmSub.ShowDialog(Me)
+        FrmSub.Dispose()
         ' An empty myFormParameterStrA leaves both discounts unchanged. Otherwise StrA holds the
         ' money discount and StrB the percent, and CDec throws on non-numeric text.
         If myFormParameterStrA.Length > 0 Then
@@ -130,6 +131,7 @@ Partial Public Class Frm_billingother
             .Location = New Point(129, 101)
         End With
         FrmSub.ShowDialog(Me)
+        FrmSub.Dispose()
         ' A blank or all-space result means no book was chosen, so the labels keep their values.
         If Trim(myFormParameterStrA).Length > 0 Then ShowBookcode(myFormParameterStrA)
     End Sub
