@@ -60,11 +60,12 @@ Partial Public Class Frm_billingother
                     TxtTaxdoc.Text = myModule.mySqldr.Item("Taxdocref") & myModule.RunDigit(myModule.mySqldr.Item("Taxdocrun") + 1)
                 End If
             End If
-            myModule.mySqldr.Read()
+            myModule.mySqldr.Close()
             myModule.myConn.Close()
 
         Catch ex As Exception
             MessageBox.Show(mErrorMsg + ex.Message, "Message", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            If myModule.mySqldr IsNot Nothing AndAlso Not myModule.mySqldr.IsClosed Then myModule.mySqldr.Close()
             myModule.myConn.Close()
         Finally
 
@@ -107,7 +108,7 @@ Partial Public Class Frm_billingother
     Private Sub BtnRemoveItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnRemoveItem.Click
         mChkLoop = False
         GridView.DeleteRow(GridView.FocusedRowHandle)
-        If GridView.RowCount > 0 Then CalcMoney()
+        CalcMoney()
         mChkLoop = True
     End Sub
     ''' <summary>
