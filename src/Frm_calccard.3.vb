@@ -95,7 +95,7 @@ Partial Public Class Frm_calccard
                 If mCandelete = "N" Then ToolStripDel.Enabled = False
                 If mCanprint = "N" Then ToolStripPrint.Enabled = False
                 If mCandesign = "N" Then ToolStripDesign.Enabled = False
-                If mCanopen = "N" Then myConn.Close()
+                If mCanopen = "N" Then myConn.Close() : Me.Close() : Exit Sub
             End If
             myConn.Close()
         Catch ex As Exception
