@@ -13,6 +13,7 @@ Partial Public Class Frm_calccardedit
         Dim FrmSeekarcard As New Frm_seekarcard()
         FrmSeekarcard.Location = New Point(129, 101)
         FrmSeekarcard.ShowDialog(Me)
+        FrmSeekarcard.Dispose()
         ' A blank value skips the lookup and recalculation.
         If Trim(myFormParameterStrA).Length > 0 Then
             ShowRoomcode(myFormParameterStrA, "Card")
