@@ -882,6 +882,8 @@ Partial Public Class Frm_calccardedit
             MessageBox.Show(mErrorMsg & ex.Message, "Message", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Finally
             ' This runs on every exit inside the Try, including the No answer and errors.
+            If mySqldr IsNot Nothing Then mySqldr.Close()
+            If myConn IsNot Nothing Then myConn.Close()
             mChkLoop = True
         End Try
     End Sub
