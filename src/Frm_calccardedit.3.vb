@@ -90,6 +90,7 @@ Partial Public Class Frm_calccardedit
 
                 If mCanopen = "N" Then 'ไม่มีสิทธิ์เรียกดู
                     myConn.Close()
+                    Me.Close()
                 End If
             End If
 
