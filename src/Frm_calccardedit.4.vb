@@ -1,5 +1,6 @@
 Imports MySql.Data.MySqlClient
 Imports MySql.Data
+Imports System.Globalization
 
 Partial Public Class Frm_calccardedit
     Inherits System.Windows.Forms.Form
@@ -192,16 +193,16 @@ Partial Public Class Frm_calccardedit
             Sql = Sql & "@Taxtype,"
             ' Amounts are written into the SQL text; CDec on the remaining-balance labels throws
             ' on non-numeric text, and that failure rolls the transaction back.
-            Sql = Sql & "" & (TxtTaxrate.Value) & ","
-            Sql = Sql & "" & (TxtTotaltrade.Value) & ","
-            Sql = Sql & "" & (TxtTotaltax.Value) & ","
-            Sql = Sql & "" & (TxtTotalamount.Value) & ","
-            Sql = Sql & "" & CDec(LbRemaindeposit.Text) & ","
-            Sql = Sql & "" & CDec(LbRemainreserve.Text) & ","
-            Sql = Sql & "" & CDec(LbRemaininsure.Text) & ","
-            Sql = Sql & "" & (TxtTotalreducepercent.Value) & ","
-            Sql = Sql & "" & (TxtTotalreducemoney.Value) & ","
-            Sql = Sql & "" & (TxtTotalall.Value) & ","
+            Sql = Sql & "" & Convert.ToString(TxtTaxrate.Value, CultureInfo.InvariantCulture) & ","
+            Sql = Sql & "" & Convert.ToString(TxtTotaltrade.Value, CultureInfo.InvariantCulture) & ","
+            Sql = Sql & "" & Convert.ToString(TxtTotaltax.Value, CultureInfo.InvariantCulture) & ","
+            Sql = Sql & "" & Convert.ToString(TxtTotalamount.Value, CultureInfo.InvariantCulture) & ","
+            Sql = Sql & "" & CDec(LbRemaindeposit.Text).ToString(CultureInfo.InvariantCulture) & ","
+            Sql = Sql & "" & CDec(LbRemainreserve.Text).ToString(CultureInfo.InvariantCulture) & ","
+            Sql = Sql & "" & CDec(LbRemaininsure.Text).ToString(CultureInfo.InvariantCulture) & ","
+            Sql = Sql & "" & Convert.ToString(TxtTotalreducepercent.Value, CultureInfo.InvariantCulture) & ","
+            Sql = Sql & "" & Convert.ToString(TxtTotalreducemoney.Value, CultureInfo.InvariantCulture) & ","
+            Sql = Sql & "" & Convert.ToString(TxtTotalall.Value, CultureInfo.InvariantCulture) & ","
             Sql = Sql & "@Usercode,"
             Sql = Sql & "@Username,"
             Sql = Sql & "@Comments,"
@@ -338,17 +339,17 @@ Partial Public Class Frm_calccardedit
             Sql = Sql & "'" & CheckDate(TxtDateline.DateTime) & "',"      'Dateline
             Sql = Sql & "@Calccarddoc,"      'Calccarddoc
             Sql = Sql & "'',"      'Paydoc
-            Sql = Sql & "" & (TxtTotaltrade.Value) & ","
-            Sql = Sql & "" & (TxtTotaltax.Value) & ","
-            Sql = Sql & "" & (TxtTotalamount.Value) & ","
-            Sql = Sql & "" & CDec(LbRemaindeposit.Text) & ","
-            Sql = Sql & "" & CDec(LbRemainreserve.Text) & ","
-            Sql = Sql & "" & CDec(LbRemaininsure.Text) & ","
-            Sql = Sql & "" & (TxtTotalreducepercent.Value) & ","
-            Sql = Sql & "" & (TxtTotalreducemoney.Value) & ","
-            Sql = Sql & "" & (TxtTotalall.Value) & ","
+            Sql = Sql & "" & Convert.ToString(TxtTotaltrade.Value, CultureInfo.InvariantCulture) & ","
+            Sql = Sql & "" & Convert.ToString(TxtTotaltax.Value, CultureInfo.InvariantCulture) & ","
+            Sql = Sql & "" & Convert.ToString(TxtTotalamount.Value, CultureInfo.InvariantCulture) & ","
+            Sql = Sql & "" & CDec(LbRemaindeposit.Text).ToString(CultureInfo.InvariantCulture) & ","
+            Sql = Sql & "" & CDec(LbRemainreserve.Text).ToString(CultureInfo.InvariantCulture) & ","
+            Sql = Sql & "" & CDec(LbRemaininsure.Text).ToString(CultureInfo.InvariantCulture) & ","
+            Sql = Sql & "" & Convert.ToString(TxtTotalreducepercent.Value, CultureInfo.InvariantCulture) & ","
+            Sql = Sql & "" & Convert.ToString(TxtTotalreducemoney.Value, CultureInfo.InvariantCulture) & ","
+            Sql = Sql & "" & Convert.ToString(TxtTotalall.Value, CultureInfo.InvariantCulture) & ","
             Sql = Sql & "" & (0) & ","
-            Sql = Sql & "" & (TxtTotalall.Value) & ","
+            Sql = Sql & "" & Convert.ToString(TxtTotalall.Value, CultureInfo.InvariantCulture) & ","
             Sql = Sql & "'N')"      ' Paystatus
             With myCmd
                 .CommandType = CommandType.Text
@@ -382,6 +383,8 @@ Partial Public Class Frm_calccardedit
             ' stays for another try.
             If myClearText = "Y" Then
                 ClearText()
+            Else
+                Text = SetMode(mFormtext, "Edit")
             End If
 
         Catch ex As Exception
