@@ -1,3 +1,4 @@
+Imports System.Globalization
 Imports DevExpress.XtraGrid.Views.Grid
 Imports DevExpress.XtraEditors
 Imports DevExpress.XtraEditors.Repository
@@ -89,16 +90,19 @@ Partial Public Class Frm_calccardedit
             mCheck = False
 
             ' Refuses the edit when this receivable document already has a paid ('Y') line for
-            ' the same month. Payitem is the year text, "-", and the first two characters of
+            ' the same month, or when any line produced by this calculation document, in any
+            ' month, is paid. Payitem is the year text, "-", and the first two characters of
             ' the month entry, so a month entry starting "03" gives "<year>-03".
             mSearch = "Select * From Arcarddetail "
-            mSearch = mSearch & " Where Payitem=@Payitem "
-            mSearch = mSearch & " And Arcarddoc=@Arcarddoc "
+            mSearch = mSearch & " Where ((Payitem=@Payitem "
+            mSearch = mSearch & " And Arcarddoc=@Arcarddoc) "
+            mSearch = mSearch & " Or Calccarddoc=@Calccarddoc) "
             mSearch = mSearch & " And Paystatus='Y' "
 
             myCmd.Parameters.Clear()
             Call AddEditParam("@Payitem", TxtYear.Text & "-" & Mid(ComboMonth.Text, 1, 2))
             Call AddEditParam("@Arcarddoc", TxtArcarddoc.Text)
+            Call AddEditParam("@Calccarddoc", TxtDocno.Text)
 
             With myCmd
                 .CommandType = CommandType.Text
@@ -183,19 +187,19 @@ Partial Public Class Frm_calccardedit
             Call AddEditParam("@Docbranchcode", TxtDocbranchcode.Text)
             mSearch = mSearch & "Taxtype=@Taxtype,"
             Call AddEditParam("@Taxtype", Mid(ComboTaxtype.Text, 1, 1))
-            mSearch = mSearch & "Taxrate=" & TxtTaxrate.Value & ","
-            mSearch = mSearch & "Totaltrade=" & TxtTotaltrade.Value & ","
-            mSearch = mSearch & "Totaltax=" & TxtTotaltax.Value & ","
-            mSearch = mSearch & "Totalamount=" & TxtTotalamount.Value & ","
+            mSearch = mSearch & "Taxrate=" & Convert.ToString(TxtTaxrate.Value, CultureInfo.InvariantCulture) & ","
+            mSearch = mSearch & "Totaltrade=" & Convert.ToString(TxtTotaltrade.Value, CultureInfo.InvariantCulture) & ","
+            mSearch = mSearch & "Totaltax=" & Convert.ToString(TxtTotaltax.Value, CultureInfo.InvariantCulture) & ","
+            mSearch = mSearch & "Totalamount=" & Convert.ToString(TxtTotalamount.Value, CultureInfo.InvariantCulture) & ","
             ' The deposit, reserve and insurance totals come from the remaining-balance
             ' labels. If a label holds non-numeric text, CDec throws, and the Catch rolls the
             ' whole edit back.
-            mSearch = mSearch & "Totaldepositmoney=" & CDec(LbRemaindeposit.Text) & ","
-            mSearch = mSearch & "Totalreserve=" & CDec(LbRemainreserve.Text) & ","
-            mSearch = mSearch & "Totalinsure=" & CDec(LbRemaininsure.Text) & ","
-            mSearch = mSearch & "Totalreducepercent=" & TxtTotalreducepercent.Value & ","
-            mSearch = mSearch & "Totalreducemoney=" & TxtTotalreducemoney.Value & ","
-            mSearch = mSearch & "Totalall=" & TxtTotalall.Value & ","
+            mSearch = mSearch & "Totaldepositmoney=" & CDec(LbRemaindeposit.Text).ToString(CultureInfo.InvariantCulture) & ","
+            mSearch = mSearch & "Totalreserve=" & CDec(LbRemainreserve.Text).ToString(CultureInfo.InvariantCulture) & ","
+            mSearch = mSearch & "Totalinsure=" & CDec(LbRemaininsure.Text).ToString(CultureInfo.InvariantCulture) & ","
+            mSearch = mSearch & "Totalreducepercent=" & Convert.ToString(TxtTotalreducepercent.Value, CultureInfo.InvariantCulture) & ","
+            mSearch = mSearch & "Totalreducemoney=" & Convert.ToString(TxtTotalreducemoney.Value, CultureInfo.InvariantCulture) & ","
+            mSearch = mSearch & "Totalall=" & Convert.ToString(TxtTotalall.Value, CultureInfo.InvariantCulture) & ","
 
             mSearch = mSearch & "Usercode=@Usercode,"
             Call AddEditParam("@Usercode", myUserCode)
@@ -364,17 +368,17 @@ Partial Public Class Frm_calccardedit
             mSearch = mSearch & "@Calccarddoc,"
             Call AddEditParam("@Calccarddoc", TxtDocno.Text)
             mSearch = mSearch & "''," 'PayDoc
-            mSearch = mSearch & "" & TxtTotaltrade.Value & ","
-            mSearch = mSearch & "" & TxtTotaltax.Value & ","
-            mSearch = mSearch & "" & TxtTotalamount.Value & ","
-            mSearch = mSearch & "" & CDec(LbRemaindeposit.Text) & ","
-            mSearch = mSearch & "" & CDec(LbRemainreserve.Text) & ","
-            mSearch = mSearch & "" & CDec(LbRemaininsure.Text) & ","
-            mSearch = mSearch & "" & TxtTotalreducepercent.Value & ","
-            mSearch = mSearch & "" & TxtTotalreducemoney.Value & ","
-            mSearch = mSearch & "" & TxtTotalall.Value & "," 'TotalAll
+            mSearch = mSearch & "" & Convert.ToString(TxtTotaltrade.Value, CultureInfo.InvariantCulture) & ","
+            mSearch = mSearch & "" & Convert.ToString(TxtTotaltax.Value, CultureInfo.InvariantCulture) & ","
+            mSearch = mSearch & "" & Convert.ToString(TxtTotalamount.Value, CultureInfo.InvariantCulture) & ","
+            mSearch = mSearch & "" & CDec(LbRemaindeposit.Text).ToString(CultureInfo.InvariantCulture) & ","
+            mSearch = mSearch & "" & CDec(LbRemainreserve.Text).ToString(CultureInfo.InvariantCulture) & ","
+            mSearch = mSearch & "" & CDec(LbRemaininsure.Text).ToString(CultureInfo.InvariantCulture) & ","
+            mSearch = mSearch & "" & Convert.ToString(TxtTotalreducepercent.Value, CultureInfo.InvariantCulture) & ","
+            mSearch = mSearch & "" & Convert.ToString(TxtTotalreducemoney.Value, CultureInfo.InvariantCulture) & ","
+            mSearch = mSearch & "" & Convert.ToString(TxtTotalall.Value, CultureInfo.InvariantCulture) & "," 'TotalAll
             mSearch = mSearch & "" & 0 & "," 'TotalPayMoney
-            mSearch = mSearch & "" & TxtTotalall.Value & "," 'TotalRemain
+            mSearch = mSearch & "" & Convert.ToString(TxtTotalall.Value, CultureInfo.InvariantCulture) & "," 'TotalRemain
             mSearch = mSearch & "'N')"
 
             With myCmd
@@ -418,8 +422,7 @@ Partial Public Class Frm_calccardedit
             Exit Sub
         Finally
             ' This block also runs after the early exits inside the Try and after a successful
-            ' commit. The title always returns to Add mode.
-            Text = SetMode(mFormtext, "Add")
+            ' commit. The title keeps Edit mode; ClearText returns it to Add.
             myConn.Close()
         End Try
     End Sub
