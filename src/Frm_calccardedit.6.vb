@@ -88,16 +88,18 @@ Partial Public Class Frm_calccardedit
 
             vChkdata = False
             vSqlstr = "Select * From Arcarddetail "
-            vSqlstr = vSqlstr & " Where Payitem=@Payitem "
-            vSqlstr = vSqlstr & " And Arcarddoc=@Arcarddoc "
-            ' Only paid lines for this month block the cancel. Unpaid lines are removed further
-            ' down.
+            vSqlstr = vSqlstr & " Where ((Payitem=@Payitem "
+            vSqlstr = vSqlstr & " And Arcarddoc=@Arcarddoc) "
+            vSqlstr = vSqlstr & " Or Calccarddoc=@Calccarddoc) "
+            ' Paid lines for this month, or any paid line of this document, block the cancel.
+            ' Unpaid lines are removed further down.
             vSqlstr = vSqlstr & " And Paystatus='Y' "
             myCmd.Parameters.Clear()
             ' The pay item is the year text, a dash, then the first two characters of the month
             ' combo. For example, "1234" and "07 ..." give "1234-07".
             myCmd.Parameters.AddWithValue("@Payitem", TxtYear.Text & "-" & Microsoft.VisualBasic.Mid(ComboMonth.Text, 1, 2))
             myCmd.Parameters.AddWithValue("@Arcarddoc", TxtArcarddoc.Text)
+            myCmd.Parameters.AddWithValue("@Calccarddoc", TxtDocno.Text)
             With myCmd
                 .CommandType = CommandType.Text
                 .CommandText = vSqlstr
@@ -132,7 +134,7 @@ Partial Public Class Frm_calccardedit
 
 
             ' This removes every receivable line of this calculation document, not only the lines
-            ' for the selected month.
+            ' for the selected month; none of them is paid, as checked above.
             vSqlstr = "Delete From Arcarddetail "
             vSqlstr = vSqlstr & " Where Calccarddoc=@Calccarddoc "
             myCmd.Parameters.Clear()
