@@ -39,11 +39,8 @@ Partial Public Class Frm_calccardedit
     Private Sub BtnRemoveItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnRemoveItem.Click
         mChkLoop = False
         GridView.DeleteRow(GridView.FocusedRowHandle)
-        ' When the last row is removed, the totals are not recalculated and keep their earlier
-        ' values.
-        If GridView.RowCount > 0 Then
-            CalcMoney()
-        End If
+        ' Totals are recalculated after every removal, including the last row.
+        CalcMoney()
         mChkLoop = True
     End Sub
 
@@ -343,6 +340,7 @@ Partial Public Class Frm_calccardedit
                 mySqldr.Close()
             End If
 
+            myConn.Close()
             Return mRs
         Catch ex As Exception
             MessageBox.Show((mErrorMsg + ex.Message), "Message", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
