@@ -4,6 +4,7 @@ Public Class Frm_company
     Dim mFormtext As String = ""
     Dim mErrorMsg As String = "ไม่สามารถจัดการข้อมูล เนื่องจาก "
     Dim mAddMsg As String = "ต้องการบันทึกข้อมูลนี้หรือไม่ ? "
+    Dim mSaved As Boolean = False
 
     Private Sub Frm_company_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
         myModule.CreateLanguageFileNoGrid(Me, TabControl)
@@ -12,6 +13,10 @@ Public Class Frm_company
         SetLanguage()
         mFormtext = Text
         CleckPermission()
+        If mCanopen = "N" Then
+            Me.Close()
+            Exit Sub
+        End If
         ShowCompany()
     End Sub
 
@@ -251,8 +256,9 @@ Public Class Frm_company
     Private Sub SaveData()
         If mCanadd = "N" Then Exit Sub
         ' AddData returns normally when the user answers No or the update fails. In both cases
-        ' CreateProgramOption still runs and the form closes.
+        ' mSaved stays False and the form stays open.
         Call AddData()
+        If Not mSaved Then Exit Sub
         Call CreateProgramOption()
         Me.Close()
     End Sub
@@ -260,6 +266,7 @@ Public Class Frm_company
     Private Sub AddData()
         Dim Sqlstr As String
 
+        mSaved = False
         If mCanadd = "N" Then Exit Sub
         If MessageBox.Show(mAddMsg, "Message", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then Exit Sub
 
@@ -341,6 +348,7 @@ Public Class Frm_company
             ' The globals are set only after the commit, so a failed update leaves them holding
             ' the old values.
             myTr.Commit()
+            mSaved = True
             myCompanyName = TxtCompanyname.Text
             myCompanySName = TxtCompanyshortname.Text
             myCompanyBranchcode = TxtCompanybranchcode.Text
