@@ -53,6 +53,10 @@ Public Class Frm_condition
         SetLanguage()
         mFormtext = Me.Text
         Call CleckPermission()
+        If mCanopen = "N" Then
+            Me.Close()
+            Exit Sub
+        End If
         Call ClearText()
     End Sub
     Private Sub SetLanguage()
