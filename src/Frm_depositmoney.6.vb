@@ -63,6 +63,8 @@ Partial Public Class Frm_depositmoney
         Dim mComment As String = ""
         Dim mRefdoc As String = ""
         Dim mRecvdeposit As Decimal = 0.0
+        Dim mOldRoomcode As String = ""
+        Dim mOldArcarddoc As String = ""
 
         Dim myReader1 As OleDbDataReader
         Dim myReader2 As SqlDataReader
@@ -105,6 +107,8 @@ Partial Public Class Frm_depositmoney
                 myConn.Close()
                 Exit Sub
             End If
+            mOldRoomcode = Convert.ToString(mySqldr.Item("Roomcode"))
+            mOldArcarddoc = Convert.ToString(mySqldr.Item("Arcarddoc"))
             ' The reader must be closed before the next command runs on the same connection.
             mySqldr.Close()
 
@@ -164,6 +168,9 @@ Partial Public Class Frm_depositmoney
             End If
             mySqldr.Close()
 
+            ' A receipt without a linked journal (one written by a rent receipt) has no entry to
+            ' rebuild.
+            If Trim(mDocnoref).Length > 0 Then
             '-------------------------------------------------------------------
             mComment = "Delete From Accdatahead "
             ' Head and detail rows are deleted and reinserted rather than updated, so no detail
@@ -236,17 +243,25 @@ Partial Public Class Frm_depositmoney
                 .Transaction = myTr
                 .ExecuteNonQuery()
             End With
+            End If
 
 
             'Update Arcardhead
             Dim mTotalrecvdeposit As Decimal = 0.0
             Dim mTotalpaydeposit As Decimal = 0.0
+            ' The card the receipt was moved from is recounted too.
+            Dim mRoomcodes() As String = {TxtRoomcode.Text, mOldRoomcode}
+            Dim mArcarddocs() As String = {TxtArcarddoc.Text, mOldArcarddoc}
+            For i As Integer = 0 To 1
+            If i = 1 AndAlso mOldRoomcode = TxtRoomcode.Text AndAlso mOldArcarddoc = TxtArcarddoc.Text Then Exit For
+            mTotalrecvdeposit = 0
+            mTotalpaydeposit = 0
 
             ' This reads inside the same transaction, so the sums already include the receipt just
             ' updated.
             mComment = "Select Sum(Recvdeposit) As Recvdeposits, Sum(Paydeposit) As Paydeposits From Depositmoney "
-            mComment += " Where Roomcode='" & SqlText(TxtRoomcode.Text) & "'  "
-            mComment += " And Arcarddoc='" & SqlText(TxtArcarddoc.Text) & "'  "
+            mComment += " Where Roomcode='" & SqlText(mRoomcodes(i)) & "'  "
+            mComment += " And Arcarddoc='" & SqlText(mArcarddocs(i)) & "'  "
 
             With myCmd
                 .CommandType = CommandType.Text
@@ -276,8 +291,8 @@ Partial Public Class Frm_depositmoney
             ' give totals of 5000 and 2000, and 3000 held.
             mComment += "Totaldepositmoney=" & mTotalrecvdeposit - mTotalpaydeposit & " "
 
-            mComment += " Where Roomcode='" & SqlText(TxtRoomcode.Text) & "'  "
-            mComment += " And Arcarddoc='" & SqlText(TxtArcarddoc.Text) & "'  "
+            mComment += " Where Roomcode='" & SqlText(mRoomcodes(i)) & "'  "
+            mComment += " And Arcarddoc='" & SqlText(mArcarddocs(i)) & "'  "
 
             With myCmd
                 .CommandType = CommandType.Text
@@ -286,6 +301,7 @@ Partial Public Class Frm_depositmoney
                 .Transaction = myTr
                 .ExecuteNonQuery()
             End With
+            Next
 
             ' The log row joins the transaction, so an edit is logged only if it commits. "E"
             ' marks an edit.
