@@ -135,10 +135,11 @@ Partial Public Class Frm_depositmoney
                 ' written back to Docno here.
                 TxtDocno.Text = Trim(mySqldr.Item("Depositdocref")) & RunDigit((mySqldr.Item("Depositdocrun") + 1))
             End If
-            mySqldr.Read()
+            mySqldr.Close()
             myConn.Close()
         Catch ex As Exception
             MessageBox.Show(mErrorMsg & ex.Message, "Message", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            If mySqldr IsNot Nothing Then mySqldr.Close()
             myConn.Close()
         End Try
     End Sub
