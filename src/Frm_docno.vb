@@ -8,6 +8,7 @@ Public Class Frm_docno
 
     Dim mErrorMsg As String = "ไม่สามารถจัดการข้อมูล เนื่องจาก "
     Dim mAddMsg As String = "ต้องการบันทึกข้อมูลนี้หรือไม่ ? "
+    Dim mSaved As Boolean = False
 
     Private Sub Frm_docno_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         CreateLanguageFileNoGrid(Me, TabControl)
@@ -16,6 +17,10 @@ Public Class Frm_docno
         ' file exists.
         mFormtext = Me.Text
         CleckPermission()
+        If mCanopen = "N" Then
+            Me.Close()
+            Exit Sub
+        End If
 
         ShowDocno()
 
@@ -266,12 +271,14 @@ Public Class Frm_docno
     Private Sub SaveData()
         If mCanadd = "N" Then Exit Sub
         AddData()
-        ' The form closes after AddData in every case, including when the user answers No or the
-        ' update fails.
+        ' The form closes only after a committed update. When the user answers No or the update
+        ' fails, it stays open.
+        If Not mSaved Then Exit Sub
         Me.Close()
     End Sub
 
     Private Sub AddData()
+        mSaved = False
         If mCanadd = "N" Then Exit Sub
         If MessageBox.Show(mAddMsg, "Message", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
             Exit Sub
@@ -351,6 +358,7 @@ Public Class Frm_docno
                 .ExecuteNonQuery()
             End With
             myTr.Commit()
+            mSaved = True
             myConn.Close()
         Catch ex As Exception
             MessageBox.Show(mErrorMsg & ex.Message, "Message", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
