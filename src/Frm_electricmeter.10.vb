@@ -187,12 +187,12 @@ Partial Public Class Frm_electricmeter
                         End If
                         Begin_Day = CDate(myDs.Tables("Arcardhead").Rows(myR).Item("Begindaycontract"))
                         electricitem = myDs.Tables("Arcardhead").Rows(myR).Item("Beginpayitem")
-                        Begin_Month = CDate(Format("dd/MM/yyyy", "01" & "/" & CStr(CInt(Mid(electricitem, 6, 2))) & "/" & Mid(electricitem, 1, 4)))
+                        Begin_Month = CDate("01" & "/" & CStr(CInt(Mid(electricitem, 6, 2))) & "/" & Mid(electricitem, 1, 4))
                         End_Day = CDate(myDs.Tables("Arcardhead").Rows(myR).Item("Enddaycontract"))
                         ' CInt needs ComboMonth.Text to be a plain number here, while the Payitem
                         ' key takes only its first two characters.
-                        End_Month = CDate(Format("dd/MM/yyyy", "01" & "/" & CStr(CInt(ComboMonth.Text)) & "/" & Begin_Year))
-                        end_now = CDate(Format("dd/MM/yyyy", "01" & "/" & CStr(CInt(ComboMonth.Text)) & "/" & CStr(Begin_Year)))
+                        End_Month = CDate("01" & "/" & CStr(CInt(ComboMonth.Text)) & "/" & Begin_Year)
+                        end_now = CDate("01" & "/" & CStr(CInt(ComboMonth.Text)) & "/" & CStr(Begin_Year))
                         ' End_Month is the first day of the month after the selected one, and
                         ' end_now is the first day of the selected one; for month 03 and year 2567
                         ' they are 01/04/2567 and 01/03/2567. With Checkendday "Y", a card counts
@@ -380,8 +380,8 @@ Partial Public Class Frm_electricmeter
                             End If
                             Begin_Day = CDate(myDs.Tables("Arcardhead").Rows(myR).Item("Begindaycontract"))
                             End_Day = CDate(myDs.Tables("Arcardhead").Rows(myR).Item("Enddaycontract"))
-                            End_Month = CDate(Format("dd/MM/yyyy", "01" & "/" & CStr(CInt(ComboMonth.Text)) & "/" & Begin_Year))
-                            end_now = CDate(Format("dd/MM/yyyy", "01" & "/" & CStr(CInt(ComboMonth.Text)) & "/" & CStr(Begin_Year)))
+                            End_Month = CDate("01" & "/" & CStr(CInt(ComboMonth.Text)) & "/" & Begin_Year)
+                            end_now = CDate("01" & "/" & CStr(CInt(ComboMonth.Text)) & "/" & CStr(Begin_Year))
                             End_Month = End_Month.AddMonths(1)
                             'Check Card in Month!!
                             If (myDs.Tables("Arcardhead").Rows(myR).Item("Checkendday") = "Y" And Begin_Day < End_Month And End_Day > end_now) Or (myDs.Tables("Arcardhead").Rows(myR).Item("Checkendday") = "N" And Begin_Day < End_Month) Then
