@@ -102,8 +102,8 @@ Partial Public Class Frm_electricmeter
             ' Only the first row is used. Rows are ordered by Roomcode, then Arcarddoc.
             Dim mBeginday As Date = ds.Tables("Arcardhead").Rows(0).Item("Begindaycontract")
             Dim mEndday As Date = ds.Tables("Arcardhead").Rows(0).Item("Enddaycontract")
-            Dim mBegincurrentday As Date = CDate(Format("dd/MM/yyyy", "01/" & CInt(ComboMonth.Text) & "/" & mYear))
-            Dim mEndcurrentday As Date = CDate(Format("dd/MM/yyyy", "01/" & CInt(ComboMonth.Text) & "/" & mYear))
+            Dim mBegincurrentday As Date = CDate("01/" & CInt(ComboMonth.Text) & "/" & mYear)
+            Dim mEndcurrentday As Date = CDate("01/" & CInt(ComboMonth.Text) & "/" & mYear)
 
             ' The chosen month becomes a window from its first day to the first day of the next
             ' month. For month 3 of 2567, the window runs from 01/03/2567 to 01/04/2567.
