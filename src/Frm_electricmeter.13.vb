@@ -257,6 +257,7 @@ Partial Public Class Frm_electricmeter
 
             ' The result is only assigned when every step succeeds.
             CalcMoney = mPaymoney
+            myConn.Close()
 
         Catch ex As Exception
             MessageBox.Show(mErrorMsg & ex.Message, "Message", MessageBoxButtons.OK, MessageBoxIcon.Warning)
