@@ -58,7 +58,7 @@ Partial Public Class Frm_electricmeter
             End Select
             Dim rs As New DataSet
             myAdapter.Fill(rs, "Electricmeterdetail")
-            If rs.Tables("Electricmeterdetail").Rows.Count = 0 Then Exit Sub
+            If rs.Tables("Electricmeterdetail").Rows.Count = 0 Then myConn.Close() : Exit Sub
             Dim rc As New DataSet
             Dim nrow As DataRow
             ' This filter is meant to match no row. The fill only gives an empty table with the
@@ -119,9 +119,9 @@ Partial Public Class Frm_electricmeter
                     If iYear < 2500 Then iYear = iYear + 543
 
                     Dim mstartDate As Date = CDate(rt.Tables("Arcardhead").Rows(i).Item("Begindaycontract"))
-                    Dim mendDate As Date = CDate(rt.Tables("Arcardhead").Rows(i).Item("Enddaycontract"))
-                    Dim mDate As Date = CDate(Format("dd/MM/yyyy", "01" & "/" & CInt(ComboMonth.Text) & "/" & iYear))
-                    Dim mDate2 As Date = CDate(Format("dd/MM/yyyy", "01" & "/" & CInt(ComboMonth.Text) & "/" & iYear))
+                    Dim mendDate As Date = If(IsDBNull(rt.Tables("Arcardhead").Rows(i).Item("Enddaycontract")), Date.MinValue, rt.Tables("Arcardhead").Rows(i).Item("Enddaycontract"))
+                    Dim mDate As Date = CDate("01" & "/" & CInt(ComboMonth.Text) & "/" & iYear)
+                    Dim mDate2 As Date = CDate("01" & "/" & CInt(ComboMonth.Text) & "/" & iYear)
 
                     ' mDate2 stays on the first day of the billing month, and mDate becomes the
                     ' first day of the next month.
