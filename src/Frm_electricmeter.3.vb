@@ -280,8 +280,8 @@ Partial Public Class Frm_electricmeter
         TxtDays.DateTime = Date.Now
         TxtComments.Text = ""
 
-        ' Maps the number of meter digits to mMaxmeter: 4 gives 9000, 5 gives 99000, and 6 or 7
-        ' give 999000. Any other value leaves mMaxmeter as it was, starting from 0.
+        ' Maps the number of meter digits to mMaxmeter: 4 gives 9000, 5 gives 99000, 6 gives
+        ' 999000 and 7 gives 9999000. Any other value leaves mMaxmeter as it was, starting from 0.
         If myMaxElectricmeter = 4 Then
             mMaxmeter = 9000
         ElseIf myMaxElectricmeter = 5 Then
@@ -289,7 +289,7 @@ Partial Public Class Frm_electricmeter
         ElseIf myMaxElectricmeter = 6 Then
             mMaxmeter = 999000
         ElseIf myMaxElectricmeter = 7 Then
-            mMaxmeter = 999000
+            mMaxmeter = 9999000
         End If
 
         Call SetPerson()
@@ -347,6 +347,8 @@ Partial Public Class Frm_electricmeter
             If mySqldr.HasRows = True Then
                 Call ShowElectric(TxtYear.Text & "-" & Mid(ComboMonth.Text, 1, 2))
             Else
+                mySqldr.Close()
+                myConn.Close()
                 Call SetTemp()
             End If
 
