@@ -129,8 +129,9 @@ Partial Public Class Frm_electricmeter
             End With
 
             myCmd.Parameters.Clear()
-            ' The month's detail lines and card lines are deleted and then rebuilt from the grid,
-            ' so any row that fails the checks below is dropped from both tables.
+            ' The month's detail lines and card lines are deleted and then rebuilt from the grid.
+            ' A row with a room code and a reading that fails the checks below stops the edit, and
+            ' the whole transaction is rolled back.
             mSQL = "Delete From Electricmeterdetail "
             mSQL = mSQL & "Where Payitem=" & AddMeterParam("Payitem", mPayitem) & " "
 
@@ -182,7 +183,7 @@ Partial Public Class Frm_electricmeter
                                 If GridView.GetFocusedRowCellValue("OldElectricmeter") <= GridView.GetFocusedRowCellValue("Electricmeter") Then
                                     mChkdata = "Y"
                                 Else
-                                    If (GridView.GetFocusedRowCellValue("Electricmoney") > 0 And GridView.GetFocusedRowCellValue("Electricmeterunit")) > 0 Then
+                                    If GridView.GetFocusedRowCellValue("Electricmoney") > 0 And GridView.GetFocusedRowCellValue("Electricmeterunit") > 0 Then
                                         mChkdata = "Y"
                                     End If
                                 End If
@@ -197,6 +198,10 @@ Partial Public Class Frm_electricmeter
                             End If
                         End If
                     End If
+                End If
+
+                If mChkdata = "N" And Trim(GridView.GetFocusedRowCellValue("Roomcode")).Length > 0 And GridView.GetFocusedRowCellValue("Electricmeter") <> 0 Then
+                    Throw New Exception(CStr(GridView.GetFocusedRowCellValue("Roomcode")))
                 End If
 
                 If mChkdata = "Y" Then
