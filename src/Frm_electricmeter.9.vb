@@ -69,8 +69,8 @@ Partial Public Class Frm_electricmeter
             mySqldr.Read()
             If mySqldr.HasRows() = True Then
                 TxtPersoncode.Text = mySqldr.Item("Personcode")
-                TxtPersontitle.Text = mySqldr.Item("Persontitle")
-                TxtPersonname.Text = mySqldr.Item("Personname")
+                TxtPersontitle.Text = mySqldr.Item("Persontitle").ToString()
+                TxtPersonname.Text = mySqldr.Item("Personname").ToString()
             End If
             mySqldr.Close()
             myConn.Close()
