@@ -28,6 +28,8 @@ Partial Public Class Frm_insuremoney
 
         Dim myRecvinsure As Decimal
         Dim myPayinsure As Decimal
+        Dim myOldRoomcode As String = ""
+        Dim myOldArcarddoc As String = ""
 
         ' Without edit rights the method returns silently, with no message.
         If mCanedit = "N" Then
@@ -99,6 +101,8 @@ Partial Public Class Frm_insuremoney
                 myConn.Close()
                 Exit Sub
             End If
+            myOldRoomcode = Convert.ToString(mySqldr.Item("Roomcode"))
+            myOldArcarddoc = Convert.ToString(mySqldr.Item("Arcarddoc"))
             ' The reader is closed before the next command runs on the same connection.
             mySqldr.Close()
 
@@ -159,6 +163,7 @@ Partial Public Class Frm_insuremoney
             End If
             mySqldr.Close()
 
+            If myDocaccno <> "" Then
             ' The header and detail are deleted and then inserted again under the same Docno. The
             ' accounting document keeps its number while its contents are replaced.
             myStr = "Delete From Accdatahead "
@@ -233,16 +238,22 @@ Partial Public Class Frm_insuremoney
                 .Transaction = myTr
                 .ExecuteNonQuery()
             End With
+            End If
 
             'คำนวณเงินรวม
+            ' The card the record was moved from is recounted too.
+            Dim myRoomcodes() As String = {TxtRoomcode.Text, myOldRoomcode}
+            Dim myArcarddocs() As String = {TxtArcarddoc.Text, myOldArcarddoc}
+            For i As Integer = 0 To 1
+            If i = 1 AndAlso myOldRoomcode = TxtRoomcode.Text AndAlso myOldArcarddoc = TxtArcarddoc.Text Then Exit For
             myRecvinsure = 0
             myPayinsure = 0
             ' The sums run inside the transaction, so they already include the row updated above.
             ' They cover every deposit record for this room and card. When no rows match, SUM
             ' returns NULL, and the totals then stay 0.
             myStr = "Select Sum(Recvinsure) As  Recvinsures, Sum(Payinsure) As Payinsures From Insuremoney "
-            myStr = myStr & " Where Roomcode='" & EscapeSqlText(TxtRoomcode.Text) & "'  "
-            myStr = myStr & " And Arcarddoc='" & EscapeSqlText(TxtArcarddoc.Text) & "'  "
+            myStr = myStr & " Where Roomcode='" & EscapeSqlText(myRoomcodes(i)) & "'  "
+            myStr = myStr & " And Arcarddoc='" & EscapeSqlText(myArcarddocs(i)) & "'  "
 
             With myCmd
                 .CommandType = CommandType.Text
@@ -272,8 +283,8 @@ Partial Public Class Frm_insuremoney
             ' The net deposit is received minus paid. For example, received 5000 and paid 2000
             ' gives Totalinsuremoney 3000.
             myStr = myStr & "Totalinsuremoney=" & (myRecvinsure - myPayinsure) & " "
-            myStr = myStr & " Where Roomcode='" & EscapeSqlText(TxtRoomcode.Text) & "'  "
-            myStr = myStr & " And Arcarddoc='" & EscapeSqlText(TxtArcarddoc.Text) & "'  "
+            myStr = myStr & " Where Roomcode='" & EscapeSqlText(myRoomcodes(i)) & "'  "
+            myStr = myStr & " And Arcarddoc='" & EscapeSqlText(myArcarddocs(i)) & "'  "
 
             With myCmd
                 .CommandType = CommandType.Text
@@ -282,6 +293,7 @@ Partial Public Class Frm_insuremoney
                 .Transaction = myTr
                 .ExecuteNonQuery()
             End With
+            Next
 
 
             ' The log goes through the same connection, command and transaction, so it commits or
