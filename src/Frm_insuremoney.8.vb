@@ -101,6 +101,17 @@ Partial Public Class Frm_insuremoney
             ' match.
             mySqldr.Read()
             If mySqldr.HasRows = True Then
+                TxtRoomcode.Text = mySqldr("Roomcode")
+                TxtArcarddoc.Text = ""
+                TxtDoccode.Text = ""
+                TxtDoctitle.Text = ""
+                TxtDocname.Text = ""
+                TxtDocaddr1.Text = ""
+                TxtDocaddr2.Text = ""
+                TxtDoctel.Text = ""
+                TxtDocemail.Text = ""
+                TxtDocidcard.Text = ""
+                TxtDocbranchcode.Text = ""
                 ' The first reader must be closed before the second query runs on the same
                 ' connection, because a connection allows only one open reader at a time.
                 If mySqldr("Refdoc") <> "" Then
@@ -121,7 +132,7 @@ Partial Public Class Frm_insuremoney
                     If mySqldr.HasRows = True Then
                         ' The second query filters on SeekDoc as a room code even when mType is
                         ' not "Room". If the room is occupied but Refdoc is empty, or no active
-                        ' contract is found, the fields keep their current values.
+                        ' contract is found, the room code is shown and the tenant fields stay empty.
                         TxtRoomcode.Text = mySqldr("Roomcode")
                         TxtArcarddoc.Text = mySqldr("Arcarddoc")
                         TxtDoccode.Text = mySqldr("Doccode")
@@ -309,7 +320,7 @@ Partial Public Class Frm_insuremoney
                 ' passes 42 to RunDigit, and the result follows the Insuredocref prefix.
                 TxtDocno.Text = Trim(mySqldr("Insuredocref")) & RunDigit(mySqldr("Insuredocrun") + 1)
             End If
-            mySqldr.Read()
+            mySqldr.Close()
             myConn.Close()
         Catch Ex
             MessageBox.Show(mErrorMsg & Ex.Message, "Message", MessageBoxButtons.OK, MessageBoxIcon.Warning)
