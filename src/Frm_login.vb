@@ -118,6 +118,8 @@ Public Class Frm_login
 
         Catch ex As Exception
             myConn.Close()
+            SetLanguage()
+            MessageBox.Show(mErrorMSG & ex.Message, "Message", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
 
     End Sub
