@@ -223,9 +223,10 @@ Partial Public Class Frm_main
                 Do Until myString Is Nothing
                     AllStr = Split(myString, "=")
                     '------------------------------------
+                    Try
                     myXName = Trim(AllStr(0))
-                    ' A line without "=" has no AllStr(1) and throws here. Reading then stops
-                    ' silently, and settings already read keep their values. A value that contains
+                    ' A line without "=" has no AllStr(1) and throws here. Only that line is
+                    ' skipped, and reading goes on with the next one. A value that contains
                     ' "=" is cut at that character.
                     myXValue = Trim(AllStr(1))
                     '-----------------------------------
@@ -234,21 +235,23 @@ Partial Public Class Frm_main
                     End If
                     '-----------------------------------
                     If myXName = "MaxWatermeter" Then
-                        ' CInt rounds a decimal and throws on text that is not a number. That ends
-                        ' reading through the empty Catch.
+                        ' CInt rounds a decimal and throws on text that is not a number. That line
+                        ' is then skipped.
                         myMaxWatermeter = CInt(myXValue)
                     End If
                     '-----------------------------------
                     If myXName = "MaxElectricmeter" Then
                         myMaxElectricmeter = CInt(myXValue)
                     End If
+                    Catch
+                    End Try
                     '------------------------------------
                     myString = TextReader.ReadLine()
-                    ' Trim of Nothing is an empty string, so this ends the loop at end of file and
-                    ' also at the first blank line. Settings below a blank line are never read.
-                    If Trim(myString).Length = 0 Then
-                        Exit Do
-                    End If
+                    ' Blank lines are passed over, and the loop ends at end of file. Settings
+                    ' below a blank line are still read.
+                    Do While myString IsNot Nothing AndAlso Trim(myString).Length = 0
+                        myString = TextReader.ReadLine()
+                    Loop
                     '------------------------------------
                 Loop
                 TextReader.Close()
