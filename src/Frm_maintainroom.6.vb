@@ -190,7 +190,7 @@ Partial Public Class Frm_maintainroom
         End Try
     End Sub
     Private Sub TxtRoomcode_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtRoomcode.Leave
-        If Trim(TxtRoomcode.Text).Length > 0 Then ShowArcard(TxtRoomcode.Text)
+        If Trim(TxtRoomcode.Text).Length > 0 Then ShowArcard(TxtRoomcode.Text, "Roomcode")
     End Sub
 
     Private Sub BtnRoomcode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnRoomcode.Click
@@ -207,7 +207,7 @@ Partial Public Class Frm_maintainroom
     ''' A match overwrites both the room code and the card document with the stored values. When
     ''' nothing is found, both boxes are left as they were.
     ''' </summary>
-    Private Sub ShowArcard(ByVal SeekDoc As String)
+    Private Sub ShowArcard(ByVal SeekDoc As String, Optional ByVal mField As String = "Arcarddoc")
         Dim mSql As String
         If SeekDoc.Length = 0 Then Exit Sub
         Select Case myDatabasetype
@@ -228,7 +228,7 @@ Partial Public Class Frm_maintainroom
                 .ConnectionString = myStrConn
                 .Open()
             End With
-            mSql = "Select * From Arcardhead Where Arcarddoc =@Arcarddoc "
+            mSql = "Select * From Arcardhead Where " & mField & " =@Arcarddoc "
             With myCmd
                 .CommandType = CommandType.Text
                 .CommandText = mSql
