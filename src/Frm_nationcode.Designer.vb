@@ -23,7 +23,8 @@ Partial Class Frm_nationcode
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Frm_nationcode))
-        Me.ToolTip = New System.Windows.Forms.ToolTip()
+        Me.components = New System.ComponentModel.Container()
+        Me.ToolTip = New System.Windows.Forms.ToolTip(Me.components)
         Me.ToolStripExit = New System.Windows.Forms.ToolStripButton()
         Me.ToolStripSave = New System.Windows.Forms.ToolStripButton()
         Me.ToolStripSeparator2 = New System.Windows.Forms.ToolStripSeparator()
@@ -41,7 +42,7 @@ Partial Class Frm_nationcode
         Me.GridView = New DevExpress.XtraGrid.Views.Grid.GridView()
         Me.Nationcode = New DevExpress.XtraGrid.Columns.GridColumn()
         Me.RepositoryItemComboBox = New DevExpress.XtraEditors.Repository.RepositoryItemComboBox()
-        Me.ImageList = New System.Windows.Forms.ImageList()
+        Me.ImageList = New System.Windows.Forms.ImageList(Me.components)
         Me.RepositoryItemTextEdit = New DevExpress.XtraEditors.Repository.RepositoryItemTextEdit()
         Me.ToolStrip.SuspendLayout()
         Me.TabControl.SuspendLayout()
