@@ -192,7 +192,7 @@ Public Class Frm_nationcode
                 mCanprint = mySqldr.Item("Canprint").ToString.ToUpper
                 mCandesign = mySqldr.Item("Candesign").ToString.ToUpper
                 ' The Save button is disabled only when both add and edit are "N". SaveData itself
-                ' checks only mCanadd.
+                ' requires both mCanadd and mCanedit.
                 If mCanadd = "N" And mCanedit = "N" Then
                     ToolStripSave.Enabled = False
                 End If
@@ -363,10 +363,10 @@ Public Class Frm_nationcode
         Call SaveData()
     End Sub
     ''' <summary>
-    ''' Saving always goes through AddData, which rewrites the list, and only mCanadd gates it.
+    ''' Saving always goes through AddData, which rewrites the list, so both mCanadd and mCanedit gate it.
     ''' </summary>
     Private Sub SaveData()
-        If mCanadd = "N" Then
+        If mCanadd = "N" Or mCanedit = "N" Then
             Exit Sub
         Else
             Call AddData()
@@ -482,6 +482,7 @@ Public Class Frm_nationcode
         Finally
             ' This runs on success, failure and refusal alike, so the grid is always reloaded from
             ' the database and any unsaved grid edits are discarded.
+            myConn.Close()
             Me.Text = SetMode(mFormtext, "Add")
             Call SetTemp()
             myConn.Close()
