@@ -39,6 +39,7 @@ Public Class Frm_occcode
 
         mFormtext = Me.Text
         CleckPermission()
+        If mCanopen = "N" Then Me.Close() : Exit Sub
         ClearText()
 
     End Sub
@@ -278,10 +279,10 @@ Public Class Frm_occcode
         SaveData()
     End Sub
     ''' <summary>
-    ''' Saving only checks the add right.
+    ''' Saving rewrites the list, so it needs both the add and the edit right.
     ''' </summary>
     Private Sub SaveData()
-        If mCanadd = "N" Then Exit Sub
+        If mCanadd = "N" Or mCanedit = "N" Then Exit Sub
         Me.AddData()
     End Sub
     Private Sub AddData()
@@ -378,6 +379,7 @@ Public Class Frm_occcode
         Finally
             ' This runs on success and on failure, so the grid always shows what the database
             ' holds afterwards.
+            myConn.Close()
             Me.Text = SetMode(mFormtext, "Add")
             Call SetTemp()
             myConn.Close()
