@@ -189,6 +189,7 @@ Partial Public Class Frm_otherpay
 
                 If mCanopen = "N" Then
                     myConn.Close()
+                    Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
                 End If
             End If
             myConn.Close()
