@@ -123,8 +123,8 @@ Partial Public Class Frm_otherpay
     Private Sub BtnRemoveItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnRemoveItem.Click
         mChkLoop = False
         GridView.DeleteRow(GridView.FocusedRowHandle)
-        ' Totals are recalculated only while rows remain.
-        If GridView.RowCount > 0 Then CalcMoney()
+        ' Totals are recalculated after every removal, including that of the last row.
+        CalcMoney()
         mChkLoop = True
     End Sub
     Private Sub RpAcccode_ButtonClick(ByVal sender As Object, ByVal e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs) Handles RpAcccode.ButtonClick
