@@ -158,7 +158,10 @@ Partial Public Class Frm_pay
                 If mCandelete = "N" Then ToolStripDel.Enabled = False
                 If mCanprint = "N" Then ToolStripPrint.Enabled = False
 
-                If mCanopen = "N" Then myConn.Close()
+                If mCanopen = "N" Then
+                    myConn.Close()
+                    Me.Close()
+                End If
             End If
             myConn.Close()
 
