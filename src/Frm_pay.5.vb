@@ -186,9 +186,8 @@ Partial Public Class Frm_pay
                 GridView.MoveNext()
             Next
 
-            ' MoveFirst leaves the first grid row focused, so the accounting detail line below
-            ' takes its Acccode, Accdes and Amount from that row only. The accounting header
-            ' carries TxtTotalall.
+            ' MoveFirst focuses the first grid row again, and the loop below writes one accounting
+            ' detail line for each filled grid row. The accounting header carries TxtTotalall.
             GridView.MoveFirst()
 
             '***ลบเอกสารทางบัญชี 
@@ -264,26 +263,33 @@ Partial Public Class Frm_pay
             End With
 
 
-            mySql = "Insert Into Accdatadetail ( Docno, Docitems, Acccode, Accdes, Acctype, Paytype, Part, Recvmoney, Paymoney) "
-            mySql &= " Values ('" & SqlQuote(mAccDocno) & "',"
-            mySql &= "" & 1 & ","
-            mySql &= "'" & SqlQuote(GridView.GetFocusedRowCellValue("Acccode")) & "',"
-            mySql &= "'" & SqlQuote(GridView.GetFocusedRowCellValue("Accdes")) & "',"
-            mySql &= "'" & "2" & "',"
-            mySql &= "'" & "20" & "',"
-            mySql &= "'" & "" & "',"
-            mySql &= "0 ,"
-            mySql &= "" & GridView.GetFocusedRowCellValue("Amount") & ")"
+            Dim mAccItem As Integer = 0
+            For r = 0 To GridView.RowCount - 1
+                If GridView.GetFocusedRowCellValue("Acccode") <> "" Then
+                    mAccItem += 1
+                    mySql = "Insert Into Accdatadetail ( Docno, Docitems, Acccode, Accdes, Acctype, Paytype, Part, Recvmoney, Paymoney) "
+                    mySql &= " Values ('" & SqlQuote(mAccDocno) & "',"
+                    mySql &= "" & mAccItem & ","
+                    mySql &= "'" & SqlQuote(GridView.GetFocusedRowCellValue("Acccode")) & "',"
+                    mySql &= "'" & SqlQuote(GridView.GetFocusedRowCellValue("Accdes")) & "',"
+                    mySql &= "'" & "2" & "',"
+                    mySql &= "'" & "20" & "',"
+                    mySql &= "'" & "" & "',"
+                    mySql &= "0 ,"
+                    mySql &= "" & GridView.GetFocusedRowCellValue("Amount") & ")"
 
 
-            With myCmd
-                .CommandType = CommandType.Text
-                .CommandText = mySql
-                .Connection = myConn
-                .Transaction = myTr
+                    With myCmd
+                        .CommandType = CommandType.Text
+                        .CommandText = mySql
+                        .Connection = myConn
+                        .Transaction = myTr
 
-                .ExecuteNonQuery()
-            End With
+                        .ExecuteNonQuery()
+                    End With
+                End If
+                GridView.MoveNext()
+            Next
 
 
             ' The log row goes through the same connection and transaction, so it is kept or
