@@ -161,6 +161,7 @@ Partial Public Class Frm_pay
         Dim myF As New Frm_seekpay
         myF.Location = New System.Drawing.Point(myScreenX, myScreenY)
         myF.ShowDialog(Me)
+        myF.Dispose()
 
         ' Frm_seekpay hands back its choice through myFormParameterStrA. A blank value skips the
         ' lookup.
