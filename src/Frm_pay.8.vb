@@ -37,9 +37,7 @@ Partial Public Class Frm_pay
     Private Sub BtnRemoveItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnRemoveItem.Click
         mChkLoop = False
         GridView.DeleteRow(GridView.FocusedRowHandle)
-        If GridView.RowCount > 0 Then
-            CalcMoney()
-        End If
+        CalcMoney()
         mChkLoop = True
     End Sub
     ''' <summary>
