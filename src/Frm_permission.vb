@@ -122,6 +122,7 @@ Public Class Frm_permission
 
                 If mCanopen = "N" Then
                     myConn.Close()
+                    Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
                 End If
             End If
 
@@ -200,6 +201,7 @@ Public Class Frm_permission
 
         Catch ex As Exception
             MessageBox.Show("Error !  " & ex.Message, "Message", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            myConn.Close()
         End Try
 
     End Sub
@@ -650,6 +652,12 @@ Public Class Frm_permission
                     End If
                     myDatasetnew.Tables("Permission").Rows.Add(myDatarow)
                 Next
+                CheckBoxOpenall.Checked = False
+                CheckBoxAddall.Checked = False
+                CheckBoxEditall.Checked = False
+                CheckBoxDeleteall.Checked = False
+                CheckBoxPrintall.Checked = False
+                CheckBoxDesignall.Checked = False
                 GridControl.DataSource = myDatasetnew.Tables("Permission")
 
                 If myOpenall = "Y" Then CheckBoxOpenall.Checked = True
