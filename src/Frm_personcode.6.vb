@@ -128,6 +128,7 @@ Partial Public Class Frm_personcode
 		Dim oSeek As New Frm_seekpersoncode
 		oSeek.Location = New Point(myScreenX, myScreenY)
 		oSeek.ShowDialog(Me)
+		oSeek.Dispose()
 		If Trim(myFormParameterStrA).Length > 0 Then ShowPersoncode(myFormParameterStrA)
 	End Sub
 
@@ -184,18 +185,18 @@ Partial Public Class Frm_personcode
                         Text = SetMode(mFormtext, "Edit")
 
                         Me.TxtPersoncode.Text = mySqldr.Item("Personcode")
-                    Me.TxtPersontitle.Text = mySqldr.Item("Persontitle")
-                    Me.TxtPersonname.Text = mySqldr.Item("Personname")
-                    Me.TxtPersonnickname.Text = mySqldr.Item("Personnickname")
-                    Me.TxtPersonidcard.Text = mySqldr.Item("Personidcard")
-                    Me.TxtDepart.Text = mySqldr.Item("Depart")
-                    Me.TxtPositions.Text = mySqldr.Item("Positions")
-                    Me.TxtPersonaddr1.Text = mySqldr.Item("Personaddr1")
-                    Me.TxtPersonaddr2.Text = mySqldr.Item("Personaddr2")
-                    Me.TxtPersontel.Text = mySqldr.Item("Persontel")
-                    Me.TxtPersonfax.Text = mySqldr.Item("Personfax")
-                    Me.TxtPersonmail.Text = mySqldr.Item("Personmail")
-                    Me.TxtPersonwebsite.Text = mySqldr.Item("Personwebsite")
+                    Me.TxtPersontitle.Text = mySqldr.Item("Persontitle").ToString()
+                    Me.TxtPersonname.Text = mySqldr.Item("Personname").ToString()
+                    Me.TxtPersonnickname.Text = mySqldr.Item("Personnickname").ToString()
+                    Me.TxtPersonidcard.Text = mySqldr.Item("Personidcard").ToString()
+                    Me.TxtDepart.Text = mySqldr.Item("Depart").ToString()
+                    Me.TxtPositions.Text = mySqldr.Item("Positions").ToString()
+                    Me.TxtPersonaddr1.Text = mySqldr.Item("Personaddr1").ToString()
+                    Me.TxtPersonaddr2.Text = mySqldr.Item("Personaddr2").ToString()
+                    Me.TxtPersontel.Text = mySqldr.Item("Persontel").ToString()
+                    Me.TxtPersonfax.Text = mySqldr.Item("Personfax").ToString()
+                    Me.TxtPersonmail.Text = mySqldr.Item("Personmail").ToString()
+                    Me.TxtPersonwebsite.Text = mySqldr.Item("Personwebsite").ToString()
                 If Not IsDBNull(mySqldr.Item("Personpicture")) Then
                     mImmages = mySqldr.Item("Personpicture")
                     mBitConvert = mySqldr.Item("Personpicture")
@@ -203,14 +204,14 @@ Partial Public Class Frm_personcode
                 Else
                     Personpicture.Image = Nothing
                 End If
-                If mySqldr.Item("Prguser") = "Y" Then
+                If mySqldr.Item("Prguser").ToString() = "Y" Then
                     ComboPrguser.SelectedIndex = 0
                 Else
                     ComboPrguser.SelectedIndex = 1
                 End If
 
-                Me.TxtPassword.Text = mySqldr.Item("Passwords")
-                    Me.TxtComments.Text = mySqldr.Item("Comments")
+                Me.TxtPassword.Text = mySqldr.Item("Passwords").ToString()
+                    Me.TxtComments.Text = mySqldr.Item("Comments").ToString()
 
                     mySqldr.Close()
 
@@ -238,7 +239,9 @@ Partial Public Class Frm_personcode
 	Dim imageBytes() As Byte = CType(imageObj, Byte())
 	Dim ms As New MemoryStream(imageBytes)
 		Using ms
-			Return Image.FromStream(ms)
+			Using oImg As Image = Image.FromStream(ms)
+				Return New Bitmap(oImg)
+			End Using
 		End Using
 	End Function
 
