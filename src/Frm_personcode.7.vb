@@ -104,7 +104,9 @@ Partial Public Class Frm_personcode
         mPathfile = OpenFileDialog.FileName
         ' FileName stays empty when the dialog is cancelled, so the current picture is kept.
         If mPathfile.Length > 0 Then
+            Dim oldImage As Image = Personpicture.Image
             Personpicture.Image = Image.FromFile(mPathfile)
+            If oldImage IsNot Nothing Then oldImage.Dispose()
         End If
         ' Cleared so the next dialog opens without the previous file preselected.
         OpenFileDialog.FileName = ""
@@ -118,6 +120,7 @@ Partial Public Class Frm_personcode
         If MessageBox.Show(mDeletePicture, "Message", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
             Exit Sub
         End If
+        Personpicture.Image.Dispose()
         Personpicture.Image = Nothing
         mPathfile = ""
     End Sub
