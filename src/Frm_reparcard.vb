@@ -460,7 +460,7 @@ Public Class Frm_reparcard
                 rpt("Cardstatus") = LbCardstatus.Text & ": " & Mid(ComboCardstatus.Text, 1, 1)
                 rpt("Showcondition") = LbBegindays.Text & ":" & TxtBeginday.Text & "-" & LbEndday.Text _
                     & ":" & TxtEndday.Text & "    " _
-                    & LbBegincard.Text & ":" & TxtBegin.Text & "-" & LbEndcard.Text & ":" & TxtEnd.Text
+                    & LbRoombegin.Text & ":" & TxtBegin.Text & "-" & LbRoomend.Text & ":" & TxtEnd.Text
 
                 rpt("Companyname") = myCompanyName
                 rpt("Companytel") = myCompanyTel
@@ -511,9 +511,7 @@ Public Class Frm_reparcard
                 rpt.Compile()
 
                 rpt("Cardstatus") = LbCardstatus.Text & ": " & Mid(ComboCardstatus.Text, 1, 1)
-                rpt("Showcondition") = LbBegindays.Text & ":" & TxtBeginday.Text & "-" & LbEndday.Text _
-                    & ":" & TxtEndday.Text & "  " _
-                    & LbTaxtype.Text & ":" & ComboTaxtype.Text
+                rpt("Showcondition") = LbTaxtype.Text & ":" & ComboTaxtype.Text
 
                 rpt("Companyname") = myCompanyName
                 rpt("Companytel") = myCompanyTel
@@ -983,6 +981,7 @@ Public Class Frm_reparcard
             Loop
             mySqldr.Close()
             If ComboNationcode.Items.Count > 0 Then ComboNationcode.SelectedIndex = 0
+            myConn.Close()
 
         Catch ex As Exception
             MessageBox.Show(mErrorMsg & ex.Message, "Message", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -1046,6 +1045,7 @@ Public Class Frm_reparcard
             Loop
             mySqldr.Close()
             If ComboOcccode.Items.Count > 0 Then ComboOcccode.SelectedIndex = 0
+            myConn.Close()
 
         Catch ex As Exception
             MessageBox.Show(mErrorMsg & ex.Message, "Message", MessageBoxButtons.OK, MessageBoxIcon.Warning)
