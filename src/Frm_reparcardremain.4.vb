@@ -1404,6 +1404,7 @@ Partial Public Class Frm_reparcardremain
                     ' Each Fill appends to the same table. On the first pass the adapter adds
                     ' Thaibaht and Engbaht, which the template lacks, as new columns. Roomprices,
                     ' Waters, Electrics and Others stay DBNull in these rows.
+                    Dim mFirstrow As Integer = mySet.Tables("View_arcard").Rows.Count
                     myAdapter.Fill(mySet, "View_arcard")
 
                     ProgressBar.Value = Me.ProgressBar.Value + 1
@@ -1411,8 +1412,10 @@ Partial Public Class Frm_reparcardremain
                     ' The results of ThaiBaht and EngBaht on Totalremain are stored in the two
                     ' text columns. EngBaht receives the amount as a string, together with the
                     ' main and sub currency names.
-                    mySet.Tables("View_arcard").Rows(a).Item("Thaibaht") = ThaiBaht(mySet.Tables("View_arcard").Rows(a).Item("Totalremain"))
-                    mySet.Tables("View_arcard").Rows(a).Item("Engbaht") = EngBaht(CStr(mySet.Tables("View_arcard").Rows(a).Item("Totalremain")), myMaincurrency, mySubcurrency)
+                    For X = mFirstrow To mySet.Tables("View_arcard").Rows.Count - 1
+                        mySet.Tables("View_arcard").Rows(X).Item("Thaibaht") = ThaiBaht(mySet.Tables("View_arcard").Rows(X).Item("Totalremain"))
+                        mySet.Tables("View_arcard").Rows(X).Item("Engbaht") = EngBaht(CStr(mySet.Tables("View_arcard").Rows(X).Item("Totalremain")), myMaincurrency, mySubcurrency)
+                    Next
 
                 Next
 
@@ -1653,10 +1656,9 @@ Partial Public Class Frm_reparcardremain
                 myReport.Load(myFile)
                 myReport.Compile()
 
-                ' The heading combines each label with its input. It always includes the date
-                ' range, the billing month and the group range, even when some of them did not
-                ' filter the data.
-                myReport("Showcondition") = LbDays.Text & ":" & Me.TxtDays.Text & "-" & LbEndday.Text & ":" & TxtEndday.Text & " " & Me.TxtYear.Text & "-" & Mid(Me.ComboMonth.Text, 1, 2) & " " & LbBegingroup.Text & ":" & Me.TxtBegin.Text & "-" & LbEndgroup.Text & ":" & Me.TxtEnd.Text
+                ' The heading combines each label with its input: the billing month and the
+                ' group range that filtered the data.
+                myReport("Showcondition") = Me.TxtYear.Text & "-" & Mid(Me.ComboMonth.Text, 1, 2) & " " & LbBegingroup.Text & ":" & Me.TxtBegin.Text & "-" & LbEndgroup.Text & ":" & Me.TxtEnd.Text
                 myReport("Companyname") = myCompanyName
                 myReport("Companytel") = myCompanyTel
                 myReport("Printname") = myUserName
@@ -1685,6 +1687,7 @@ Partial Public Class Frm_reparcardremain
             ' Runs after an Exit Sub inside Try as well, so every path restores the default
             ' cursor.
             Cursor.Current = Cursors.Default
+            Me.Cursor = Cursors.Default
             myConn.Close()
         End Try
 
