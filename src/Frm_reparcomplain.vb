@@ -148,10 +148,16 @@ Public Class Frm_reparcomplain
                 mCanprint = mySqldr.Item("Canprint").ToString().ToUpper()
                 mCandesign = mySqldr.Item("Candesign").ToString().ToUpper()
 
+                ' A Canopen value of N refuses print and design, closes the connection and closes
+                ' the form once loading has finished.
+                If mCanopen = "N" Then
+                    mCanprint = "N"
+                    mCandesign = "N"
+                    myConn.Close()
+                    Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
+                End If
                 If mCanprint = "N" Then ToolStripPrint.Enabled = False
                 If mCandesign = "N" Then ToolStripDesign.Enabled = False
-                ' A Canopen value of N only closes the connection here.
-                If mCanopen = "N" Then myConn.Close()
             End If
             myConn.Close()
 
