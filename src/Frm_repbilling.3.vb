@@ -64,7 +64,7 @@ Partial Public Class Frm_repbilling
                 mCandesign = mySqldr.Item("Candesign").ToString.ToUpper
                 If mCanprint = "N" Then ToolStripPrint.Enabled = False
                 If mCandesign = "N" Then ToolStripDesign.Enabled = False
-                If mCanopen = "N" Then myConn.Close()
+                If mCanopen = "N" Then Me.Close()
             End If
 
             myConn.Close()
