@@ -658,7 +658,7 @@ Partial Public Class Frm_repbilling
                 mReport("Companyname") = myCompanyName
                 mReport("Companytel") = myCompanyTel
                 mReport("Printname") = myUserName
-                mReport("Showtitle") = RadioButton6.Text
+                mReport("Showtitle") = RadioButton11.Text
                 ' Only the tax reports (types 11 and 12) pass Companytax and Companybranchcode to
                 ' their templates.
                 mReport("Companytax") = myCompanyTax
@@ -708,7 +708,7 @@ Partial Public Class Frm_repbilling
                 mReport("Companyname") = myCompanyName
                 mReport("Companytel") = myCompanyTel
                 mReport("Printname") = myUserName
-                mReport("Showtitle") = RadioButton6.Text
+                mReport("Showtitle") = RadioButton12.Text
                 mReport("Companytax") = myCompanyTax
                 mReport("Companybranchcode") = myCompanyBranchcode
                 mReport.RegData(myDs)
@@ -868,7 +868,7 @@ Partial Public Class Frm_repbilling
                 mReport("Companyname") = myCompanyName
                 mReport("Companytel") = myCompanyTel
                 mReport("Printname") = myUserName
-                mReport("Showtitle") = RadioButton2.Text
+                mReport("Showtitle") = RadioButton13.Text
                 mReport.RegData(myDs)
                 If mChkprintdata = "P" Then
                     mReport.Show()
@@ -886,6 +886,7 @@ Partial Public Class Frm_repbilling
         Finally
             ' WaitCursor was set at the start; this reset runs on every path out of the procedure.
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+            Me.Cursor = Cursors.Default
             myConn.Close()
         End Try
     End Sub
