@@ -383,6 +383,7 @@ Partial Public Class Frm_repbilling
         TxtEnd.Visible = True
         TxtYear.Text = Year(Date.Now) : TxtYear.Visible = False
         ComboMonth.Visible = False
+        ComboTaxtype.Visible = False
         BtnSeekbegin.Visible = True
         BtnSeekend.Visible = True
         ProgressBar.Visible = False
@@ -426,6 +427,7 @@ Partial Public Class Frm_repbilling
         TxtEnd.Visible = True
         TxtYear.Text = Year(Date.Now) : TxtYear.Visible = False
         ComboMonth.Visible = False
+        ComboTaxtype.Visible = False
         BtnSeekbegin.Visible = True
         BtnSeekend.Visible = True
         ProgressBar.Visible = False
@@ -469,6 +471,7 @@ Partial Public Class Frm_repbilling
         TxtEnd.Visible = True
         TxtYear.Text = Year(Date.Now) : TxtYear.Visible = True
         ComboMonth.Visible = True
+        ComboTaxtype.Visible = False
         BtnSeekbegin.Visible = True
         BtnSeekend.Visible = True
         ProgressBar.Visible = False
@@ -517,6 +520,7 @@ Partial Public Class Frm_repbilling
         TxtEnd.Visible = False
         TxtYear.Text = Year(Date.Now) : TxtYear.Visible = False
         ComboMonth.Visible = False
+        ComboTaxtype.Visible = False
         BtnSeekbegin.Visible = False
         BtnSeekend.Visible = False
         ProgressBar.Visible = False
@@ -552,6 +556,7 @@ Partial Public Class Frm_repbilling
         TxtEnd.Visible = False
         TxtYear.Text = Year(Date.Now) : TxtYear.Visible = False
         ComboMonth.Visible = False
+        ComboTaxtype.Visible = False
         BtnSeekbegin.Visible = False
         BtnSeekend.Visible = False
         ProgressBar.Visible = False
