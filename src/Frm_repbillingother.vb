@@ -31,6 +31,10 @@ Public Class Frm_repbillingother
         SetLanguage()
         mFormtext = Me.Text
         CleckPermission()
+        If mCanopen = "N" Then
+            Me.Close()
+            Exit Sub
+        End If
         ClearText()
     End Sub
     ''' <summary>
