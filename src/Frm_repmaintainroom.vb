@@ -189,7 +189,7 @@ Public Class Frm_repmaintainroom
                 ' for the F5 and F6 keys.
                 If mCanprint = "N" Then ToolStripPrint.Enabled = False
                 If mCandesign = "N" Then ToolStripDesign.Enabled = False
-                If mCanopen = "N" Then myConn.Close()
+                If mCanopen = "N" Then Me.Close()
             End If
             myConn.Close()
         Catch ex As Exception
