@@ -138,7 +138,10 @@ Public Class Frm_repmeter
                 If mCanprint = "N" Then ToolStripPrint.Enabled = False
                 If mCandesign = "N" Then ToolStripDesign.Enabled = False
                 '   *** ไม่มีสิทธิ์เรียกดู
-                If mCanopen = "N" Then myConn.Close()
+                If mCanopen = "N" Then
+                    myConn.Close()
+                    Me.Close()
+                End If
             End If
             myConn.Close()
         Catch ex As Exception
@@ -408,7 +411,7 @@ Public Class Frm_repmeter
                 ' The period key is built from the year exactly as typed plus the first two
                 ' characters of the month entry, e.g. year 2567 with month "03" gives '2567-03'.
                 ' Unlike the yearly reports, this year is not converted back.
-                mysqlx2 = mysqlx2 & " Where Electricmeterhead.Payitem = '" & TxtYear.Text & "-" & Mid(ComboMonth.Text, 1, 2) & "' "
+                mysqlx2 = mysqlx2 & " Where Electricmeterhead.Payitem = " & ParamName("Payitem") & " "
                 ' Rooms with a blank building code are left out of the building report.
                 mysqlx2 = mysqlx2 & " And Roomcode.Buildcode <>'' "
 
@@ -424,6 +427,7 @@ Public Class Frm_repmeter
                         myAdapter.SelectCommand = New MySqlClient.MySqlCommand(mysqlx2, myConn)
                 End Select
 
+                AddParam(myAdapter.SelectCommand, "Payitem", TxtYear.Text & "-" & Mid(ComboMonth.Text, 1, 2))
                 myDataset = New DataSet
                 myAdapter.Fill(myDataset, "View_electric")
                 If mChkprintdata = "P" Then
@@ -596,7 +600,7 @@ Public Class Frm_repmeter
                 mysqlx2 = mysqlx2 & " FROM (Watermeterhead INNER JOIN "
                 mysqlx2 = mysqlx2 & " Watermeterdetail ON Watermeterhead.Payitem = Watermeterdetail.Payitem) INNER JOIN "
                 mysqlx2 = mysqlx2 & " Roomcode ON Watermeterdetail.Roomcode = Roomcode.Roomcode "
-                mysqlx2 = mysqlx2 & " Where Watermeterhead.Payitem = '" & TxtYear.Text & "-" & Mid(ComboMonth.Text, 1, 2) & "' "
+                mysqlx2 = mysqlx2 & " Where Watermeterhead.Payitem = " & ParamName("Payitem") & " "
                 mysqlx2 = mysqlx2 & " And Roomcode.Buildcode <>'' "
 
                 Select Case myDatabasetype
@@ -611,6 +615,7 @@ Public Class Frm_repmeter
                         myAdapter.SelectCommand = New MySqlClient.MySqlCommand(mysqlx2, myConn)
                 End Select
 
+                AddParam(myAdapter.SelectCommand, "Payitem", TxtYear.Text & "-" & Mid(ComboMonth.Text, 1, 2))
                 myDataset = New DataSet
                 myAdapter.Fill(myDataset, "View_water")
                 If mChkprintdata = "P" Then
