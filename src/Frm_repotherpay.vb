@@ -433,7 +433,7 @@ Public Class Frm_repotherpay
 
                 ' The period key is "year-month" taken from the two boxes, for example "2567-03".
                 ' The year follows the era set in ClearText, and the month is the full item text.
-                mySQL = mySelect & " Where Payitem = '" & TxtYear.Text & "-" & ComboMonth.Text & "' "
+                mySQL = mySelect & " Where Payitem = " & ParamMark("@Payitem") & " "
 
                 mySQL = mySQL & " Order By Days,Docno,Roomcode,Arcarddoc"
 
@@ -448,6 +448,8 @@ Public Class Frm_repotherpay
                         myAdapter = New MySqlDataAdapter
                         myAdapter.SelectCommand = New MySqlCommand(mySQL, myConn)
                 End Select
+
+                myAdapter.SelectCommand.Parameters.AddWithValue("@Payitem", TxtYear.Text & "-" & ComboMonth.Text)
 
                 myReadsql = New DataSet
                 myAdapter.Fill(myReadsql, "Otherpayhead")
@@ -799,7 +801,7 @@ Public Class Frm_repotherpay
 
                 ' Mid keeps the first two characters of the month item, so the key stays "YYYY-MM"
                 ' even when the item has text after the number.
-                mySQL = mySelect & " Where Payitem = '" & TxtYear.Text & "-" & Mid(ComboMonth.Text, 1, 2) & "' "
+                mySQL = mySelect & " Where Payitem = " & ParamMark("@Payitem") & " "
 
                 mySQL = mySQL & " Order By Days,Docno,Roomcode,Arcarddoc,Payitem "
 
@@ -814,6 +816,8 @@ Public Class Frm_repotherpay
                         myAdapter = New MySqlDataAdapter
                         myAdapter.SelectCommand = New MySqlCommand(mySQL, myConn)
                 End Select
+
+                myAdapter.SelectCommand.Parameters.AddWithValue("@Payitem", TxtYear.Text & "-" & Mid(ComboMonth.Text, 1, 2))
 
                 myReadsql = New DataSet
                 myAdapter.Fill(myReadsql, "View_otherpay")
