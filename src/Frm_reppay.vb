@@ -136,7 +136,7 @@ Public Class Frm_reppay
                 mCandesign = mySqldr.Item("Candesign").ToString.ToUpper
                 If mCanprint = "N" Then ToolStripPrint.Enabled = False
                 If mCandesign = "N" Then ToolStripDesign.Enabled = False
-                If mCanopen = "N" Then myConn.Close()
+                If mCanopen = "N" Then Me.Close()
             End If
             myConn.Close()
         Catch ex As Exception
