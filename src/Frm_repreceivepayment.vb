@@ -149,7 +149,10 @@ Public Class Frm_repreceivepayment
                 mCandesign = mySqldr.Item("Candesign").ToString.ToUpper
                 If mCanprint = "N" Then ToolStripPrint.Enabled = False
                 If mCandesign = "N" Then ToolStripDesign.Enabled = False
-                If mCanopen = "N" Then myConn.Close()
+                If mCanopen = "N" Then
+                    myConn.Close()
+                    Me.Close()
+                End If
             End If
             '-------------------------------------------------------- 
             '--------------------------------------------------------
