@@ -1,6 +1,7 @@
 Imports MySql.Data.MySqlClient
 Imports System.Data.OleDb
 Imports System.Data.SqlClient
+Imports System.Globalization
 
 Partial Public Class Frm_reservemoney
     Inherits System.Windows.Forms.Form
@@ -43,6 +44,8 @@ Partial Public Class Frm_reservemoney
         Dim mDocno As String
         Dim mRecvreserves As Decimal
         Dim mPayreserves As Decimal
+        Dim mOldRoomcode As String = ""
+        Dim mOldArcarddoc As String = ""
         Try
             With myConn
                 ' myConn is a shared field and may still be open from earlier work, so it is
@@ -75,6 +78,8 @@ Partial Public Class Frm_reservemoney
                 myConn.Close()
                 Exit Sub
             End If
+            mOldRoomcode = Convert.ToString(mySqldr.Item("Roomcode"))
+            mOldArcarddoc = Convert.ToString(mySqldr.Item("Arcarddoc"))
             ' Each reader must be closed before the next command runs on the same connection.
             mySqldr.Close()
 
@@ -94,8 +99,8 @@ Partial Public Class Frm_reservemoney
             mySql = mySql & "Docidcard='" & EscapeSqlText(TxtDocidcard.Text) & "',"
             mySql = mySql & "Docbranchcode='" & EscapeSqlText(TxtDocbranchcode.Text) & "',"
             mySql = mySql & "Part='" & EscapeSqlText(TxtPart.Text) & "',"
-            mySql = mySql & "Recvreserve=" & TxtRecvreserve.Value & ","
-            mySql = mySql & "Payreserve=" & TxtPayreserve.Value & ","
+            mySql = mySql & "Recvreserve=" & Convert.ToString(TxtRecvreserve.Value, CultureInfo.InvariantCulture) & ","
+            mySql = mySql & "Payreserve=" & Convert.ToString(TxtPayreserve.Value, CultureInfo.InvariantCulture) & ","
             mySql = mySql & "Acccode='" & EscapeSqlText(LbAcccode.Text) & "',"
             mySql = mySql & "Accdes='" & EscapeSqlText(LbAccdes.Text) & "',"
             mySql = mySql & "Acctype='" & EscapeSqlText(LbAcctype.Text) & "',"
@@ -129,6 +134,7 @@ Partial Public Class Frm_reservemoney
             End If
             mySqldr.Close()
 
+            If mDocno.Length > 0 Then
             ' The head and its details are deleted and re-inserted under the same Docno, so the
             ' journal number stays the same while its contents are rewritten.
             mySql = "Delete From Accdatahead "
@@ -165,8 +171,8 @@ Partial Public Class Frm_reservemoney
             mySql = mySql & "'" & EscapeSqlText(LbBookdes.Text) & "',"
             mySql = mySql & "'" & EscapeSqlText(LbBookname.Text) & "',"
             mySql = mySql & "'" & EscapeSqlText(LbBookacc.Text) & "',"
-            mySql = mySql & "" & TxtRecvreserve.Value & ","
-            mySql = mySql & "" & TxtPayreserve.Value & ","
+            mySql = mySql & "" & Convert.ToString(TxtRecvreserve.Value, CultureInfo.InvariantCulture) & ","
+            mySql = mySql & "" & Convert.ToString(TxtPayreserve.Value, CultureInfo.InvariantCulture) & ","
             mySql = mySql & "'N',"
             mySql = mySql & "'" & EscapeSqlText(myUserCode) & "',"
             mySql = mySql & "'" & EscapeSqlText(myUserName) & "')"
@@ -189,8 +195,8 @@ Partial Public Class Frm_reservemoney
             mySql = mySql & "'" & EscapeSqlText(LbAcctype.Text) & "',"
             mySql = mySql & "'" & EscapeSqlText(LbPaytype.Text) & "',"
             mySql = mySql & "'" & EscapeSqlText(TxtPart.Text) & "',"
-            mySql = mySql & "" & TxtRecvreserve.Value & ","
-            mySql = mySql & "" & TxtPayreserve.Value & ")"
+            mySql = mySql & "" & Convert.ToString(TxtRecvreserve.Value, CultureInfo.InvariantCulture) & ","
+            mySql = mySql & "" & Convert.ToString(TxtPayreserve.Value, CultureInfo.InvariantCulture) & ")"
             With myCmd
                 .CommandType = CommandType.Text
                 .CommandText = mySql
@@ -199,14 +205,20 @@ Partial Public Class Frm_reservemoney
                 .ExecuteNonQuery()
             End With
 
+            End If
+
             '-----------------------------------------------------------
+            Dim mRoomcodes() As String = {TxtRoomcode.Text, mOldRoomcode}
+            Dim mArcarddocs() As String = {TxtArcarddoc.Text, mOldArcarddoc}
+            For i As Integer = 0 To 1
+            If i = 1 AndAlso mOldRoomcode = TxtRoomcode.Text AndAlso mOldArcarddoc = TxtArcarddoc.Text Then Exit For
             mRecvreserves = 0
             mPayreserves = 0
             ' Totals are summed from every receipt for this room and card after the UPDATE above.
             ' They run in the same transaction, so the edited row's new amounts are included.
             mySql = "Select Sum(Recvreserve) As Recvreserves, Sum(Payreserve) As Payreserves From Reservemoney "
-            mySql = mySql & " Where Roomcode='" & EscapeSqlText(TxtRoomcode.Text) & "'  "
-            mySql = mySql & " And Arcarddoc='" & EscapeSqlText(TxtArcarddoc.Text) & "'  "
+            mySql = mySql & " Where Roomcode='" & EscapeSqlText(mRoomcodes(i)) & "'  "
+            mySql = mySql & " And Arcarddoc='" & EscapeSqlText(mArcarddocs(i)) & "'  "
             With myCmd
                 .CommandType = CommandType.Text
                 .CommandText = mySql
@@ -223,13 +235,13 @@ Partial Public Class Frm_reservemoney
             mySqldr.Close()
 
             mySql = "Update Arcardhead Set "
-            mySql = mySql & "Totalrecvreserve=" & mRecvreserves & ","
-            mySql = mySql & "Totalpayreserve=" & mPayreserves & ","
+            mySql = mySql & "Totalrecvreserve=" & mRecvreserves.ToString(CultureInfo.InvariantCulture) & ","
+            mySql = mySql & "Totalpayreserve=" & mPayreserves.ToString(CultureInfo.InvariantCulture) & ","
             ' The subtraction runs before the string concatenation, so the net balance goes into
             ' the SQL. For example, 5000 received and 2000 refunded gives 3000.
-            mySql = mySql & "Totalreservemoney=" & mRecvreserves - mPayreserves & " "
-            mySql = mySql & " Where Roomcode='" & EscapeSqlText(TxtRoomcode.Text) & "'  "
-            mySql = mySql & " And Arcarddoc='" & EscapeSqlText(TxtArcarddoc.Text) & "'  "
+            mySql = mySql & "Totalreservemoney=" & (mRecvreserves - mPayreserves).ToString(CultureInfo.InvariantCulture) & " "
+            mySql = mySql & " Where Roomcode='" & EscapeSqlText(mRoomcodes(i)) & "'  "
+            mySql = mySql & " And Arcarddoc='" & EscapeSqlText(mArcarddocs(i)) & "'  "
             With myCmd
                 .CommandType = CommandType.Text
                 .CommandText = mySql
@@ -237,6 +249,8 @@ Partial Public Class Frm_reservemoney
                 .Transaction = myTr
                 .ExecuteNonQuery()
             End With
+
+            Next
 
             '-----------------------------------------------------------
             Select Case myDatabasetype
