@@ -180,9 +180,9 @@ Partial Public Class Frm_reservemoney
             ' For example, remaining receipts of 5000 and payments of 2000 give Totalreservemoney
             ' 3000.
             mSqlstr = "Update Arcardhead Set "
-            mSqlstr += "Totalrecvreserve=" & mTotalrecv & ","
-            mSqlstr += "Totalpayreserve=" & mTotalpay & ","
-            mSqlstr += "Totalreservemoney=" & mTotalrecv - mTotalpay & " "
+            mSqlstr += "Totalrecvreserve=" & mTotalrecv.ToString(System.Globalization.CultureInfo.InvariantCulture) & ","
+            mSqlstr += "Totalpayreserve=" & mTotalpay.ToString(System.Globalization.CultureInfo.InvariantCulture) & ","
+            mSqlstr += "Totalreservemoney=" & (mTotalrecv - mTotalpay).ToString(System.Globalization.CultureInfo.InvariantCulture) & " "
             mSqlstr += " Where Roomcode=@Roomcode  "
             mSqlstr += " And Arcarddoc=@Arcarddoc  "
 
