@@ -86,8 +86,19 @@ Partial Public Class Frm_reservemoney
             ' lowest code.
             mySqldr.Read()
             If mySqldr.HasRows = True Then
+                TxtRoomcode.Text = mySqldr.Item("Roomcode")
+                TxtArcarddoc.Text = ""
+                TxtDoccode.Text = ""
+                TxtDoctitle.Text = ""
+                TxtDocname.Text = ""
+                TxtDocaddr1.Text = ""
+                TxtDocaddr2.Text = ""
+                TxtDoctel.Text = ""
+                TxtDocemail.Text = ""
+                TxtDocidcard.Text = ""
+                TxtDocbranchcode.Text = ""
                 ' An occupied room with a non-empty Refdoc also loads its open card (Cardstatus
-                ' 'N'). With an empty Refdoc the tenant fields are left as they were.
+                ' 'N'). With an empty Refdoc the tenant fields stay empty.
                 If mySqldr.Item("Refdoc") <> "" Then
                     ' The reader is closed before the second ExecuteReader because the same
                     ' connection is reused for the next query.
@@ -266,7 +277,7 @@ Partial Public Class Frm_reservemoney
                 ' the prefix.
                 TxtDocno.Text = Trim(mySqldr.Item("Reservedocref")) & RunDigit(mySqldr.Item("Reservedocrun") + 1)
             End If
-            mySqldr.Read()
+            mySqldr.Close()
             myConn.Close()
         Catch ex
             MessageBox.Show(mErrorMsg & ex.Message, "Message", MessageBoxButtons.OK, MessageBoxIcon.Warning)
