@@ -148,6 +148,7 @@ Partial Public Class Frm_roomcode
                 ComboRoomtypecode.Items.Add(mySqldr.Item("Roomtypecode") & " = " & mySqldr.Item("Roomtypedes"))
             Loop
             mySqldr.Close()
+            myConn.Close()
 
             ' An empty table leaves the list empty with nothing selected.
             If ComboRoomtypecode.Items.Count > 0 Then
@@ -228,6 +229,7 @@ Partial Public Class Frm_roomcode
                 ComboFloorcode.Items.Add(mySqldr.Item("Floorcode") & " = " & mySqldr.Item("Floordes"))
             Loop
             mySqldr.Close()
+            myConn.Close()
 
             If ComboFloorcode.Items.Count > 0 Then
                 ComboFloorcode.SelectedIndex = 0
@@ -304,6 +306,7 @@ Partial Public Class Frm_roomcode
                 ComboBuildcode.Items.Add(mySqldr.Item("Buildcode") & " = " & mySqldr.Item("Builddes"))
             Loop
             mySqldr.Close()
+            myConn.Close()
 
             If ComboBuildcode.Items.Count > 0 Then
                 ComboBuildcode.SelectedIndex = 0
