@@ -182,6 +182,8 @@ Partial Public Class Frm_roomcode
 
         frm.ShowDialog(Me)
 
+        frm.Dispose()
+
         ' ShowRoomcode runs only when myFormParameterStrA is non-blank after the dialog closes.
         If Trim(myFormParameterStrA).Length > 0 Then
 
