@@ -157,7 +157,9 @@ Partial Public Class Frm_roomcode
         Dim arr As Byte() = CType(imageObj, Byte())
         Dim ms As New MemoryStream(arr)
         Using (ms)
-            Return Image.FromStream(ms)
+            Using img As Image = Image.FromStream(ms)
+                Return New Bitmap(img)
+            End Using
         End Using
 
     End Function
@@ -260,7 +262,11 @@ Partial Public Class Frm_roomcode
         ' FileName is empty when the dialog is cancelled, so the length check below skips loading.
         mPathfile = OpenFileDialog.FileName
 
-        If mPathfile.Length > 0 Then Picture.Image = Image.FromFile(mPathfile)
+        If mPathfile.Length > 0 Then
+            Dim oldImage As Image = Picture.Image
+            Picture.Image = Image.FromFile(mPathfile)
+            If oldImage IsNot Nothing Then oldImage.Dispose()
+        End If
 
         ' Resetting the name means a later cancelled dialog returns an empty name. That way the
         ' previous file is not loaded again.
@@ -275,7 +281,9 @@ Partial Public Class Frm_roomcode
         If MessageBox.Show(mClearPicMsg, "Message", _
                            MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then Exit Sub
 
+        Dim oldImage As Image = Picture.Image
         Picture.Image = Nothing
+        oldImage.Dispose()
         ' The path is cleared together with the image so both show that no picture is selected.
         mPathfile = ""
 
