@@ -190,6 +190,7 @@ Public Class Frm_seekaccdata
                 Dim frm As New Frm_language
                 frm.Location = New System.Drawing.Point(myScreenX, myScreenY)
                 frm.ShowDialog()
+                myFormParameterStrA = ""
             End If
         End If
     End Sub
