@@ -237,6 +237,7 @@ Public Class Frm_seekarcard
                 ComboGroupdoc.Items.Add(mySqldr.Item("Groupdoc") & " = " & mySqldr.Item("Groupdocdes"))
             Loop
             mySqldr.Close()
+            myConn.Close()
 
 
             If ComboGroupdoc.Items.Count > 0 Then
@@ -301,6 +302,7 @@ Public Class Frm_seekarcard
                 Dim FrmxLanguage As New Frm_language
                 FrmxLanguage.Location = New Point(myScreenX, myScreenY)
                 FrmxLanguage.ShowDialog()
+                myFormParameterStrA = ""
             End If
         End If
     End Sub
