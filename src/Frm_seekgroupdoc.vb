@@ -155,6 +155,7 @@ Public Class Frm_seekgroupdoc
                 Dim rpt As New Frm_language
                 rpt.Location = New System.Drawing.Point(myScreenX, myScreenY)
                 rpt.ShowDialog()
+                myFormParameterStrA = ""
             End If
         End If
     End Sub
@@ -191,6 +192,7 @@ Public Class Frm_seekgroupdoc
                 Dim rpt As New Frm_language
                 rpt.Location = New System.Drawing.Point(myScreenX, myScreenY)
                 rpt.ShowDialog()
+                myFormParameterStrA = ""
             End If
         End If
     End Sub
