@@ -171,11 +171,12 @@ Public Class Frm_seekinsuremoney
         ElseIf e.Control And e.KeyCode = Keys.L Then '// กด Ctrl และ L พร้อมกัน
             If myVersion <> "SS" Then
                 ' This reuses the shared parameter to pass this form's name to Frm_language.
-                ' Afterwards it holds that name until a row is double-clicked.
+                ' It is cleared again once that dialog closes.
                 myFormParameterStrA = Me.Name
                 Dim myForm As New Frm_language
                 myForm.Location = New Point(myScreenX, myScreenY) 'กำหนดจุดที่จะโชว์ ฟอร์ม
                 myForm.ShowDialog()
+                myFormParameterStrA = ""
             End If
         End If
 
