@@ -180,12 +180,13 @@ Public Class Frm_seekotherpay
             If myVersion = "SS" Then
                 Exit Sub
             End If
-            ' The shared result slot carries this form's name to Frm_language and keeps it
-            ' afterwards.
+            ' The shared result slot carries this form's name to Frm_language and is emptied
+            ' again once that dialog closes.
             myFormParameterStrA = Me.Name
             Dim f As New Frm_language
             f.Location = New Point(myScreenX, myScreenY)
             f.ShowDialog()
+            myFormParameterStrA = ""
         End If
     End Sub
     Private Sub Frm_seekotherpay_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
