@@ -187,6 +187,7 @@ Public Class Frm_seekreservemoney
             Dim _FrmLanguage As New Frm_language
             _FrmLanguage.Location = New Point(myScreenX, myScreenY)
             _FrmLanguage.ShowDialog()
+            myFormParameterStrA = ""
             Exit Sub
         End If
     End Sub
