@@ -266,6 +266,7 @@ Public Class Frm_seekroomcode
                     Dim myForm As New Frm_language
                     myForm.Location = New Point(129, 101)
                     myForm.ShowDialog()
+                    myFormParameterStrA = ""
                 End If
             End If
         End If
