@@ -142,6 +142,7 @@ Public Class Frm_transferroom
                 End If
                 If mCanopen = "N" Then
                     myConn.Close()
+                    Me.Close()
                 End If
             End If
             myConn.Close()
