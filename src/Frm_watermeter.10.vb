@@ -394,7 +394,8 @@ Partial Public Class Frm_watermeter
             Else
 
                 ' Saved rows exist, so the grid first shows them. The table is then rebuilt from
-                ' the active contracts and rebound below.
+                ' the active contracts, plus saved rows of contracts no longer active, and rebound
+                ' below.
                 If DtSet.Tables("Watermeterdetail").Rows.Count > 0 Then
                     GridControl.DataSource = DtSet.Tables("Watermeterdetail")
                     mySql = "Select Watermeterdetail.*, Roomcode As Watertype  From Watermeterdetail Where Payitem='XXXXBLANKXXX' "
@@ -429,6 +430,7 @@ Partial Public Class Frm_watermeter
                             myAdapter.SelectCommand = New MySqlCommand(mySql, myConn)
                     End Select
 
+                    Dim mSaved As DataTable = DtSet.Tables("Watermeterdetail")
                     DtSet = New DataSet
                     myAdapter.Fill(DtSet, "Arcardhead")
 
@@ -487,9 +489,9 @@ Partial Public Class Frm_watermeter
                                     '****************************************
                                     'Filter Contract Wate by CurDate.
                                     myCmd.Parameters.Clear()
-                                    ' Only contracts that also have a saved row for the month in
-                                    ' the text boxes make it into the rebuilt table. An active
-                                    ' contract with no saved row for that month is not shown here.
+                                    ' Contracts with a saved row for the month in the text boxes
+                                    ' take their saved values. An active contract with no saved
+                                    ' row for that month gets a fresh row.
                                     mySql = "Select * From Watermeterdetail "
                                     mySql = mySql & " Where Arcarddoc=" & ParamMark("Arcarddoc") & " "
                                     AddParam(myCmd, "Arcarddoc", DtSet.Tables("Arcardhead").Rows(r1)("Arcarddoc"))
@@ -522,6 +524,40 @@ Partial Public Class Frm_watermeter
 
                                     Else
                                         mySqldr.Close()
+                                        myCmd.Parameters.Clear()
+                                        mySql = "Select * From Arcardwater "
+                                        mySql = mySql & " Where Arcarddoc=" & ParamMark("Arcarddoc") & " "
+                                        AddParam(myCmd, "Arcarddoc", DtSet.Tables("Arcardhead").Rows(r1)("Arcarddoc"))
+                                        mySql = mySql & " And Roomcode=" & ParamMark("Roomcode") & " "
+                                        AddParam(myCmd, "Roomcode", DtSet.Tables("Arcardhead").Rows(r1)("Roomcode"))
+                                        mySql = mySql & " And Items=" & myItemroom1 & " "
+                                        With myCmd
+                                            .CommandType = CommandType.Text
+                                            .CommandText = mySql
+                                            .Connection = myConn
+                                            mySqldr = .ExecuteReader
+                                        End With
+                                        mySqldr.Read()
+                                        mRow1 = mySet1.Tables("Watermeterdetail").NewRow
+                                        mRow1("Roomcode") = DtSet.Tables("Arcardhead").Rows(r1)("Roomcode")
+                                        mRow1("Arcarddoc") = DtSet.Tables("Arcardhead").Rows(r1)("Arcarddoc")
+                                        If mySqldr.HasRows = True Then
+                                            mRow1("OldWatermeter") = mySqldr.Item("Waterendno")
+                                        Else
+                                            mRow1("OldWatermeter") = DtSet.Tables("Arcardhead").Rows(r1)("Waterbegin")
+                                        End If
+                                        mRow1("Watermeter") = 0.0
+                                        mRow1("Watermeterunit") = 0.0
+                                        mRow1("Waterrate") = 0.0
+                                        If DtSet.Tables("Arcardhead").Rows(r1)("Watertype") = 1 Then
+                                            mRow1("Watermoney") = 0.0
+                                        ElseIf DtSet.Tables("Arcardhead").Rows(r1)("Watertype") = 2 Then
+                                            mRow1("Watermoney") = DtSet.Tables("Arcardhead").Rows(r1)("Waterfixrate")
+                                        ElseIf DtSet.Tables("Arcardhead").Rows(r1)("Watertype") = 3 Then
+                                            mRow1("Watermoney") = 0.0
+                                        End If
+                                        mRow1("Watertype") = DtSet.Tables("Arcardhead").Rows(r1)("Watertype")
+                                        mySet1.Tables("Watermeterdetail").Rows.Add(mRow1)
                                     End If
                                     mySqldr.Close()
                                 Else
@@ -553,6 +589,33 @@ Partial Public Class Frm_watermeter
 
                     Next
                     '********************************
+
+                    For Each mRow In mSaved.Rows
+                        Dim mFound As Boolean = False
+                        For Each mRow1 In mySet1.Tables("Watermeterdetail").Rows
+                            If mRow1("Arcarddoc").ToString() = mRow("Arcarddoc").ToString() And mRow1("Roomcode").ToString() = mRow("Roomcode").ToString() Then mFound = True
+                        Next
+                        If Not mFound Then
+                            mRow1 = mySet1.Tables("Watermeterdetail").NewRow
+                            For Each mCol As DataColumn In mSaved.Columns
+                                mRow1(mCol.ColumnName) = mRow(mCol.ColumnName)
+                            Next
+                            myCmd.Parameters.Clear()
+                            mySql = "Select Watertype From Arcardhead Where Arcarddoc=" & ParamMark("Arcarddoc") & " And Roomcode=" & ParamMark("Roomcode") & " "
+                            AddParam(myCmd, "Arcarddoc", mRow("Arcarddoc"))
+                            AddParam(myCmd, "Roomcode", mRow("Roomcode"))
+                            With myCmd
+                                .CommandType = CommandType.Text
+                                .CommandText = mySql
+                                .Connection = myConn
+                                mySqldr = .ExecuteReader
+                            End With
+                            mySqldr.Read()
+                            If mySqldr.HasRows = True Then mRow1("Watertype") = mySqldr.Item("Watertype")
+                            mySqldr.Close()
+                            mySet1.Tables("Watermeterdetail").Rows.Add(mRow1)
+                        End If
+                    Next
 
                     GridControl.DataSource = mySet1.Tables("Watermeterdetail")
 
