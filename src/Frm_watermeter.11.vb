@@ -11,6 +11,7 @@ Partial Public Class Frm_watermeter
         ' occupied-room value.
         myFormParameterStrB = "OCC"
         myForm.ShowDialog(Me)
+        myForm.Dispose()
         ' A blank shared result means nothing was chosen, so no record is loaded.
         If Trim(myFormParameterStrA).Length > 0 Then
             ' Period is the year, a dash and the month's first two characters, e.g. month "03"
@@ -24,6 +25,7 @@ Partial Public Class Frm_watermeter
         Dim myForm As New Frm_seekarcard
         myForm.Location = New Point(myScreenX, myScreenY)
         myForm.ShowDialog(Me)
+        myForm.Dispose()
         If Trim(myFormParameterStrA).Length > 0 Then
             ShowArcard(myFormParameterStrA, myFormParameterStrB, "DChn", TxtYear.Text & "-" & Mid(ComboMonth.Text, 1, 2))
         End If
