@@ -132,7 +132,7 @@ Partial Public Class Frm_watermeter
                         mStr = "Select * From View_condition Where Conditioncode=" & AddSqlParam("Conditioncode", mWatercondition) & " "
                         mStr = mStr & " And Conditiontype='1' "
                         ' Only the first matching band in Items order is used.
-                        mStr = mStr & " And " & mMeter & " Between Beginquan And Endquan  Order by Items "
+                        mStr = mStr & " And " & mMeter.ToString(System.Globalization.CultureInfo.InvariantCulture) & " Between Beginquan And Endquan  Order by Items "
                         With myCmd
                             .CommandType = CommandType.Text
                             .CommandText = mStr
@@ -157,7 +157,7 @@ Partial Public Class Frm_watermeter
                         myCmd.Parameters.Clear()
                         mStr = "Select * From View_condition Where Conditioncode=" & AddSqlParam("Conditioncode", mWatercondition) & " "
                         mStr = mStr & " And Conditiontype='1' "
-                        mStr = mStr & " And " & mMeter & " Between Beginquan And Endquan  "
+                        mStr = mStr & " And " & mMeter.ToString(System.Globalization.CultureInfo.InvariantCulture) & " Between Beginquan And Endquan  "
                         With myCmd
                             .CommandType = CommandType.Text
                             .CommandText = mStr
@@ -259,10 +259,11 @@ Partial Public Class Frm_watermeter
                     End If
                 End If
             End If
+            myConn.Close()
             Return mMoney
         Catch ex As Exception
             MessageBox.Show(mErrorMsg & ex.Message, "Message", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-            ' The connection is closed only on this error path.
+            ' The connection is also closed on this error path.
             myConn.Close()
         End Try
     End Function
