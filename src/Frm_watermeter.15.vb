@@ -77,6 +77,7 @@ Partial Public Class Frm_watermeter
 
             ' With no saved entries for SeekDoc, the grid is not rebound and mChkLoop stays False.
             If ds.Tables("Watermeterdetail").Rows.Count = 0 Then
+                myConn.Close()
                 Exit Sub
             End If
 
@@ -151,13 +152,17 @@ Partial Public Class Frm_watermeter
                     If myYear < 2500 Then myYear = myYear + 543
 
                     myDateBegin = CDate(ds.Tables("Arcardhead").Rows(iRow).Item("Begindaycontract"))
-                    ' Both contract dates are converted before Checkendday is looked at, so every
-                    ' open contract needs a date in each column. A null jumps to the Catch and
-                    ' stops the whole grid.
-                    myDateContractEnd = CDate(ds.Tables("Arcardhead").Rows(iRow).Item("Enddaycontract"))
+                    ' Both contract dates are converted before Checkendday is looked at. A null
+                    ' end date is taken as the earliest date, so such a row only passes when
+                    ' Checkendday is "N".
+                    If IsDBNull(ds.Tables("Arcardhead").Rows(iRow).Item("Enddaycontract")) Then
+                        myDateContractEnd = Date.MinValue
+                    Else
+                        myDateContractEnd = CDate(ds.Tables("Arcardhead").Rows(iRow).Item("Enddaycontract"))
+                    End If
 
-                    myDateRead = CDate(Format$("dd/MM/yyyy", "01/" & CInt(ComboMonth.Text) & "/" & myYear))
-                    myDateFinish = CDate(Format$("dd/MM/yyyy", "01/" & CInt(ComboMonth.Text) & "/" & myYear))
+                    myDateRead = CDate("01/" & CInt(ComboMonth.Text) & "/" & myYear)
+                    myDateFinish = CDate("01/" & CInt(ComboMonth.Text) & "/" & myYear)
 
                     ' myDateRead now lies one month after myDateFinish, so a contract counts when
                     ' it began before the month that follows the chosen one.
