@@ -184,11 +184,11 @@ Partial Public Class Frm_watermeter
         Me.TxtComments.Text = ""
 
         ' This maps the number of meter digits to the highest reading. For example, 5 gives 99000,
-        ' and both 6 and 7 give 999000. Any other value leaves mMaxmeter unchanged.
+        ' 6 gives 999000 and 7 gives 9999000. Any other value leaves mMaxmeter unchanged.
         If myMaxWatermeter = 4 Then mMaxmeter = 9000
         If myMaxWatermeter = 5 Then mMaxmeter = 99000
         If myMaxWatermeter = 6 Then mMaxmeter = 999000
-        If myMaxWatermeter = 7 Then mMaxmeter = 999000
+        If myMaxWatermeter = 7 Then mMaxmeter = 9999000
         SetPerson()
         ' This must run after the year and month are set, because the Payitem key is built from
         ' them.
@@ -232,9 +232,12 @@ Partial Public Class Frm_watermeter
             End With
 
             mySqldr.Read()
+            Dim mHasRows As Boolean = mySqldr.HasRows
+            mySqldr.Close()
+            myConn.Close()
             ' If rows already exist for that month they are shown; otherwise a blank sheet is
             ' built.
-            If mySqldr.HasRows = True Then
+            If mHasRows = True Then
                 ShowWater(TxtYear.Text & "-" & Mid(ComboMonth.Text, 1, 2))
             Else
                 SetTemp()
@@ -242,6 +245,7 @@ Partial Public Class Frm_watermeter
             mySqldr.Close()
         Catch ex As Exception
             MessageBox.Show(mErrorMsg & ex.Message, "Message", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            myConn.Close()
         End Try
 
     End Sub
