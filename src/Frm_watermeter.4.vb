@@ -244,7 +244,7 @@ Partial Public Class Frm_watermeter
                 ' lower new reading leaves polmeter at zero, so the units become 0.
                 If keepmeterno >= mMaxmeter Then
                     polmeter = meterplus - keepmeterno
-                    If polmeter <= 0 Then
+                    If polmeter < 0 Then
                         exponent = (CInt(keepmeterno)).ToString.Length
                         ' The wrap base is 10 to the number of digits in the old reading. For
                         ' example, old 9950 and new 30 give base 10000 and units 10000 - 9950 + 30
