@@ -162,7 +162,7 @@ Partial Public Class Frm_watermeter
                                 If GridView.GetFocusedRowCellValue("OldWatermeter") <= GridView.GetFocusedRowCellValue("Watermeter") Then
                                     mchkpaid = "Y"
                                 Else
-                                    If (GridView.GetFocusedRowCellValue("Watermoney") > 0 And GridView.GetFocusedRowCellValue("Watermeterunit")) > 0 Then
+                                    If GridView.GetFocusedRowCellValue("Watermoney") > 0 And GridView.GetFocusedRowCellValue("Watermeterunit") > 0 Then
                                         mchkpaid = "Y"
                                     End If
                                 End If
