@@ -130,8 +130,8 @@ Partial Public Class Frm_watermeter
 
             '	Watermeterdetail
             myCmd.Parameters.Clear()
-            ' The month's details are replaced wholesale. A grid row that fails the checks below
-            ' is not inserted again, so its old detail is lost.
+            ' The month's details are replaced wholesale. A grid row with a room code and a reading
+            ' that fails the checks below stops the edit, and the whole transaction is rolled back.
             strSql = "Delete From Watermeterdetail "
             strSql &= "Where Payitem=" & AddParam(myCmd, mPayitem) & " "
             With myCmd
@@ -186,7 +186,7 @@ Partial Public Class Frm_watermeter
                                     If .GetFocusedRowCellValue("OldWatermeter") <= .GetFocusedRowCellValue("Watermeter") Then
                                         strCHKedit = "Y"
                                     Else
-                                        If (.GetFocusedRowCellValue("Watermoney") > 0 And .GetFocusedRowCellValue("Watermeterunit")) > 0 Then
+                                        If .GetFocusedRowCellValue("Watermoney") > 0 And .GetFocusedRowCellValue("Watermeterunit") > 0 Then
                                             strCHKedit = "Y"
                                         End If
                                     End If
@@ -203,6 +203,10 @@ Partial Public Class Frm_watermeter
                         End If
                     End If
 
+
+                    If strCHKedit = "N" And Trim(.GetFocusedRowCellValue("Roomcode")).Length > 0 And .GetFocusedRowCellValue("Watermeter") <> 0 Then
+                        Throw New Exception(CStr(.GetFocusedRowCellValue("Roomcode")))
+                    End If
 
                     If strCHKedit = "Y" Then
 
