@@ -183,7 +183,10 @@ Public Class Frm_arcomplain
                 If mCandesign = "N" Then
                     ToolStripDesign.Enabled = False
                 End If
-                If mCanopen = "N" Then myConn.Close()
+                If mCanopen = "N" Then
+                    myConn.Close()
+                    Me.Close()
+                End If
             End If
             myConn.Close()
         Catch ex As Exception
@@ -542,6 +545,8 @@ Public Class Frm_arcomplain
             ' The global myClearText decides whether the form is emptied after a save.
             If myClearText = "Y" Then
                 Call ClearText()
+            Else
+                Me.Text = SetMode(mFormtext, "Edit")
             End If
             mChkrundoc = "N"
         Catch ex As Exception
@@ -555,9 +560,7 @@ Public Class Frm_arcomplain
             End Try
         Finally
             ' This runs on every exit from the Try, including the duplicate and error paths. The
-            ' title is back in Add mode, so the next save goes to AddData until a record is loaded
-            ' again.
-            Me.Text = SetMode(mFormtext, "Add")
+            ' title keeps its mode; ClearText puts it back to Add when the form is emptied.
             myConn.Close()
         End Try
     End Sub
@@ -691,9 +694,6 @@ Public Class Frm_arcomplain
             Catch
             End Try
         Finally
-            ' As in AddData, the title returns to Add mode after any outcome. A repeated F2 after
-            ' a failed edit is therefore handled as an insert.
-            Me.Text = SetMode(mFormtext, "Add")
             myConn.Close()
         End Try
     End Sub
