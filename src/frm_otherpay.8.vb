@@ -37,8 +37,8 @@ Partial Public Class Frm_otherpay
             ' works for all three providers.
             If myDatabasetype = 0 Then mParamMark = "?"
 
-            ' The focused row is read before the query so that this row can be recalculated with
-            ' the account's tax settings.
+            ' The focused row is read before the query. All rows are recalculated below with the
+            ' account's tax settings.
             mRow = (GridView.FocusedRowHandle)
             mSQL = "Select *  From Arcardhead  Where Cardstatus ='N' "
             If mType = "Card" Then
@@ -86,7 +86,9 @@ Partial Public Class Frm_otherpay
 
             ' Rows must be recalculated before CalcMoney, because the totals are read from the
             ' column summaries.
-            GridCalctax(mRow)
+            For xRow As Integer = 0 To GridView.RowCount - 1
+                GridCalctax(xRow)
+            Next
             CalcMoney()
 
 
@@ -237,6 +239,7 @@ Partial Public Class Frm_otherpay
         ''''''Value Multi Price*Quan
         objReduce.TxtAmount.Value = Me.GridView.GetFocusedRowCellValue("Price") * Me.GridView.GetFocusedRowCellValue("Quan")
         objReduce.ShowDialog(Me)
+        objReduce.Dispose()
 
         ' An empty result means no discount was returned, and the row keeps its values.
         If myFormParameterStrA.Length > 0 Then
@@ -277,6 +280,7 @@ Partial Public Class Frm_otherpay
                 Dim objFrm_Language As New Frm_language
                 objFrm_Language.Location = New Point(myScreenX, myScreenY)
                 objFrm_Language.ShowDialog()
+                objFrm_Language.Dispose()
             End If
         End If
     End Sub
