@@ -197,6 +197,7 @@ Public Class Frm_seekarcomplain
                 Dim objLang As New Frm_language
                 objLang.Location = New Point(myScreenX, myScreenY)
                 objLang.ShowDialog()
+                myFormParameterStrA = ""
             End If
         End If
     End Sub
