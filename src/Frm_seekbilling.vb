@@ -294,6 +294,7 @@ Public Class Frm_seekbilling
                 Dim myLanguage As New Frm_language
                 myLanguage.Location = New Point(129, 101)
                 myLanguage.ShowDialog()
+                myFormParameterStrA = ""
             End If
             Return
         End If
