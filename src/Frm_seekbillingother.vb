@@ -244,6 +244,7 @@ Public Class Frm_seekbillingother
                 Dim Frm As New Frm_language
                 Frm.Location = New Point(129, 101)
                 Frm.ShowDialog()
+                myFormParameterStrA = ""
             End If
         End If
     End Sub
