@@ -168,6 +168,7 @@ Public Class Frm_seekbookcode
                 Dim frm2 As New Frm_language
                 frm2.Location = New Point(myScreenX, myScreenY)
                 frm2.ShowDialog()
+                myFormParameterStrA = ""
             End If
         End If
 
