@@ -208,6 +208,7 @@ Public Class Frm_seekcalccardedit
                 ' The language form receives this form's name through the shared parameter.
                 myFormParameterStrA = Me.Name
                 Dim mFrm_language As New Frm_language : mFrm_language.Location = New Point(129, 101) : mFrm_language.ShowDialog()
+                myFormParameterStrA = ""
             End If
         End If
     End Sub
