@@ -200,6 +200,7 @@ Public Class Frm_seekcondition
                 Dim my_Language As New Frm_language
                 my_Language.Location = New System.Drawing.Point(myScreenX, myScreenY)
                 my_Language.ShowDialog()
+                myFormParameterStrA = ""
             End If
         End If
     End Sub
