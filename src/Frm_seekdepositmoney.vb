@@ -182,6 +182,7 @@ Public Class Frm_seekdepositmoney
             Dim vFrm As New Frm_language
             vFrm.Location = New Point(myScreenX, myScreenY)
             vFrm.ShowDialog()
+            myFormParameterStrA = ""
         End If
     End Sub
 
