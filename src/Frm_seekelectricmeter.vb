@@ -284,6 +284,7 @@ Public Class Frm_seekelectricmeter
                 F = New Frm_language
                 F.Location = New Point(myScreenX, myScreenY)
                 F.ShowDialog()
+                myFormParameterStrA = ""
             End If
 
         End If
