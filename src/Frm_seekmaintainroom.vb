@@ -195,6 +195,7 @@ Public Class Frm_seekmaintainroom
                 Dim xForm As New Frm_language()
                 xForm.Location = New Point(myScreenX, myScreenY)
                 xForm.ShowDialog()
+                myFormParameterStrA = ""
             End If
         End If
 
