@@ -147,6 +147,7 @@ Public Class Frm_seekpay
                 Dim xlang As New Frm_language
                 xlang.Location = New Point(myScreenX, myScreenY)
                 xlang.ShowDialog()
+                myFormParameterStrA = ""
             End If
         End If
     End Sub
