@@ -265,6 +265,7 @@ Public Class Frm_seekpermission
                 Dim newForm As New Frm_language
                 newForm.Location = New Point(myScreenX, myScreenY)
                 newForm.ShowDialog()
+                myFormParameterStrA = ""
             End If
 
         End If
