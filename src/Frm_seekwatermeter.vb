@@ -192,6 +192,7 @@ Public Class Frm_seekwatermeter
                 Dim mFrm As New Frm_language
                 mFrm.Location = New System.Drawing.Point(myScreenX, myScreenY)
                 mFrm.ShowDialog()
+                myFormParameterStrA = ""
             End If
             '-------------------------------------------------------------------------
         End If
