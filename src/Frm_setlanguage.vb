@@ -46,9 +46,8 @@ Public Class Frm_setlanguage
     End Sub
 
     ''' <summary>
-    ''' Replaces the Language line and keeps every other line as it is. ReadProgramOptionFile stops
-    ''' at the first blank line, so only a Language line above it is replaced; without one the new
-    ''' line goes first.
+    ''' Replaces the Language line and keeps every other line as it is; without one the new line
+    ''' goes first.
     ''' </summary>
     Private Sub SaveProgramOption(ByVal mCode As String)
         Dim mFileName As String = Application.StartupPath & "\ProgramOption.txt"
@@ -61,7 +60,6 @@ Public Class Frm_setlanguage
         End If
         '
         For I = 0 To mLines.Count - 1
-            If Trim(mLines(I)).Length = 0 Then Exit For
             If Trim(Split(mLines(I), "=")(0)) = "Language" Then
                 mLines(I) = "Language=" & mCode
                 mFound = True
