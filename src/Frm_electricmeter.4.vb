@@ -256,7 +256,7 @@ Partial Public Class Frm_electricmeter
                 ' plain difference is written, which here is zero or negative.
                 If mOldElectricmeter >= mMaxmeter Then
                     mElectricmeterunit = mElectricmeter - mOldElectricmeter
-                    If mElectricmeterunit <= 0.0 Then 'hard disk 99994 + 1
+                    If mElectricmeterunit < 0.0 Then 'hard disk 99994 + 1
                         mCurrentdigit = CType(CType(mOldElectricmeter, Integer), String).Length
                         pDblBase = 10 ^ CDbl(mCurrentdigit)
                         mElectricmeterunit = (pDblBase - mOldElectricmeter) + mElectricmeter
