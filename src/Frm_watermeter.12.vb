@@ -88,8 +88,8 @@ Partial Public Class Frm_watermeter
             If mYear < 2500 Then : mYear = mYear + 543 : End If
             mDateR1 = mAdapter.Tables("Arcardhead").Rows(0).Item("Begindaycontract")
             mDateR2 = mAdapter.Tables("Arcardhead").Rows(0).Item("Enddaycontract")
-            mDateV1 = Format("dd/MM/yyyy", "01" & "/" & CInt(ComboMonth.Text) & "/" & mYear)
-            mDateV2 = Format("dd/MM/yyyy", "01" & "/" & CInt(ComboMonth.Text) & "/" & mYear)
+            mDateV1 = CDate("01" & "/" & CInt(ComboMonth.Text) & "/" & mYear)
+            mDateV2 = CDate("01" & "/" & CInt(ComboMonth.Text) & "/" & mYear)
             ' For month 3 of 2567, mDateV2 stays at 1 March and mDateV1 becomes 1 April. Together
             ' they bound the selected billing month.
             mDateV1 = mDateV1.AddMonths(1)
