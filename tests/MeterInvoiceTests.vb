@@ -196,6 +196,17 @@ Public Class MeterInvoiceTests
         TypeCell(f.GridView, 1, "Roomcode", "R101")
         Assert.Contains(Msg(f, "mWarningMsg7"), Messages)
     End Sub
+    <Fact>
+    Public Sub Watermeter_RefreshKeepsTheSavedRowOfAClosedContract()
+        Start()
+        AddContract()
+        Query("Insert Into Watermeterhead (Payitem, Days, Usercode, Username) Values (@P, Now(), '001', 'Admin')", "@P", ThaiPayitem())
+        Query("Insert Into Watermeterdetail (Payitem, Roomcode, Arcarddoc, OldWatermeter, Watermeter, Watermeterunit, Waterrate, Watermoney) Values (@P, 'R101', 'CT00001', 100, 125, 25, 20, 500)", "@P", ThaiPayitem())
+        Query("Update Arcardhead Set Cardstatus = 'Y'")
+        Dim f As Frm_watermeter = Open(Of Frm_watermeter)("ToolsBtnWatermeter")
+        Press(f, "BtnSeekWater")
+        Assert.Equal(125D, Cell(f.GridView, 0, "Watermeter"))
+    End Sub
 #End Region
 
 #Region "34. Period expenses"
