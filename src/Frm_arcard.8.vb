@@ -275,7 +275,7 @@ Partial Public Class Frm_arcard
             myTr.Commit()
             mySqldr.close
             myConn.Close()
-            If myClearText = "Y" Then ClearText()
+            If myClearText = "Y" Then ClearText() Else Text = SetMode(mFormtext, "Edit")
         Catch ex As Exception
             MessageBox.Show(mErrorMsg & ex.Message, "Message", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Try
