@@ -258,7 +258,6 @@ Partial Public Class Frm_arcard
                 Catch
                 End Try
             Finally
-                Text = SetMode(mFormtext, "Add")
                 myConn.Close()
             End Try
         End If
