@@ -99,6 +99,7 @@ Partial Public Class Frm_arcard
 
                 If mCanopen = "N" Then
                     myConn.Close()
+                    Me.Close()
                 End If
             End If
             myConn.Close()
