@@ -324,6 +324,16 @@ Public Class MeterInvoiceTests
     End Sub
 
     <Fact>
+    Public Sub Calccard_ProcessingBillsATenantWhoseNameHasAnApostrophe()
+        Start()
+        AddContract()
+        Query("Update Arcardhead Set Docname = 'O''Neil'")
+        Dim f As Frm_calccard = Open(Of Frm_calccard)("BtnQ2")
+        Press(f, "ToolStripSave")
+        Assert.Equal("O'Neil", Scalar("Select Docname From Calccardhead"))
+    End Sub
+
+    <Fact>
     Public Sub Calccard_AProcessedPeriodIsRedoneInPlaceLeavesPaidCardsAndIsCancelledByDelete()
         Start()
         AddContract()
