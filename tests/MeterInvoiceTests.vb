@@ -436,6 +436,11 @@ Public Class MeterInvoiceTests
         Press(f, "ToolStripSave")
         Assert.Equal(Msg(f, "mWarningMsg5"), LastMessage())
         Assert.Equal(4203D, CDec(Scalar("Select Totalall From Calccardhead")))
+        ' With another month chosen, the paid invoice is still not cancelled.
+        f.ComboMonth.SelectedIndex = (f.ComboMonth.SelectedIndex + 1) Mod 12
+        Press(f, "ToolStripDel")
+        Assert.Equal(Msg(f, "mWarningMsg5"), LastMessage())
+        Assert.Equal(1L, CLng(Scalar("Select Count(*) From Arcarddetail")))
     End Sub
 
     <Fact>
