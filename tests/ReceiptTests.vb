@@ -585,6 +585,23 @@ Public Class ReceiptTests
         Assert.Equal(Msg(f, "mDeleteMsg"), LastMessage())
         Assert.Equal(0L, Scalar("Select Count(*) From Arcomplain"))
     End Sub
+
+    <Fact>
+    Public Sub Complaint_KeptOnScreenAfterSavingIsSavedAgainAsAnEdit()
+        Start()
+        Dim mClear As String = myClearText
+        myClearText = "N"
+        Try
+            Dim f As Frm_arcomplain = Complaint()
+            Press(f, "ToolStripSave")
+            f.TxtManagedes.Text = "ตักเตือนแล้ว"
+            Press(f, "ToolStripSave")
+            Assert.Equal(Msg(f, "mEditMsg"), LastMessage())
+            Assert.Equal("ตักเตือนแล้ว", Scalar("Select Managedes From Arcomplain"))
+        Finally
+            myClearText = mClear
+        End Try
+    End Sub
 #End Region
 
 #Region "Job 43: dashboard"
