@@ -242,14 +242,25 @@ Partial Public Class Frm_depositmoney
             mySqldr.Read()
 
             If mySqldr.HasRows = True Then
-                ' A room with an empty Refdoc leaves every field unchanged.
+                TxtRoomcode.Text = mySqldr.Item("Roomcode")
+                TxtArcarddoc.Text = ""
+                TxtDoccode.Text = ""
+                TxtDoctitle.Text = ""
+                TxtDocname.Text = ""
+                TxtDocaddr1.Text = ""
+                TxtDocaddr2.Text = ""
+                TxtDoctel.Text = ""
+                TxtDocemail.Text = ""
+                TxtDocidcard.Text = ""
+                TxtDocbranchcode.Text = ""
+                ' A room with an empty Refdoc shows its code with empty tenant fields.
                 If mySqldr.Item("Refdoc") <> "" Then
                     ' The first reader must be closed before the command runs again, because the
                     ' connection allows only one open reader.
                     mySqldr.Close()
                     Sql = "Select * From Arcardhead "
                     ' Only account cards with Cardstatus 'N' fill the tenant details. If no card
-                    ' matches, the fields keep their old values.
+                    ' matches, the tenant fields stay empty.
                     Sql += " Where Cardstatus='N' "
                     Sql += " And Roomcode=" & mParam & " "
                     Sql += " Order by Roomcode "
