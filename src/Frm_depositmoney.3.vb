@@ -82,7 +82,10 @@ Partial Public Class Frm_depositmoney
                 If mCandelete = "N" Then ToolStripDel.Enabled = False
                 If mCanprint = "N" Then ToolStripPrint.Enabled = False
                 If mCandesign = "N" Then ToolStripDesign.Enabled = False
-                If mCanopen = "N" Then myConn.Close()
+                If mCanopen = "N" Then
+                    myConn.Close()
+                    Me.Close()
+                End If
             End If
             myConn.Close()
         Catch ex As Exception
