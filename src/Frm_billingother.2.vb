@@ -152,7 +152,10 @@ Partial Public Class Frm_billingother
                 If mCanadd = "N" And mCanedit = "N" Then ToolStripSave.Enabled = False
                 If mCandelete = "N" Then ToolStripDel.Enabled = False
                 If mCanprint = "N" Then ToolStripPrint.Enabled = False
-                If mCanopen = "N" Then myConn.Close()
+                If mCanopen = "N" Then
+                    myConn.Close()
+                    Me.Close()
+                End If
             End If
             myConn.Close()
         Catch ex As Exception
