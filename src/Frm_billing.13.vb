@@ -57,7 +57,7 @@ Partial Public Class Frm_billing
                                         RunDigit(mySqldr.Item("Taxdocrun") + 1)
                 End If
             End If
-            mySqldr.Read()
+            mySqldr.Close()
             myConn.Close()
         Catch ex As Exception
             MessageBox.Show(mErrorMsg & ex.Message, "Message", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -96,11 +96,7 @@ Partial Public Class Frm_billing
     Private Sub BtnRemoveItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnRemoveItem.Click
         mChkLoop = False
         GridView.DeleteRow(GridView.FocusedRowHandle)
-        ' When the last row is removed, the totals are not recalculated and keep their previous
-        ' values.
-        If GridView.RowCount > 0 Then
-            CalcMoney()
-        End If
+        CalcMoney()
         mChkLoop = True
     End Sub
     ''' <summary>
