@@ -364,7 +364,7 @@ Partial Public Class Frm_billing
                     mSql &= "Totalinsure=" & TxtTotalinsure.Value & ","
                     mSql &= "Totalreducepercent=" & TxtTotalreducepercent.Value & ","
                     mSql &= "Totalreducemoney=" & TxtTotalreducemoney.Value & ","
-                    mSql &= "Totalall=" & TxtTotalamount.Value & ","
+                    mSql &= "Totalall=" & TxtTotalall.Value & ","
                     ' The paid amount is the sum of deposit, reserve, insurance, reduction and
                     ' grand total. For example, 1000 + 0 + 200 + 50 + 3000 gives 4250.
                     mSql &= "Totalpaymoney=" & TxtTotaldepositmoney.Value + TxtTotalreserve.Value + TxtTotalinsure.Value + TxtTotalreducemoney.Value + TxtTotalall.Value & ","
