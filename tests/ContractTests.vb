@@ -235,6 +235,20 @@ Public Class ContractTests
         Assert.Equal("C", Scalar("Select Accstatus From Accdatahead Where Totalpaymoney=700"))
     End Sub
 
+    ''' <summary>A refund that a rent receipt wrote (no journal of its own) is edited after a cash book is picked.</summary>
+    Private Shared Sub RefundOfARentReceiptIsEdited(Of T As Form)(ByVal mKind As String)
+        Start()
+        Dim f As T = MoneyScreen(Of T)(mKind)
+        SaveMoney(f, "TxtRecv" & mKind.ToLower, 2000)
+        Query("Insert Into " & mKind & "money (Docno, Refdoc, Days, Times, Roomcode, Arcarddoc, Pay" & mKind & ") Values ('X00002', 'RE00001', CurDate(), '10:00', 'R101', 'CT00001', 500)")
+        Type(f, "TxtDocno", "X00002")
+        WithDialog(Of Frm_seekbookcode)(Sub() Press(f, "BtnAddbook"), Sub(d) Pick(d, "Cash"))
+        CType(Member(f, "TxtPay" & mKind.ToLower), DevExpress.XtraEditors.CalcEdit).Value = 700
+        Press(f, "ToolStripSave")
+        Assert.Equal("2000/700/1300", Totals(mKind.ToLower))
+        Assert.Equal(0L, Scalar("Select Count(*) From Accdatahead Where Docno=''"))
+    End Sub
+
     ''' <summary>A document without a cash book, without a number, or with a number in use is refused.</summary>
     Private Shared Sub MoneyRefusals(Of T As Form)(ByVal mKind As String, ByVal mDocno As String)
         Start()
@@ -264,6 +278,11 @@ Public Class ContractTests
     End Sub
 
     <Fact>
+    Public Sub Reservemoney_RefundOfARentReceiptIsEdited()
+        RefundOfARentReceiptIsEdited(Of Frm_reservemoney)("Reserve")
+    End Sub
+
+    <Fact>
     Public Sub Reservemoney_RefusesNoBookNoNumberAndANumberInUse()
         MoneyRefusals(Of Frm_reservemoney)("Reserve", "RS00001")
     End Sub
@@ -279,6 +298,11 @@ Public Class ContractTests
     End Sub
 
     <Fact>
+    Public Sub Depositmoney_RefundOfARentReceiptIsEdited()
+        RefundOfARentReceiptIsEdited(Of Frm_depositmoney)("Deposit")
+    End Sub
+
+    <Fact>
     Public Sub Depositmoney_RefusesNoBookNoNumberAndANumberInUse()
         MoneyRefusals(Of Frm_depositmoney)("Deposit", "DP00001")
     End Sub
@@ -291,6 +315,11 @@ Public Class ContractTests
     <Fact>
     Public Sub Insuremoney_RefundIsEditedAndDeleted()
         RefundIsEditedAndDeleted(Of Frm_insuremoney, Frm_seekinsuremoney)("Insure", "5002")
+    End Sub
+
+    <Fact>
+    Public Sub Insuremoney_RefundOfARentReceiptIsEdited()
+        RefundOfARentReceiptIsEdited(Of Frm_insuremoney)("Insure")
     End Sub
 
     <Fact>
