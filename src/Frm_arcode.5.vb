@@ -303,7 +303,7 @@ Partial Public Class Frm_arcode
             ' rows. Rows 1 and 3 filled with row 2 blank store Items 1 and 3.
             For i = 0 To GridView.RowCount - 1
                 ' Rows with no contact name are skipped entirely.
-                If Trim$(GridView.GetFocusedRowCellValue("Contractname")).Length > 0 Then
+                If Trim$("" & GridView.GetFocusedRowCellValue("Contractname")).Length > 0 Then
                     vTxt = "Insert Into Arcontract(Arcode,Items,Contractidcard,Contracttitle,Contractname,Contractrelation,"
                     vTxt = vTxt & " Contractaddr1, Contractaddr2,Contracttel,Contractemail,Contractcomment) "
 
@@ -344,7 +344,7 @@ Partial Public Class Frm_arcode
             For j = 0 To GridViewCar.RowCount - 1
                 ' Rows with no registration number are skipped, and Items keeps the grid position
                 ' as in the contact loop.
-                If Trim$(GridViewCar.GetFocusedRowCellValue("Carregno")).Length > 0 Then
+                If Trim$("" & GridViewCar.GetFocusedRowCellValue("Carregno")).Length > 0 Then
                     vTxt = "Insert Into Arcar(Arcode,Items,Cartype,Carregno,Carbrand,Carclass,"
                     vTxt = vTxt & " Carcolor,Caroccupant,Cardocref,Cardocpath) "
 
@@ -360,7 +360,7 @@ Partial Public Class Frm_arcode
                         .Parameters.AddWithValue("@Arcode", TxtArcode.Text)
                         .Parameters.AddWithValue("@Items", j + 1)
                         ' Only the first character of the car type text is stored.
-                        .Parameters.AddWithValue("@Cartype", "" & Mid$(GridViewCar.GetFocusedRowCellValue("Cartype"), 1, 1))
+                        .Parameters.AddWithValue("@Cartype", "" & Mid$("" & GridViewCar.GetFocusedRowCellValue("Cartype"), 1, 1))
                         .Parameters.AddWithValue("@Carregno", "" & GridViewCar.GetFocusedRowCellValue("Carregno"))
                         .Parameters.AddWithValue("@Carbrand", "" & GridViewCar.GetFocusedRowCellValue("Carbrand"))
                         .Parameters.AddWithValue("@Carclass", "" & GridViewCar.GetFocusedRowCellValue("Carclass"))
