@@ -410,6 +410,23 @@ Public Class CodeTableTests
         Assert.Equal(0L, Scalar("Select (Select Count(*) From Arcode) + (Select Count(*) From Arcontract) + (Select Count(*) From Arcar)"))
         NoErrorShown()
     End Sub
+
+    <Fact>
+    Public Sub Arcode_StoredContactWithoutName_EditStillSaved()
+        Start()
+        Dim mTenant As Frm_arcode = Open(Of Frm_arcode)("ToolsBtnArcode")
+        Press(mTenant, "BtnRundoc")
+        Dim mCode As String = mTenant.TxtArcode.Text
+        mTenant.TxtArname.Text = "Somchai"
+        Press(mTenant, "ToolStripSave")
+        ' A stored contact row whose name is NULL is loaded with the tenant and skipped on saving.
+        Query("Insert Into Arcontract (Arcode, Items, Contractname) Values (@Arcode, 1, NULL)", "@Arcode", mCode)
+        ChooseInSeek(Of Frm_seekarcode)(mTenant, "BtnSeek", "Arcode", mCode)
+        mTenant.TxtArname.Text = "Somsak"
+        Press(mTenant, "ToolStripSave")
+        Assert.Equal("Somsak", Scalar("Select Arname From Arcode"))
+        NoErrorShown()
+    End Sub
 #End Region
 
 #Region "Job 26: suppliers"
