@@ -362,6 +362,17 @@ Public Class CodeTableTests
     End Sub
 
     <Fact>
+    Public Sub Nationcode_StoredCodeNotChangedWithoutEditRight()
+        Start()
+        Query("Insert Into Nationcode (Nationcode) Values ('Thai')")
+        Query("Insert Into Permission (Usercode, Formname, Canopen, Canadd, Canedit, Candelete, Canprint, Candesign) Values ('001', 'Frm_nationcode', 'Y', 'Y', 'N', 'Y', 'Y', 'Y')")
+        Dim mList As Frm_nationcode = Open(Of Frm_nationcode)("mnuNationcode")
+        SetCell(mList.GridView, 0, "Nationcode", "Lao")
+        Press(mList, "ToolStripSave")
+        Assert.Equal({"Thai"}, Rows("Select Nationcode From Nationcode"))
+    End Sub
+
+    <Fact>
     Public Sub Occcode_ListSavedAndListedInArcode_RemovedRowDropped()
         Start()
         Dim mList As Frm_occcode = SaveList(Of Frm_occcode)("mnuOcccode", "Occcode", "Teacher", "Nurse")
