@@ -320,6 +320,11 @@ Public Class CodeTableTests
         Press(mAcc, "ToolStripDel")
         Assert.Equal("ไม่สามารถลบข้อมูลนี้ได้เนื่องจาก เป็นเลขบัญชีหลัก !", LastMessage())
         Assert.Equal(10L, Scalar("Select Count(*) From Acccode"))
+        ' Nor when its code is typed over a loaded general code (4100) before Delete.
+        ChooseInSeek(Of Frm_seekacccode)(mAcc, "BtnSeek", "Acccode", "4100")
+        mAcc.TxtAcccode.Text = "4001"
+        Press(mAcc, "ToolStripDel")
+        Assert.Equal(10L, Scalar("Select Count(*) From Acccode"))
         ' An expense code of the general type 20 is renamed through Edit and can be deleted.
         Press(mAcc, "ToolStripClear")
         mAcc.TxtAcccode.Text = "5000"
