@@ -374,10 +374,11 @@ Public Class ReceiptTests
         Start()
         Dim f As Frm_accdata = AccountEntry()
         Assert.Equal("เงินสด", f.TxtBookdes.Text)
+        f.TxtRefdoc.Text = "INV\01"
         Press(f, "ToolStripSave")
 
         Dim h As DataRow = Query("Select * From Accdatahead").Rows(0)
-        Assert.Equal({"AC00001", "B01", "Frm_accdata", "N"}, {h("Docno"), h("Bookcode"), h("Frmsrc"), h("Accstatus")})
+        Assert.Equal({"AC00001", "B01", "Frm_accdata", "N", "INV\01"}, {h("Docno"), h("Bookcode"), h("Frmsrc"), h("Accstatus"), h("Refdoc")})
         Assert.Equal({500D, 300D}, {CDec(h("Totalrecvmoney")), CDec(h("Totalpaymoney"))})
         Assert.Equal(300D, CDec(Scalar("Select Paymoney From Accdatadetail Where Docno='AC00001' And Acccode='5100'")))
 
