@@ -239,6 +239,20 @@ Public Class MeterInvoiceTests
     End Sub
 
     <Fact>
+    Public Sub Otherpay_ChargesTypedBeforeTheRoomAllTakeTheContractsTax()
+        Start()
+        AddContract()
+        Query("Update Arcardhead Set Taxtype = '2', Taxrate = 10")
+        Query("Insert Into Acccode (Acccode, Accdes, Acctype, Paytype, Usecount, Paymoney, Taxcalc) Values ('4100', 'Key card', '1', '10', 'Card', 150, 'Y')")
+        Dim f As Frm_otherpay = Open(Of Frm_otherpay)("ToolsBtnOtherpay")
+        TypeCell(f.GridView, 0, "Acccode", "4100")
+        TypeCell(f.GridView, 1, "Acccode", "4100")
+        f.TxtRoomcode.Text = "R101"
+        LeaveBox(f, "TxtRoomcode_Leave")
+        Assert.Equal({165D, 165D, 330D}, {Cell(f.GridView, 0, "Amount"), Cell(f.GridView, 1, "Amount"), f.TxtTotalamount.Value})
+    End Sub
+
+    <Fact>
     Public Sub Otherpay_RefusesAMissingNumberChargeOrRoomAndANumberInUse()
         Start()
         AddContract()
