@@ -69,6 +69,7 @@ Partial Public Class Frm_accdata
                 If mCandelete = "N" Then ToolStripDel.Enabled = False
                 If mCanprint = "N" Then ToolStripPrint.Enabled = False
                 If mCandesign = "N" Then ToolStripDesign.Enabled = False
+                If mCanopen = "N" Then Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
                 If mCanopen = "N" Then myConn.Close()                       'conn อยู่ใน Module ใช้ของผมเลยไม่ต้องแยก sqlconn oleconn
             End If
             myConn.Close()                      'conn อยู่ใน Module ใช้ของผมเลยไม่ต้องแยก sqlconn oleconn
