@@ -401,7 +401,7 @@ Public Class Frm_repbillingdetail
                 mySQL = "Select * From View_billing "
                 ' Builds the period key as year-month from the first two characters of the month
                 ' item. For example, year 2567 with "03" gives '2567-03'.
-                mySQL = mySQL & " Where Payitem = '" & TxtYear.Text & "-" & Mid(ComboMonth.Text, 1, 2) & "' "
+                mySQL = mySQL & " Where Payitem = " & ParamMark("Payitem") & " "
                 mySQL = mySQL & " And Billingstatus= 'N' "
                 mySQL = mySQL & " And Refdoctype= '1' "
                 mySQL = mySQL & " Order By Days,Docno,Roomcode,Arcarddoc,Payitem "
@@ -417,6 +417,7 @@ Public Class Frm_repbillingdetail
                         myAdapter = New MySql.Data.MySqlClient.MySqlDataAdapter
                         myAdapter.SelectCommand = New MySql.Data.MySqlClient.MySqlCommand(mySQL, myConn)
                 End Select
+                AddParam(myAdapter.SelectCommand, "Payitem", TxtYear.Text & "-" & Mid(ComboMonth.Text, 1, 2))
 
                 Dim myDataSet As New DataSet
                 myAdapter.Fill(myDataSet, "View_billing")
@@ -1071,6 +1072,7 @@ Public Class Frm_repbillingdetail
         TxtYear.Text = Year(Date.Now)
         TxtYear.Visible = False
         ComboMonth.Visible = False
+        ComboTaxtype.Visible = False
         BtnSeekbegin.Visible = True
         BtnSeekend.Visible = True
         ProgressBar.Visible = False
