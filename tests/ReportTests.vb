@@ -171,6 +171,18 @@ Public Class ReportTests
                      {CDec(r("Totalalls")), CDec(r("Totalremains")), CDec(r("Roomprices")), CDec(r("Waters")), CDec(r("Electrics")), CDec(r("Others")), CDec(r("Period"))})
     End Sub
 
+    <Fact>
+    Public Sub Reparcardremain_AmountInWordsOnEveryOverdueRow()
+        Start()
+        Query("Insert Into Arcardhead (Arcarddoc, Roomcode, Docname, Cardstatus) Values ('CT01', 'R101', 'Ann', 'N')")
+        AddDueItem("CT01", "R101", "2024-02", "2024-02-05", "IV01", "N", 3000, 100, 300)
+        AddDueItem("CT01", "R101", "2024-03", "2024-03-05", "IV02", "N", 3000, 200, 400)
+        Dim f As Frm_reparcardremain = Open(Of Frm_reparcardremain)("mnuReparcardremain")
+        f.RadioButton08.Checked = True
+        f.TxtDays.DateTime = New Date(2024, 3, 31)
+        Assert.Equal({ThaiBaht(3400D), ThaiBaht(3600D)}, Column(PrintReport(f), "Thaibaht"))
+    End Sub
+
     ' ---------------------------------------------------------------- 46 receipts
 
     <Fact>
