@@ -316,9 +316,9 @@ Partial Public Class Frm_electricmeter
                 ' The built rows exist only in myDs2; nothing is written to the database here.
                 GridControl.DataSource = myDs2.Tables("Electricmeterdetail")
             Else
-                ' For a saved sheet, every card is checked again, and only those with a saved
-                ' detail row for this month are shown. They carry the saved values and the card's
-                ' current Electrictype.
+                ' For a saved sheet, every card is checked again. Those with a saved detail row for
+                ' this month carry the saved values and the card's current Electrictype; active
+                ' cards without one get a fresh row.
                 If myDs.Tables("Electricmeterdetail").Rows.Count > 0 Then
                     GridControl.DataSource = myDs.Tables("Electricmeterdetail")
                     mySql = "Select Electricmeterdetail.*, Roomcode As Electrictype From Electricmeterdetail Where Payitem='XXXXBLANKXXX' "
@@ -417,8 +417,8 @@ Partial Public Class Frm_electricmeter
                                         .Connection = myConn : mySqldr = .ExecuteReader
                                     End With
                                     mySqldr.Read()
-                                    ' A card with no saved row for this month is left out of the
-                                    ' rebuilt table.
+                                    ' An active card with no saved row for this month gets a fresh
+                                    ' row, as on a new sheet.
                                     If mySqldr.HasRows = True Then
                                         mydr = myDs2.Tables("Electricmeterdetail").NewRow
                                         mydr("Roomcode") = myDs.Tables("Arcardhead").Rows(myR).Item("Roomcode")
@@ -432,8 +432,36 @@ Partial Public Class Frm_electricmeter
                                         ' row.
                                         mydr("Electrictype") = myDs.Tables("Arcardhead").Rows(myR).Item("Electrictype")
                                         myDs2.Tables("Electricmeterdetail").Rows.Add(mydr)
-                                    Else
+                                    ElseIf myDs.Tables("Arcardhead").Rows(myR).Item("Cardstatus") = "N" And myDs.Tables("Arcardhead").Rows(myR).Item("Electrictype") <> "4" Then
                                         mySqldr.Close()
+                                        myCmd.Parameters.Clear()
+                                        mySql = "Select * From Arcardelectric "
+                                        mySql = mySql & " Where Arcarddoc=" & QueryParamMark("Arcarddoc") & " "
+                                        mySql = mySql & " And Roomcode=" & QueryParamMark("Roomcode") & " "
+                                        mySql = mySql & " And Items=" & ItemNo & " "
+                                        AddQueryParam(myCmd, "Arcarddoc", myDs.Tables("Arcardhead").Rows(myR).Item("Arcarddoc"))
+                                        AddQueryParam(myCmd, "Roomcode", myDs.Tables("Arcardhead").Rows(myR).Item("Roomcode"))
+                                        With myCmd
+                                            .CommandType = CommandType.Text : .CommandText = mySql
+                                            .Connection = myConn : mySqldr = .ExecuteReader
+                                        End With
+                                        mySqldr.Read()
+                                        mydr = myDs2.Tables("Electricmeterdetail").NewRow
+                                        mydr("Roomcode") = myDs.Tables("Arcardhead").Rows(myR).Item("Roomcode")
+                                        mydr("Arcarddoc") = myDs.Tables("Arcardhead").Rows(myR).Item("Arcarddoc")
+                                        mydr("OldElectricmeter") = If(mySqldr.HasRows, mySqldr.Item("Electricendno"), myDs.Tables("Arcardhead").Rows(myR).Item("Electricbegin"))
+                                        mydr("Electricmeter") = 0
+                                        mydr("Electricmeterunit") = 0.0
+                                        mydr("Electricrate") = 0.0
+                                        If myDs.Tables("Arcardhead").Rows(myR).Item("Electrictype") = 1 Then
+                                            mydr("Electricmoney") = 0.0
+                                        ElseIf myDs.Tables("Arcardhead").Rows(myR).Item("Electrictype") = 2 Then
+                                            mydr("Electricmoney") = myDs.Tables("Arcardhead").Rows(myR).Item("Electricfixrate")
+                                        ElseIf myDs.Tables("Arcardhead").Rows(myR).Item("Electrictype") = 3 Then
+                                            mydr("Electricmoney") = 0.0
+                                        End If
+                                        mydr("Electrictype") = myDs.Tables("Arcardhead").Rows(myR).Item("Electrictype")
+                                        myDs2.Tables("Electricmeterdetail").Rows.Add(mydr)
                                     End If
                                     mySqldr.Close()
                                 Else
