@@ -140,6 +140,20 @@ Public Class MeterInvoiceTests
         Assert.Equal(Msg(f, "mWarningMsg4"), LastMessage())
         Assert.Equal(0L, CLng(Scalar("Select Count(*) From Electricmeterhead")))
     End Sub
+
+    <Fact>
+    Public Sub Electricmeter_RefreshGivesAContractAddedAfterTheSaveARow()
+        Start()
+        AddContract()
+        Query("Insert Into Electricmeterhead (Payitem, Days, Usercode, Username) Values (@P, Now(), '001', 'Admin')", "@P", ThaiPayitem())
+        Query("Insert Into Electricmeterdetail (Payitem, Roomcode, Arcarddoc, OldElectricmeter, Electricmeter, Electricmeterunit, Electricrate, Electricmoney) Values (@P, 'R101', 'CT00001', 500, 620, 120, 8, 960)", "@P", ThaiPayitem())
+        AddContract("CT00002", "R102", mElectrictype:="2")
+        Dim f As Frm_electricmeter = Open(Of Frm_electricmeter)("ToolsBtnElectricmeter")
+        Press(f, "BtnSeekelectric")
+        Assert.Equal(620D, Cell(f.GridView, 0, "Electricmeter"))
+        Assert.Equal("CT00002", f.GridView.GetRowCellValue(1, "Arcarddoc"))
+        Assert.Equal({500D, 200D}, {Cell(f.GridView, 1, "OldElectricmeter"), Cell(f.GridView, 1, "Electricmoney")})
+    End Sub
 #End Region
 
 #Region "33. Water meter readings"
