@@ -320,6 +320,11 @@ Public Class CodeTableTests
         Press(mAcc, "ToolStripDel")
         Assert.Equal("ไม่สามารถลบข้อมูลนี้ได้เนื่องจาก เป็นเลขบัญชีหลัก !", LastMessage())
         Assert.Equal(10L, Scalar("Select Count(*) From Acccode"))
+        ' Nor when its code is typed over a loaded general code (4100) before Delete.
+        ChooseInSeek(Of Frm_seekacccode)(mAcc, "BtnSeek", "Acccode", "4100")
+        mAcc.TxtAcccode.Text = "4001"
+        Press(mAcc, "ToolStripDel")
+        Assert.Equal(10L, Scalar("Select Count(*) From Acccode"))
         ' An expense code of the general type 20 is renamed through Edit and can be deleted.
         Press(mAcc, "ToolStripClear")
         mAcc.TxtAcccode.Text = "5000"
@@ -359,6 +364,17 @@ Public Class CodeTableTests
         Press(mList, "ToolStripSave")
         Assert.Equal({WarningMsg}, Messages)
         NoErrorShown()
+    End Sub
+
+    <Fact>
+    Public Sub Nationcode_StoredCodeNotChangedWithoutEditRight()
+        Start()
+        Query("Insert Into Nationcode (Nationcode) Values ('Thai')")
+        Query("Insert Into Permission (Usercode, Formname, Canopen, Canadd, Canedit, Candelete, Canprint, Candesign) Values ('001', 'Frm_nationcode', 'Y', 'Y', 'N', 'Y', 'Y', 'Y')")
+        Dim mList As Frm_nationcode = Open(Of Frm_nationcode)("mnuNationcode")
+        SetCell(mList.GridView, 0, "Nationcode", "Lao")
+        Press(mList, "ToolStripSave")
+        Assert.Equal({"Thai"}, Rows("Select Nationcode From Nationcode"))
     End Sub
 
     <Fact>
@@ -408,6 +424,23 @@ Public Class CodeTableTests
         Assert.NotNull(mTenant.Picture.Image)
         Press(mTenant, "ToolStripDel")
         Assert.Equal(0L, Scalar("Select (Select Count(*) From Arcode) + (Select Count(*) From Arcontract) + (Select Count(*) From Arcar)"))
+        NoErrorShown()
+    End Sub
+
+    <Fact>
+    Public Sub Arcode_StoredContactWithoutName_EditStillSaved()
+        Start()
+        Dim mTenant As Frm_arcode = Open(Of Frm_arcode)("ToolsBtnArcode")
+        Press(mTenant, "BtnRundoc")
+        Dim mCode As String = mTenant.TxtArcode.Text
+        mTenant.TxtArname.Text = "Somchai"
+        Press(mTenant, "ToolStripSave")
+        ' A stored contact row whose name is NULL is loaded with the tenant and skipped on saving.
+        Query("Insert Into Arcontract (Arcode, Items, Contractname) Values (@Arcode, 1, NULL)", "@Arcode", mCode)
+        ChooseInSeek(Of Frm_seekarcode)(mTenant, "BtnSeek", "Arcode", mCode)
+        mTenant.TxtArname.Text = "Somsak"
+        Press(mTenant, "ToolStripSave")
+        Assert.Equal("Somsak", Scalar("Select Arname From Arcode"))
         NoErrorShown()
     End Sub
 #End Region

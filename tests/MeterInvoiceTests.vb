@@ -140,6 +140,20 @@ Public Class MeterInvoiceTests
         Assert.Equal(Msg(f, "mWarningMsg4"), LastMessage())
         Assert.Equal(0L, CLng(Scalar("Select Count(*) From Electricmeterhead")))
     End Sub
+
+    <Fact>
+    Public Sub Electricmeter_RefreshGivesAContractAddedAfterTheSaveARow()
+        Start()
+        AddContract()
+        Query("Insert Into Electricmeterhead (Payitem, Days, Usercode, Username) Values (@P, Now(), '001', 'Admin')", "@P", ThaiPayitem())
+        Query("Insert Into Electricmeterdetail (Payitem, Roomcode, Arcarddoc, OldElectricmeter, Electricmeter, Electricmeterunit, Electricrate, Electricmoney) Values (@P, 'R101', 'CT00001', 500, 620, 120, 8, 960)", "@P", ThaiPayitem())
+        AddContract("CT00002", "R102", mElectrictype:="2")
+        Dim f As Frm_electricmeter = Open(Of Frm_electricmeter)("ToolsBtnElectricmeter")
+        Press(f, "BtnSeekelectric")
+        Assert.Equal(620D, Cell(f.GridView, 0, "Electricmeter"))
+        Assert.Equal("CT00002", f.GridView.GetRowCellValue(1, "Arcarddoc"))
+        Assert.Equal({500D, 200D}, {Cell(f.GridView, 1, "OldElectricmeter"), Cell(f.GridView, 1, "Electricmoney")})
+    End Sub
 #End Region
 
 #Region "33. Water meter readings"
@@ -196,6 +210,17 @@ Public Class MeterInvoiceTests
         TypeCell(f.GridView, 1, "Roomcode", "R101")
         Assert.Contains(Msg(f, "mWarningMsg7"), Messages)
     End Sub
+    <Fact>
+    Public Sub Watermeter_RefreshKeepsTheSavedRowOfAClosedContract()
+        Start()
+        AddContract()
+        Query("Insert Into Watermeterhead (Payitem, Days, Usercode, Username) Values (@P, Now(), '001', 'Admin')", "@P", ThaiPayitem())
+        Query("Insert Into Watermeterdetail (Payitem, Roomcode, Arcarddoc, OldWatermeter, Watermeter, Watermeterunit, Waterrate, Watermoney) Values (@P, 'R101', 'CT00001', 100, 125, 25, 20, 500)", "@P", ThaiPayitem())
+        Query("Update Arcardhead Set Cardstatus = 'Y'")
+        Dim f As Frm_watermeter = Open(Of Frm_watermeter)("ToolsBtnWatermeter")
+        Press(f, "BtnSeekWater")
+        Assert.Equal(125D, Cell(f.GridView, 0, "Watermeter"))
+    End Sub
 #End Region
 
 #Region "34. Period expenses"
@@ -225,6 +250,20 @@ Public Class MeterInvoiceTests
         Assert.Equal({"4100", "10"}, {mLine("Acccode"), mLine("Paytype")})
         Assert.Equal({2D, 150D, 300D}, {CDec(mLine("Quan")), CDec(mLine("Price")), CDec(mLine("Amount"))})
         Assert.Equal(1, CInt(Scalar("Select Otherpaydocrun From Docno")))
+    End Sub
+
+    <Fact>
+    Public Sub Otherpay_ChargesTypedBeforeTheRoomAllTakeTheContractsTax()
+        Start()
+        AddContract()
+        Query("Update Arcardhead Set Taxtype = '2', Taxrate = 10")
+        Query("Insert Into Acccode (Acccode, Accdes, Acctype, Paytype, Usecount, Paymoney, Taxcalc) Values ('4100', 'Key card', '1', '10', 'Card', 150, 'Y')")
+        Dim f As Frm_otherpay = Open(Of Frm_otherpay)("ToolsBtnOtherpay")
+        TypeCell(f.GridView, 0, "Acccode", "4100")
+        TypeCell(f.GridView, 1, "Acccode", "4100")
+        f.TxtRoomcode.Text = "R101"
+        LeaveBox(f, "TxtRoomcode_Leave")
+        Assert.Equal({165D, 165D, 330D}, {Cell(f.GridView, 0, "Amount"), Cell(f.GridView, 1, "Amount"), f.TxtTotalamount.Value})
     End Sub
 
     <Fact>
@@ -310,6 +349,16 @@ Public Class MeterInvoiceTests
         Assert.Equal({"IV00001", ThaiPayitem(), "N"}, {mDebt("Calccarddoc"), mDebt("Payitem"), mDebt("Paystatus")})
         Assert.Equal(4820D, CDec(mDebt("Totalremain")))
         Assert.Equal("IV00001", f.GridView.GetRowCellValue(0, "Docno"))
+    End Sub
+
+    <Fact>
+    Public Sub Calccard_ProcessingBillsATenantWhoseNameHasAnApostrophe()
+        Start()
+        AddContract()
+        Query("Update Arcardhead Set Docname = 'O''Neil'")
+        Dim f As Frm_calccard = Open(Of Frm_calccard)("BtnQ2")
+        Press(f, "ToolStripSave")
+        Assert.Equal("O'Neil", Scalar("Select Docname From Calccardhead"))
     End Sub
 
     <Fact>
@@ -415,6 +464,11 @@ Public Class MeterInvoiceTests
         Press(f, "ToolStripSave")
         Assert.Equal(Msg(f, "mWarningMsg5"), LastMessage())
         Assert.Equal(4203D, CDec(Scalar("Select Totalall From Calccardhead")))
+        ' With another month chosen, the paid invoice is still not cancelled.
+        f.ComboMonth.SelectedIndex = (f.ComboMonth.SelectedIndex + 1) Mod 12
+        Press(f, "ToolStripDel")
+        Assert.Equal(Msg(f, "mWarningMsg5"), LastMessage())
+        Assert.Equal(1L, CLng(Scalar("Select Count(*) From Arcarddetail")))
     End Sub
 
     <Fact>

@@ -374,10 +374,11 @@ Public Class ReceiptTests
         Start()
         Dim f As Frm_accdata = AccountEntry()
         Assert.Equal("เงินสด", f.TxtBookdes.Text)
+        f.TxtRefdoc.Text = "INV\01"
         Press(f, "ToolStripSave")
 
         Dim h As DataRow = Query("Select * From Accdatahead").Rows(0)
-        Assert.Equal({"AC00001", "B01", "Frm_accdata", "N"}, {h("Docno"), h("Bookcode"), h("Frmsrc"), h("Accstatus")})
+        Assert.Equal({"AC00001", "B01", "Frm_accdata", "N", "INV\01"}, {h("Docno"), h("Bookcode"), h("Frmsrc"), h("Accstatus"), h("Refdoc")})
         Assert.Equal({500D, 300D}, {CDec(h("Totalrecvmoney")), CDec(h("Totalpaymoney"))})
         Assert.Equal(300D, CDec(Scalar("Select Paymoney From Accdatadetail Where Docno='AC00001' And Acccode='5100'")))
 
@@ -584,6 +585,23 @@ Public Class ReceiptTests
         Press(f, "ToolStripDel")
         Assert.Equal(Msg(f, "mDeleteMsg"), LastMessage())
         Assert.Equal(0L, Scalar("Select Count(*) From Arcomplain"))
+    End Sub
+
+    <Fact>
+    Public Sub Complaint_KeptOnScreenAfterSavingIsSavedAgainAsAnEdit()
+        Start()
+        Dim mClear As String = myClearText
+        myClearText = "N"
+        Try
+            Dim f As Frm_arcomplain = Complaint()
+            Press(f, "ToolStripSave")
+            f.TxtManagedes.Text = "ตักเตือนแล้ว"
+            Press(f, "ToolStripSave")
+            Assert.Equal(Msg(f, "mEditMsg"), LastMessage())
+            Assert.Equal("ตักเตือนแล้ว", Scalar("Select Managedes From Arcomplain"))
+        Finally
+            myClearText = mClear
+        End Try
     End Sub
 #End Region
 
