@@ -5,9 +5,10 @@ Imports MySql.Data.MySqlClient
 
 ''' <summary>
 ''' Database connection settings. Shows and saves DatabaseOption.txt beside the program, one value
-''' a line in the order TimerLogin_Tick (Frm_main.3.vb) reads them: type (0 Access, 1 SQL Server,
-''' 2 MySQL), database file, server, database, user, password, connect flag (0 = do not connect),
-''' integrated security ("S" = user and password, anything else = Windows login).
+''' a line in the order TimerLogin_Tick (Frm_main.LanguageFileAndTimers.vb) reads them: type
+''' (0 Access, 1 SQL Server, 2 MySQL), database file, server, database, user, password, connect
+''' flag (0 = do not connect), integrated security ("S" = user and password, anything else =
+''' Windows login).
 ''' </summary>
 Public Class Frm_datalogin
 

@@ -2,8 +2,8 @@ Imports System.IO
 
 ''' <summary>
 ''' Chooses the program's language (TH, EN or OT). The choice goes into ProgramOption.txt as the
-''' line Language=.. that ReadProgramOptionFile (Frm_main.2.vb) reads at start, and into myLanguage,
-''' which every screen opened after this reads.
+''' line Language=.. that ReadProgramOptionFile (Frm_main.LoadOptionsAndLanguage.vb) reads at
+''' start, and into myLanguage, which every screen opened after this reads.
 ''' </summary>
 Public Class Frm_setlanguage
 
