@@ -23,8 +23,8 @@ Partial Public Class Frm_arcard
                     End If
 
                 Case "Price"
-                    Dim MyString1 As Decimal = If(IsDBNull(e.Value), 0D, e.Value)
-                    If Not Trim(MyString1) = "-" Then
+                    Dim MyPrice As Decimal = If(IsDBNull(e.Value), 0D, e.Value)
+                    If Not Trim(MyPrice) = "-" Then
                         Calcmoney()
                     End If
 
