@@ -15,7 +15,7 @@ Partial Public Class Frm_personcode
 
     Private Sub SetLanguage()
 
-        Dim Filename As String
+        Dim strTag As String
 
         ' The file name comes from the form's Name, so renaming the form changes which language
         ' file is read.
@@ -37,32 +37,32 @@ Partial Public Class Frm_personcode
                     ' Fields are split on commas with no quoting, so a caption containing a comma
                     ' spills into extra fields.
                     strs = Split(s, ",")
-                    Filename = Trim(strs(0))
+                    strTag = Trim(strs(0))
 
 
                     ' The first field is the record tag; lines with an unknown tag are ignored.
-                    If Filename = "LAB" Or Filename = "BTN" Or Filename = "CHB" Or Filename = "TOT" Or Filename = "GRB" Or Filename = "TAB" Then
+                    If strTag = "LAB" Or strTag = "BTN" Or strTag = "CHB" Or strTag = "TOT" Or strTag = "GRB" Or strTag = "TAB" Then
                         Call ShowLangText(Me, TabControl, ToolTip, strs)
                     End If
 
-                    If Filename = "RBT" Then
+                    If strTag = "RBT" Then
                         Call ShowLangRadio(Me, TabControl, strs)
                     End If
 
-                    If Filename = "CMB" Then
+                    If strTag = "CMB" Then
                         Call ShowLangCombo(Me, TabControl, strs)
                     End If
 
-                    If Filename = "FRM" Then
+                    If strTag = "FRM" Then
                         Call ShowLangForm(Me, strs)
                     End If
 
-                    If Filename = "TST" Or Filename = "TSP" Then
+                    If strTag = "TST" Or strTag = "TSP" Then
                         Call ShowLangToolStrip(Me, strs)
 
                     End If
 
-                    If Filename = "MSG" Then
+                    If strTag = "MSG" Then
                         ' MSG lines need a second field; a bare "MSG" line throws when strs(1) is
                         ' read.
                         If strs(1) = "ADD" Then mAddMsg = ShowLangMSG(strs(1), strs)
