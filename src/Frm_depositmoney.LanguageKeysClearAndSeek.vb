@@ -7,7 +7,7 @@ Partial Public Class Frm_depositmoney
     Inherits System.Windows.Forms.Form
 
     Private Sub SetLanguage()
-        Dim LangPath, IsLabel As String
+        Dim LangPath, LineTag As String
         LangPath = Application.StartupPath + "\Language\" + Me.Name + ".ns"
         If Not System.IO.File.Exists(LangPath) Then Exit Sub
         Using objReader As System.IO.StreamReader = System.IO.File.OpenText(LangPath)
@@ -15,15 +15,15 @@ Partial Public Class Frm_depositmoney
             TextLine = objReader.ReadLine()
             Do Until TextLine Is Nothing
                 Dim TextLineArray As String() = Split(TextLine, ",")
-                IsLabel = Trim(TextLineArray(0))
-                If IsLabel = "LAB" Or IsLabel = "BTN" Or IsLabel = "CHB" Or IsLabel = "TOT" Or IsLabel = "GRB" Or IsLabel = "TAB" Then
+                LineTag = Trim(TextLineArray(0))
+                If LineTag = "LAB" Or LineTag = "BTN" Or LineTag = "CHB" Or LineTag = "TOT" Or LineTag = "GRB" Or LineTag = "TAB" Then
                     ShowLangText(Me, Me.TabControl, Me.ToolTip, TextLineArray)
                 End If
-                If IsLabel = "RBT" Then ShowLangRadio(Me, Me.TabControl, TextLineArray)
-                If IsLabel = "FRM" Then ShowLangForm(Me, TextLineArray)
-                If IsLabel = "CMB" Then ShowLangCombo(Me, Me.TabControl, TextLineArray)
-                If IsLabel = "TST" Or IsLabel = "TSP" Then ShowLangToolStrip(Me, TextLineArray)
-                If IsLabel = "MSG" Then
+                If LineTag = "RBT" Then ShowLangRadio(Me, Me.TabControl, TextLineArray)
+                If LineTag = "FRM" Then ShowLangForm(Me, TextLineArray)
+                If LineTag = "CMB" Then ShowLangCombo(Me, Me.TabControl, TextLineArray)
+                If LineTag = "TST" Or LineTag = "TSP" Then ShowLangToolStrip(Me, TextLineArray)
+                If LineTag = "MSG" Then
                     If TextLineArray(1) = "ADD" Then mAddMsg = ShowLangMSG(TextLineArray(1), TextLineArray)
                     If TextLineArray(1) = "EDT" Then mEditMsg = ShowLangMSG(TextLineArray(1), TextLineArray)
                     If TextLineArray(1) = "DEL" Then mDeleteMsg = ShowLangMSG(TextLineArray(1), TextLineArray)
