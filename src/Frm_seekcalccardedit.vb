@@ -34,15 +34,15 @@ Public Class Frm_seekcalccardedit
             ReadText = StrReader.ReadLine
             Do While Not ReadText Is Nothing
                 Dim mText() As String = Split(ReadText, ",")
-                Dim Lff As String = Trim(mText(0))
-                If Lff = "LAB" Or Lff = "BTN" Or Lff = "CHB" Or Lff = "TOT" Or Lff = "GRB" Or Lff = "TAB" Then myModule.ShowLangText(Me, TabControl, ToolTip, mText)
-                If Lff = "RBT" Then ShowLangRadio(Me, TabControl, mText)
-                If Lff = "CMB" Then ShowLangCombo(Me, TabControl, mText)
-                If Lff = "FRM" Then ShowLangForm(Me, mText)
-                If Lff = "TST" Or Lff = "TSP" Then ShowLangToolStrip(Me, mText)
-                If Lff = "GRD" Then ShowLangGrid(Me, GridView, mText)
+                Dim mTag As String = Trim(mText(0))
+                If mTag = "LAB" Or mTag = "BTN" Or mTag = "CHB" Or mTag = "TOT" Or mTag = "GRB" Or mTag = "TAB" Then myModule.ShowLangText(Me, TabControl, ToolTip, mText)
+                If mTag = "RBT" Then ShowLangRadio(Me, TabControl, mText)
+                If mTag = "CMB" Then ShowLangCombo(Me, TabControl, mText)
+                If mTag = "FRM" Then ShowLangForm(Me, mText)
+                If mTag = "TST" Or mTag = "TSP" Then ShowLangToolStrip(Me, mText)
+                If mTag = "GRD" Then ShowLangGrid(Me, GridView, mText)
                 ' Only an MSG line whose second field is ERR replaces the error prefix.
-                If Lff = "MSG" Then If mText(1) = "ERR" Then mErrorMsg = ShowLangMSG(mText(1), mText)
+                If mTag = "MSG" Then If mText(1) = "ERR" Then mErrorMsg = ShowLangMSG(mText(1), mText)
                 ReadText = StrReader.ReadLine()
                 ' A blank line ends reading just as end of file does, so later lines are ignored.
                 If Trim(ReadText).Length = 0 Then Exit Do
