@@ -26,7 +26,7 @@ Public Class Frm_seekreservemoney
         Else
             Dim obj As System.IO.StreamReader
             Dim _Line As String
-            Dim _Components As String
+            Dim _Tag As String
             Dim _Str() As String
             '----------
             obj = System.IO.File.OpenText(_LanguageFile)
@@ -35,27 +35,27 @@ Public Class Frm_seekreservemoney
                 Do Until _Line Is Nothing
                     ' Each line is comma-separated, with the component tag first.
                     _Str = Split(_Line, ",")
-                    _Components = Trim(_Str(0))
-                    If _Components = "LAB" Or _Components = "BTN" Or _Components = "CHB" Or _
-                        _Components = "TOT" Or _Components = "GRB" Or _Components = "TAB" Then
+                    _Tag = Trim(_Str(0))
+                    If _Tag = "LAB" Or _Tag = "BTN" Or _Tag = "CHB" Or _
+                        _Tag = "TOT" Or _Tag = "GRB" Or _Tag = "TAB" Then
                         ShowLangText(Me, Me.TabControl, Me.ToolTip, _Str)
                     End If
-                    If _Components = "RBT" Then
+                    If _Tag = "RBT" Then
                         ShowLangRadio(Me, TabControl, _Str)
                     End If
-                    If _Components = "CMB" Then
+                    If _Tag = "CMB" Then
                         ShowLangCombo(Me, Me.TabControl, _Str)
                     End If
-                    If _Components = "FRM" Then
+                    If _Tag = "FRM" Then
                         ShowLangForm(Me, _Str)
                     End If
-                    If _Components = "TST" Or _Components = "TSP" Then
+                    If _Tag = "TST" Or _Tag = "TSP" Then
                         ShowLangToolStrip(Me, _Str)
                     End If
-                    If _Components = "GRD" Then
+                    If _Tag = "GRD" Then
                         ShowLangGrid(Me, Me.GridView, _Str)
                     End If
-                    If _Components = "MSG" Then
+                    If _Tag = "MSG" Then
                         ' Only MSG lines tagged ERR replace the error prefix.
                         If _Str(1) = "ERR" Then
                             mErrorMsg = ShowLangMSG(_Str(1), _Str)
