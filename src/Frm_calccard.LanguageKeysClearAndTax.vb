@@ -14,21 +14,21 @@ Partial Public Class Frm_calccard
         Using myFile As StreamReader = File.OpenText(mFileName)
             Dim mStr As String
             Dim mStrSplit() As String
-            Dim mArray As String
+            Dim mTag As String
             mStr = myFile.ReadLine
             Do While Not mStr Is Nothing
                 mStrSplit = Split(mStr, ",")
-                mArray = Trim(mStrSplit(0))
-                If mArray = "LAB" Or mArray = "BTN" _
-                    Or mArray = "CHB" Or mArray = "TOT" Or mArray = "GRB" Or mArray = "TAB" Then
+                mTag = Trim(mStrSplit(0))
+                If mTag = "LAB" Or mTag = "BTN" _
+                    Or mTag = "CHB" Or mTag = "TOT" Or mTag = "GRB" Or mTag = "TAB" Then
                     Call ShowLangText(Me, TabControl, ToolTip, mStrSplit) : End If
-                If mArray = "RBT" Then Call ShowLangRadio(Me, TabControl, mStrSplit)
-                If mArray = "CMB" Then Call ShowLangCombo(Me, TabControl, mStrSplit)
-                If mArray = "FRM" Then Call ShowLangForm(Me, mStrSplit)
-                If mArray = "GRD" Then Call ShowLangGrid(Me, GridView, mStrSplit)
-                If mArray = "GRDM" Then Call ShowLangGrid(Me, GridViewDetail, mStrSplit)
-                If mArray = "TST" Or mArray = "TSP" Then Call ShowLangToolStrip(Me, mStrSplit)
-                If mArray = "MSG" Then
+                If mTag = "RBT" Then Call ShowLangRadio(Me, TabControl, mStrSplit)
+                If mTag = "CMB" Then Call ShowLangCombo(Me, TabControl, mStrSplit)
+                If mTag = "FRM" Then Call ShowLangForm(Me, mStrSplit)
+                If mTag = "GRD" Then Call ShowLangGrid(Me, GridView, mStrSplit)
+                If mTag = "GRDM" Then Call ShowLangGrid(Me, GridViewDetail, mStrSplit)
+                If mTag = "TST" Or mTag = "TSP" Then Call ShowLangToolStrip(Me, mStrSplit)
+                If mTag = "MSG" Then
                     If mStrSplit(1) = "ADD" Then mAddMsg = ShowLangMSG(mStrSplit(1), mStrSplit)
                     If mStrSplit(1) = "EDT" Then mEditMsg = ShowLangMSG(mStrSplit(1), mStrSplit)
                     If mStrSplit(1) = "DEL" Then mDeleteMsg = ShowLangMSG(mStrSplit(1), mStrSplit)
