@@ -126,7 +126,7 @@ Partial Public Class Frm_billing
         End Select
 
         Dim strSql As String = ""
-        Dim floatunpr As Decimal
+        Dim mUnpaid As Decimal
         Try
             With myConn
                 If .State = ConnectionState.Open Then
@@ -229,23 +229,23 @@ Partial Public Class Frm_billing
             ' deposit. Example: total 1000, discount 100 leaves 900. With 500 reserve remaining,
             ' the reserve field gets 500 and 400 is left. With 300 deposit remaining, the deposit
             ' field gets 300 and 100 stays unpaid.
-            floatunpr = 0D
-            floatunpr = TxtTotalamount.Value - TxtTotalreducemoney.Value
+            mUnpaid = 0D
+            mUnpaid = TxtTotalamount.Value - TxtTotalreducemoney.Value
 
-            If floatunpr > Remainrsv Then
+            If mUnpaid > Remainrsv Then
                 TxtTotalreserve.Value = Remainrsv
-                floatunpr = floatunpr - Remainrsv
+                mUnpaid = mUnpaid - Remainrsv
             Else
-                TxtTotalreserve.Value = floatunpr
-                floatunpr = 0D
+                TxtTotalreserve.Value = mUnpaid
+                mUnpaid = 0D
             End If
 
-            If floatunpr > Remaindep Then
+            If mUnpaid > Remaindep Then
                 TxtTotaldepositmoney.Value = Remaindep
-                floatunpr = floatunpr - Remaindep
+                mUnpaid = mUnpaid - Remaindep
             Else
-                TxtTotaldepositmoney.Value = floatunpr
-                floatunpr = 0D
+                TxtTotaldepositmoney.Value = mUnpaid
+                mUnpaid = 0D
             End If
 
             ' The insurance balance is only shown and is never applied against the bill. The
