@@ -164,12 +164,12 @@ Public Class Frm_seekcalccardedit
         LbMonth.Visible = True : LbYear.Visible = True : ComboMonth.Visible = True : TxtYear.Visible = True
         TxtBeginday.DateTime = Date.Now : TxtEndday.DateTime = Date.Now : TxtSeek.Visible = True
 
-        Dim Yaer As Integer
-        Yaer = Date.Now.Year
-        TxtYear.Text = Yaer
+        Dim mYear As Integer
+        mYear = Date.Now.Year
+        TxtYear.Text = mYear
         ' In Thai mode the year shows in the Buddhist era, e.g. 2024 + 543 = 2567. The check stops
         ' the offset being added twice when the clock already gives such a year.
-        If myLanguage = "TH" Then If Yaer < 2500 Then TxtYear.Text = Yaer + 543
+        If myLanguage = "TH" Then If mYear < 2500 Then TxtYear.Text = mYear + 543
 
         ComboMonth.SelectedIndex = Date.Now.Month - 1
         ComboPaystatus.SelectedIndex = 0
