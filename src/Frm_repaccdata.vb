@@ -1036,20 +1036,20 @@ Public Class Frm_repaccdata
         ' The search form depends on the report: book codes for reports 2 and 6, account codes for
         ' reports 3 and 9, and user codes for report 4.
         If RadioButton2.Checked = True Or RadioButton6.Checked = True Then
-            Dim bkc As New Frm_seekbookcode
-            bkc.Location = New Point(129, 101)
-            bkc.ShowDialog(Me)
+            Dim mSeek As New Frm_seekbookcode
+            mSeek.Location = New Point(129, 101)
+            mSeek.ShowDialog(Me)
         End If
         If RadioButton3.Checked = True Or RadioButton9.Checked = True Then
-            Dim bkc As New Frm_seekacccode
-            bkc.Location = New Point(129, 101)
-            bkc.LbChktype.Text = ""
-            bkc.ShowDialog(Me)
+            Dim mSeek As New Frm_seekacccode
+            mSeek.Location = New Point(129, 101)
+            mSeek.LbChktype.Text = ""
+            mSeek.ShowDialog(Me)
         End If
         If RadioButton4.Checked = True Then
-            Dim bkc As New Frm_seekpersoncode
-            bkc.Location = New Point(129, 101)
-            bkc.ShowDialog(Me)
+            Dim mSeek As New Frm_seekpersoncode
+            mSeek.Location = New Point(129, 101)
+            mSeek.ShowDialog(Me)
         End If
 
         ' The picked code is read from myFormParameterStrA after the dialog closes. An empty value
@@ -1064,20 +1064,20 @@ Public Class Frm_repaccdata
     ''' </summary>
     Private Sub BtnSeekend_Click(sender As Object, e As EventArgs) Handles BtnSeekend.Click
         If RadioButton2.Checked = True Then
-            Dim bkc As New Frm_seekbookcode
-            bkc.Location = New Point(129, 101)
-            bkc.ShowDialog(Me)
+            Dim mSeek As New Frm_seekbookcode
+            mSeek.Location = New Point(129, 101)
+            mSeek.ShowDialog(Me)
         End If
         If RadioButton3.Checked = True Then
-            Dim bkc As New Frm_seekacccode
-            bkc.Location = New Point(129, 101)
-            bkc.LbChktype.Text = ""
-            bkc.ShowDialog(Me)
+            Dim mSeek As New Frm_seekacccode
+            mSeek.Location = New Point(129, 101)
+            mSeek.LbChktype.Text = ""
+            mSeek.ShowDialog(Me)
         End If
         If RadioButton4.Checked = True Then
-            Dim bkc As New Frm_seekpersoncode
-            bkc.Location = New Point(129, 101)
-            bkc.ShowDialog(Me)
+            Dim mSeek As New Frm_seekpersoncode
+            mSeek.Location = New Point(129, 101)
+            mSeek.ShowDialog(Me)
         End If
 
         If Trim(myFormParameterStrA).Length > 0 Then
