@@ -326,7 +326,7 @@ Public Class Frm_repbillingdetail
 
         ' One report object serves whichever report is selected. The radio buttons are exclusive,
         ' so only one of the blocks below runs.
-        Dim xSta As New StiReport
+        Dim myReport As New StiReport
         Dim mySQL As String = ""
 
         Try
@@ -376,23 +376,23 @@ Public Class Frm_repbillingdetail
                 'Load a report and show it
                 Dim mPath1 As String = ""
                 mPath1 = myReportPath & "\Rep_billingdetailbyday.mrt"
-                xSta.ScriptLanguage = StiReportLanguageType.VB
-                xSta.Load(mPath1)
+                myReport.ScriptLanguage = StiReportLanguageType.VB
+                myReport.Load(mPath1)
                 ' The variable assignments below go to the compiled report. Each name must match a
                 ' variable the .mrt template reads.
-                xSta.Compile()
+                myReport.Compile()
                 ' The condition line reuses the possibly translated label texts, for example
                 ' "<LbDays>:<from>-<LbEndday>:<to>".
-                xSta("Showcondition") = LbDays.Text & ":" & TxtDays.Text & "-" & LbEndday.Text & ":" & TxtEndday.Text
-                xSta("Companyname") = myCompanyName
-                xSta("Companytel") = myCompanyTel
-                xSta("Printname") = myUserName
-                xSta("Showtitle") = RadioButton1.Text
-                xSta.RegData(myDataSet)
+                myReport("Showcondition") = LbDays.Text & ":" & TxtDays.Text & "-" & LbEndday.Text & ":" & TxtEndday.Text
+                myReport("Companyname") = myCompanyName
+                myReport("Companytel") = myCompanyTel
+                myReport("Printname") = myUserName
+                myReport("Showtitle") = RadioButton1.Text
+                myReport.RegData(myDataSet)
                 If mChkprintdata = "P" Then
-                    xSta.Show()
+                    myReport.Show()
                 Else
-                    xSta.Design()
+                    myReport.Design()
                 End If
             End If
 
@@ -433,19 +433,19 @@ Public Class Frm_repbillingdetail
                 'Load a report and show it
                 Dim mPath1 As String = ""
                 mPath1 = myReportPath & "\Rep_billingdetailbypayitem.mrt"
-                xSta.ScriptLanguage = StiReportLanguageType.VB
-                xSta.Load(mPath1)
-                xSta.Compile()
-                xSta("Showcondition") = LbMonth.Text & ":  " & TxtYear.Text & "-" & Mid(ComboMonth.Text, 1, 2)
-                xSta("Companyname") = myCompanyName
-                xSta("Companytel") = myCompanyTel
-                xSta("Printname") = myUserName
-                xSta("Showtitle") = RadioButton2.Text
-                xSta.RegData(myDataSet)
+                myReport.ScriptLanguage = StiReportLanguageType.VB
+                myReport.Load(mPath1)
+                myReport.Compile()
+                myReport("Showcondition") = LbMonth.Text & ":  " & TxtYear.Text & "-" & Mid(ComboMonth.Text, 1, 2)
+                myReport("Companyname") = myCompanyName
+                myReport("Companytel") = myCompanyTel
+                myReport("Printname") = myUserName
+                myReport("Showtitle") = RadioButton2.Text
+                myReport.RegData(myDataSet)
                 If mChkprintdata = "P" Then
-                    xSta.Show()
+                    myReport.Show()
                 Else
-                    xSta.Design()
+                    myReport.Design()
                 End If
             End If
 
@@ -498,19 +498,19 @@ Public Class Frm_repbillingdetail
                 'Load a report and show it
                 Dim mPath1 As String = ""
                 mPath1 = myReportPath & "\Rep_billingdetailbyroomcode.mrt"
-                xSta.ScriptLanguage = StiReportLanguageType.VB
-                xSta.Load(mPath1)
-                xSta.Compile()
-                xSta("Showcondition") = LbDays.Text & ":" & TxtDays.Text & "-" & LbEndday.Text & ":" & TxtEndday.Text & " " & LbRoombegin.Text & ":" & TxtBegin.Text & "-" & LbRoomend.Text & ":" & TxtEnd.Text
-                xSta("Companyname") = myCompanyName
-                xSta("Companytel") = myCompanyTel
-                xSta("Printname") = myUserName
-                xSta("Showtitle") = RadioButton3.Text
-                xSta.RegData(myDataSet)
+                myReport.ScriptLanguage = StiReportLanguageType.VB
+                myReport.Load(mPath1)
+                myReport.Compile()
+                myReport("Showcondition") = LbDays.Text & ":" & TxtDays.Text & "-" & LbEndday.Text & ":" & TxtEndday.Text & " " & LbRoombegin.Text & ":" & TxtBegin.Text & "-" & LbRoomend.Text & ":" & TxtEnd.Text
+                myReport("Companyname") = myCompanyName
+                myReport("Companytel") = myCompanyTel
+                myReport("Printname") = myUserName
+                myReport("Showtitle") = RadioButton3.Text
+                myReport.RegData(myDataSet)
                 If mChkprintdata = "P" Then
-                    xSta.Show()
+                    myReport.Show()
                 Else
-                    xSta.Design()
+                    myReport.Design()
                 End If
             End If
 
@@ -557,19 +557,19 @@ Public Class Frm_repbillingdetail
                 'Load a report and show it
                 Dim mPath1 As String = ""
                 mPath1 = myReportPath & "\Rep_billingdetailbyarcarddoc.mrt"
-                xSta.ScriptLanguage = StiReportLanguageType.VB
-                xSta.Load(mPath1)
-                xSta.Compile()
-                xSta("Showcondition") = LbDays.Text & ":" & TxtDays.Text & "-" & LbEndday.Text & ":" & TxtEndday.Text & " " & LbBegincard.Text & ":" & TxtBegin.Text & "-" & LbEndcard.Text & ":" & TxtEnd.Text
-                xSta("Companyname") = myCompanyName
-                xSta("Companytel") = myCompanyTel
-                xSta("Printname") = myUserName
-                xSta("Showtitle") = RadioButton4.Text
-                xSta.RegData(myDataSet)
+                myReport.ScriptLanguage = StiReportLanguageType.VB
+                myReport.Load(mPath1)
+                myReport.Compile()
+                myReport("Showcondition") = LbDays.Text & ":" & TxtDays.Text & "-" & LbEndday.Text & ":" & TxtEndday.Text & " " & LbBegincard.Text & ":" & TxtBegin.Text & "-" & LbEndcard.Text & ":" & TxtEnd.Text
+                myReport("Companyname") = myCompanyName
+                myReport("Companytel") = myCompanyTel
+                myReport("Printname") = myUserName
+                myReport("Showtitle") = RadioButton4.Text
+                myReport.RegData(myDataSet)
                 If mChkprintdata = "P" Then
-                    xSta.Show()
+                    myReport.Show()
                 Else
-                    xSta.Design()
+                    myReport.Design()
                 End If
             End If
 
@@ -610,19 +610,19 @@ Public Class Frm_repbillingdetail
                 'Load a report and show it
                 Dim mPath1 As String = ""
                 mPath1 = myReportPath & "\Rep_billingdetailbytaxtype.mrt"
-                xSta.ScriptLanguage = StiReportLanguageType.VB
-                xSta.Load(mPath1)
-                xSta.Compile()
-                xSta("Showcondition") = LbDays.Text & ":" & TxtDays.Text & "-" & LbEndday.Text & ":" & TxtEndday.Text & " " & LbTaxtype.Text & ":" & ComboTaxtype.Text
-                xSta("Companyname") = myCompanyName
-                xSta("Companytel") = myCompanyTel
-                xSta("Printname") = myUserName
-                xSta("Showtitle") = RadioButton5.Text
-                xSta.RegData(myDataSet)
+                myReport.ScriptLanguage = StiReportLanguageType.VB
+                myReport.Load(mPath1)
+                myReport.Compile()
+                myReport("Showcondition") = LbDays.Text & ":" & TxtDays.Text & "-" & LbEndday.Text & ":" & TxtEndday.Text & " " & LbTaxtype.Text & ":" & ComboTaxtype.Text
+                myReport("Companyname") = myCompanyName
+                myReport("Companytel") = myCompanyTel
+                myReport("Printname") = myUserName
+                myReport("Showtitle") = RadioButton5.Text
+                myReport.RegData(myDataSet)
                 If mChkprintdata = "P" Then
-                    xSta.Show()
+                    myReport.Show()
                 Else
-                    xSta.Design()
+                    myReport.Design()
                 End If
             End If
 
@@ -661,19 +661,19 @@ Public Class Frm_repbillingdetail
                 'Load a report and show it
                 Dim mPath1 As String = ""
                 mPath1 = myReportPath & "\Rep_billingdetailbycancel.mrt"
-                xSta.ScriptLanguage = StiReportLanguageType.VB
-                xSta.Load(mPath1)
-                xSta.Compile()
-                xSta("Showcondition") = LbDays.Text & ":" & TxtDays.Text & "-" & LbEndday.Text & ":" & TxtEndday.Text
-                xSta("Companyname") = myCompanyName
-                xSta("Companytel") = myCompanyTel
-                xSta("Printname") = myUserName
-                xSta("Showtitle") = RadioButton6.Text
-                xSta.RegData(myDataSet)
+                myReport.ScriptLanguage = StiReportLanguageType.VB
+                myReport.Load(mPath1)
+                myReport.Compile()
+                myReport("Showcondition") = LbDays.Text & ":" & TxtDays.Text & "-" & LbEndday.Text & ":" & TxtEndday.Text
+                myReport("Companyname") = myCompanyName
+                myReport("Companytel") = myCompanyTel
+                myReport("Printname") = myUserName
+                myReport("Showtitle") = RadioButton6.Text
+                myReport.RegData(myDataSet)
                 If mChkprintdata = "P" Then
-                    xSta.Show()
+                    myReport.Show()
                 Else
-                    xSta.Design()
+                    myReport.Design()
                 End If
             End If
 
@@ -721,19 +721,19 @@ Public Class Frm_repbillingdetail
                 'Load a report and show it
                 Dim mPath1 As String = ""
                 mPath1 = myReportPath & "\Rep_billingdetailbyacccode.mrt"
-                xSta.ScriptLanguage = StiReportLanguageType.VB
-                xSta.Load(mPath1)
-                xSta.Compile()
-                xSta("Showcondition") = LbDays.Text & ":" & TxtDays.Text & "-" & LbEndday.Text & ":" & TxtEndday.Text & " " & LbAcccode.Text & ":" & TxtBegin.Text & "-" & LbEndacccode.Text & ":" & TxtEnd.Text
-                xSta("Companyname") = myCompanyName
-                xSta("Companytel") = myCompanyTel
-                xSta("Printname") = myUserName
-                xSta("Showtitle") = RadioButton7.Text
-                xSta.RegData(myDataSet)
+                myReport.ScriptLanguage = StiReportLanguageType.VB
+                myReport.Load(mPath1)
+                myReport.Compile()
+                myReport("Showcondition") = LbDays.Text & ":" & TxtDays.Text & "-" & LbEndday.Text & ":" & TxtEndday.Text & " " & LbAcccode.Text & ":" & TxtBegin.Text & "-" & LbEndacccode.Text & ":" & TxtEnd.Text
+                myReport("Companyname") = myCompanyName
+                myReport("Companytel") = myCompanyTel
+                myReport("Printname") = myUserName
+                myReport("Showtitle") = RadioButton7.Text
+                myReport.RegData(myDataSet)
                 If mChkprintdata = "P" Then
-                    xSta.Show()
+                    myReport.Show()
                 Else
-                    xSta.Design()
+                    myReport.Design()
                 End If
             End If
 
