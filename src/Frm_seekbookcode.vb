@@ -18,14 +18,14 @@ Public Class Frm_seekbookcode
         If mySeekauto = "Y" Then Call SeekData()
     End Sub
     Public Sub SetLanguage()
-        Dim mFileame As String
+        Dim mFilename As String
         Dim MyStr As String = ""
         Dim MyArr() As String
         Dim MyStrOb As String
 
-        mFileame = Application.StartupPath & "\Language\" & Me.Name & ".ns"
-        If Not File.Exists(mFileame) Then Exit Sub
-        Using MyFile As StreamReader = File.OpenText(mFileame)
+        mFilename = Application.StartupPath & "\Language\" & Me.Name & ".ns"
+        If Not File.Exists(mFilename) Then Exit Sub
+        Using MyFile As StreamReader = File.OpenText(mFilename)
             MyStr = MyFile.ReadLine
             Do While MyStr IsNot Nothing
                 MyArr = Split(MyStr, ",")
