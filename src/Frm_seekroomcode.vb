@@ -86,7 +86,7 @@ Public Class Frm_seekroomcode
         Dim myDataset As DataSet
         Dim myCol As Integer
 
-        Dim mySeacrhstring As String
+        Dim mySearchstring As String
         Dim myDatein As String
         Dim myForm As String
         Dim myReservetype As String
@@ -113,7 +113,7 @@ Public Class Frm_seekroomcode
                 mySeekParam = "@Seek"
             End If
 
-            mySeacrhstring = ""
+            mySearchstring = ""
             If TxtForm.Text.ToString.Length > 0 Then
                 myForm = TxtForm.Text
                 myDatein = TxtDatein.Text
@@ -131,29 +131,29 @@ Public Class Frm_seekroomcode
             End With
 
             If RadioButton1.Checked = True Then
-                mySeacrhstring = "Select * From Roomcode Where Roomname Like " & mySeekParam & " "
+                mySearchstring = "Select * From Roomcode Where Roomname Like " & mySeekParam & " "
                 ' Index 0 is ALL, so no status filter is added. Mid takes the code before " = ",
                 ' e.g. "RSV = ห้องพักจอง" gives "RSV".
                 If ComboRoomstatus.SelectedIndex <> 0 Then
                     If Mid(ComboRoomstatus.Text, 1, 3) = "ACT" Then
                         ' In a description search, ACT covers EMP, OCC and RSV.
-                        mySeacrhstring = mySeacrhstring & "And ((Roomstatus='EMP') OR (Roomstatus='OCC') OR (Roomstatus='RSV'))"
+                        mySearchstring = mySearchstring & "And ((Roomstatus='EMP') OR (Roomstatus='OCC') OR (Roomstatus='RSV'))"
                     Else
-                        mySeacrhstring = mySeacrhstring & "And Roomstatus='" & Mid(ComboRoomstatus.Text, 1, 3) & "' "
+                        mySearchstring = mySearchstring & "And Roomstatus='" & Mid(ComboRoomstatus.Text, 1, 3) & "' "
                     End If
                 End If
-                mySeacrhstring = mySeacrhstring & " Order By Roomcode "
+                mySearchstring = mySearchstring & " Order By Roomcode "
 
                 Select Case myDatabasetype
                     Case 0
                         myAdapter = New OleDb.OleDbDataAdapter
-                        myAdapter.SelectCommand = New OleDb.OleDbCommand(mySeacrhstring, myConn)
+                        myAdapter.SelectCommand = New OleDb.OleDbCommand(mySearchstring, myConn)
                     Case 1
                         myAdapter = New System.Data.SqlClient.SqlDataAdapter
-                        myAdapter.SelectCommand = New System.Data.SqlClient.SqlCommand(mySeacrhstring, myConn)
+                        myAdapter.SelectCommand = New System.Data.SqlClient.SqlCommand(mySearchstring, myConn)
                     Case 2
                         myAdapter = New MySql.Data.MySqlClient.MySqlDataAdapter
-                        myAdapter.SelectCommand = New MySql.Data.MySqlClient.MySqlCommand(mySeacrhstring, myConn)
+                        myAdapter.SelectCommand = New MySql.Data.MySqlClient.MySqlCommand(mySearchstring, myConn)
                 End Select
                 ' The typed text is wrapped in wildcards, e.g. "A1" becomes "%A1%", so an empty
                 ' box matches every row.
@@ -166,27 +166,27 @@ Public Class Frm_seekroomcode
                 GridControl.DataSource = myDataset.Tables("Roomcode")
             End If
             If RadioButton2.Checked = True Then
-                mySeacrhstring = "Select * From Roomcode Where Roomcode Like " & mySeekParam & " "
+                mySearchstring = "Select * From Roomcode Where Roomcode Like " & mySeekParam & " "
                 If ComboRoomstatus.SelectedIndex <> 0 Then
                     If Mid(ComboRoomstatus.Text, 1, 3) = "ACT" Then
                         ' In a code search, ACT covers EMP and OCC only.
-                        mySeacrhstring = mySeacrhstring & "And ((Roomstatus='EMP') OR (Roomstatus='OCC')) "
+                        mySearchstring = mySearchstring & "And ((Roomstatus='EMP') OR (Roomstatus='OCC')) "
                     Else
-                        mySeacrhstring = mySeacrhstring & "And Roomstatus='" & Mid(ComboRoomstatus.Text, 1, 3) & "' "
+                        mySearchstring = mySearchstring & "And Roomstatus='" & Mid(ComboRoomstatus.Text, 1, 3) & "' "
                     End If
                 End If
-                mySeacrhstring = mySeacrhstring & " Order By Roomcode"
+                mySearchstring = mySearchstring & " Order By Roomcode"
 
                 Select Case myDatabasetype
                     Case 0
                         myAdapter = New OleDb.OleDbDataAdapter
-                        myAdapter.SelectCommand = New OleDb.OleDbCommand(mySeacrhstring, myConn)
+                        myAdapter.SelectCommand = New OleDb.OleDbCommand(mySearchstring, myConn)
                     Case 1
                         myAdapter = New System.Data.SqlClient.SqlDataAdapter
-                        myAdapter.SelectCommand = New System.Data.SqlClient.SqlCommand(mySeacrhstring, myConn)
+                        myAdapter.SelectCommand = New System.Data.SqlClient.SqlCommand(mySearchstring, myConn)
                     Case 2
                         myAdapter = New MySql.Data.MySqlClient.MySqlDataAdapter
-                        myAdapter.SelectCommand = New MySql.Data.MySqlClient.MySqlCommand(mySeacrhstring, myConn)
+                        myAdapter.SelectCommand = New MySql.Data.MySqlClient.MySqlCommand(mySearchstring, myConn)
                 End Select
                 myAdapter.SelectCommand.Parameters.AddWithValue("@Seek", "%" & TxtSeek.Text & "%")
 
