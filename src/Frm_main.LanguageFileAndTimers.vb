@@ -265,18 +265,18 @@ Partial Public Class Frm_main
 
         If myDatabasetype = 1 Then
             If myIntegratedSecurity = "S" Then
-                Dim myDBN1 As Integer = 0
+                Dim myNetaddress As Integer = 0
                 For i = 0 To 9
                     If Mid(myDataSource, 1, 1) = CStr(i) Then
-                        myDBN1 = 1
+                        myNetaddress = 1
                     End If
                 Next i
                 ' A data source that starts with a digit, or whose fifth character is ':', is
                 ' taken as a network address. It gets ",1433" and the DBMSSOCN (TCP/IP) library
                 ' appended. Any other name uses the default protocol with Persist Security
                 ' Info=True.
-                If Mid(myDataSource, 5, 1) = ":" Then myDBN1 = 1
-                If myDBN1 = 0 Then
+                If Mid(myDataSource, 5, 1) = ":" Then myNetaddress = 1
+                If myNetaddress = 0 Then
                     myStrConn = "Data Source=" & myDataSource & ";Initial Catalog=" & myInitialCatalog & ";"
                     myStrConn = myStrConn & "Persist Security Info=True;User ID=" & myUserID & ";Password=" & myPassword
                 Else
