@@ -176,9 +176,9 @@ Public Class Frm_showanalysis
             Next
             Me.ChartSaleYear.Series(0).SeriesPointsSorting = DevExpress.XtraCharts.SortingMode.None
             If myLanguage = "TH" Then
-                Me.LbTotalSaleyear.Text = "รวมรายได้ทั้งสิ้น : " & CStr(Format(Math.Round(myProfityear, 2), "n"))
+                Me.LbTotalSaleyear.Text = "รวมรายได้ทั้งสิ้น : " & Format(Math.Round(myProfityear, 2), "n")
             Else
-                Me.LbTotalSaleyear.Text = "Grand total : " & CStr(Format(Math.Round(myProfityear, 2), "n"))
+                Me.LbTotalSaleyear.Text = "Grand total : " & Format(Math.Round(myProfityear, 2), "n")
             End If
             myConn.Close()
         Catch ex As Exception
@@ -341,11 +341,11 @@ Public Class Frm_showanalysis
             GridControlProfit.DataSource = ds.Tables("View_accdata")
 
             If myLanguage = "TH" Then
-                Me.LbTotalall.Text = "รวมขาย : " & CStr(Format(Math.Round(myTotalrecvmoney, 2), "n"))
-                Me.LbTotalcost.Text = "รวมทุน : " & CStr(Format(Math.Round(myTotalpaymoney, 2), "n"))
+                Me.LbTotalall.Text = "รวมขาย : " & Format(Math.Round(myTotalrecvmoney, 2), "n")
+                Me.LbTotalcost.Text = "รวมทุน : " & Format(Math.Round(myTotalpaymoney, 2), "n")
             Else
-                Me.LbTotalall.Text = "Total Sale : " & CStr(Format(Math.Round(myTotalrecvmoney, 2), "n"))
-                Me.LbTotalcost.Text = "Total Cost : " & CStr(Format(Math.Round(myTotalpaymoney, 2), "n"))
+                Me.LbTotalall.Text = "Total Sale : " & Format(Math.Round(myTotalrecvmoney, 2), "n")
+                Me.LbTotalcost.Text = "Total Cost : " & Format(Math.Round(myTotalpaymoney, 2), "n")
             End If
 
             ' Only a strictly positive year total counts as profit. Zero goes to the red loss
@@ -353,16 +353,16 @@ Public Class Frm_showanalysis
             If myProfityear > 0 Then
                 Me.LbTotalprofit.ForeColor = Color.Green
                 If myLanguage = "TH" Then
-                    Me.LbTotalprofit.Text = "กำไร  : " & CStr(Format(Math.Round(myProfityear, 2), "n"))
+                    Me.LbTotalprofit.Text = "กำไร  : " & Format(Math.Round(myProfityear, 2), "n")
                 Else
-                    Me.LbTotalprofit.Text = "Profit  : " & CStr(Format(Math.Round(myProfityear, 2), "n"))
+                    Me.LbTotalprofit.Text = "Profit  : " & Format(Math.Round(myProfityear, 2), "n")
                 End If
             Else
                 Me.LbTotalprofit.ForeColor = Color.Red
                 If myLanguage = "TH" Then
-                    Me.LbTotalprofit.Text = "ขาดทุน  : " & CStr(Format(Math.Round(myProfityear, 2), "n"))
+                    Me.LbTotalprofit.Text = "ขาดทุน  : " & Format(Math.Round(myProfityear, 2), "n")
                 Else
-                    Me.LbTotalprofit.Text = "Lost  : " & CStr(Format(Math.Round(myProfityear, 2), "n"))
+                    Me.LbTotalprofit.Text = "Lost  : " & Format(Math.Round(myProfityear, 2), "n")
                 End If
             End If
 
