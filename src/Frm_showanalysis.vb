@@ -13,15 +13,15 @@ Public Class Frm_showanalysis
 
         ' This overwrites the two text boxes set just above, so only these values and the Thai
         ' adjustment below take effect.
-        Dim myTmpINT As Integer = Date.Now.Year
-        Me.TxtSaleyear.Text = CStr(myTmpINT)
-        Me.TxtYearprofit.Text = CStr(myTmpINT)
+        Dim myYear As Integer = Date.Now.Year
+        Me.TxtSaleyear.Text = CStr(myYear)
+        Me.TxtYearprofit.Text = CStr(myYear)
         If myLanguage = "TH" Then
             ' In Thai the box shows the Buddhist-era year, e.g. 2024 + 543 = 2567. Both Gen
             ' routines subtract it again before querying.
-            If myTmpINT < 2500 Then
-                Me.TxtSaleyear.Text = CStr(myTmpINT + 543)
-                Me.TxtYearprofit.Text = CStr(myTmpINT + 543)
+            If myYear < 2500 Then
+                Me.TxtSaleyear.Text = CStr(myYear + 543)
+                Me.TxtYearprofit.Text = CStr(myYear + 543)
             End If
         End If
 
