@@ -8,7 +8,7 @@ Partial Public Class Frm_billingother
         DeleteData()
     End Sub
     Private Sub DeleteData()
-        Dim mySqlELSE As String
+        Dim mySql As String
         ' 'C' is the same status this routine writes when it cancels a bill.
         If mStatus = "C" Then
             Exit Sub
@@ -35,7 +35,7 @@ Partial Public Class Frm_billingother
                 myConn = New MySqlConnection
                 myCmd = New MySqlCommand
         End Select
-        mySqlELSE = ""
+        mySql = ""
         Try
             With myConn
                 If .State = ConnectionState.Open Then .Close()
@@ -47,11 +47,11 @@ Partial Public Class Frm_billingother
             myTr = myConn.BeginTransaction(IsolationLevel.ReadCommitted)
             ' Only a bill still in status 'N' with Refdoctype '2' can be cancelled; a cancelled
             ' bill or one of another type is reported as not found.
-            mySqlELSE = "Select * From  Billinghead Where Docno=@Docno  And Billingstatus='N' "
-            mySqlELSE = mySqlELSE & " And Refdoctype = '2' "
+            mySql = "Select * From  Billinghead Where Docno=@Docno  And Billingstatus='N' "
+            mySql = mySql & " And Refdoctype = '2' "
             With myCmd
                 .CommandType = CommandType.Text
-                .CommandText = mySqlELSE
+                .CommandText = mySql
                 .Connection = myConn
                 .Transaction = myTr
                 .Parameters.Clear()
@@ -67,11 +67,11 @@ Partial Public Class Frm_billingother
             Else
                 mySqldr.Close()
             End If
-            mySqlELSE = "Update Billinghead Set Billingstatus='C'  "
-            mySqlELSE = mySqlELSE & " Where Docno =@Docno "
+            mySql = "Update Billinghead Set Billingstatus='C'  "
+            mySql = mySql & " Where Docno =@Docno "
             With myCmd
                 .CommandType = CommandType.Text
-                .CommandText = mySqlELSE
+                .CommandText = mySql
                 .Connection = myConn
                 .Transaction = myTr
                 .Parameters.Clear()
@@ -80,12 +80,12 @@ Partial Public Class Frm_billingother
             End With
             ' Accounting entries are matched on Refdoc against the bill number, so every entry
             ' that refers to this document is cancelled.
-            mySqlELSE = "Update Accdatahead Set "
-            mySqlELSE = mySqlELSE & "Accstatus='C' "
-            mySqlELSE = mySqlELSE & " Where Refdoc=@Docno "
+            mySql = "Update Accdatahead Set "
+            mySql = mySql & "Accstatus='C' "
+            mySql = mySql & " Where Refdoc=@Docno "
             With myCmd
                 .CommandType = CommandType.Text
-                .CommandText = mySqlELSE
+                .CommandText = mySql
                 .Connection = myConn
                 .Transaction = myTr
                 .Parameters.Clear()
