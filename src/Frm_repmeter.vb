@@ -256,7 +256,7 @@ Public Class Frm_repmeter
         End Select
 
         Dim myReport As New Stimulsoft.Report.StiReport
-        Dim mysqlx2 As String = ""
+        Dim mySqlstr As String = ""
         Dim myPath As String
         Dim myYear As Integer
         Dim myDataset As DataSet
@@ -279,25 +279,25 @@ Public Class Frm_repmeter
                 myYear = TxtYear.Text
             End If
             If RadioButton1.Checked = True Then
-                mysqlx2 = "Select Payitem,Sum(Electricmeterunit) As Electricmeterunits,Sum(Electricmoney) As Electricmoneys "
-                mysqlx2 = mysqlx2 & " From View_electric "
+                mySqlstr = "Select Payitem,Sum(Electricmeterunit) As Electricmeterunits,Sum(Electricmoney) As Electricmoneys "
+                mySqlstr = mySqlstr & " From View_electric "
                 ' Summing per Payitem gives one row per billing period in the year, with total
                 ' units and money.
-                mysqlx2 = mysqlx2 & " Where Year(Days) =" & myYear & " "
+                mySqlstr = mySqlstr & " Where Year(Days) =" & myYear & " "
                 '        *** กลุ่ม
-                mysqlx2 = mysqlx2 & " Group By Payitem "
+                mySqlstr = mySqlstr & " Group By Payitem "
                 '        *** เรียง
-                mysqlx2 = mysqlx2 & " Order By Payitem "
+                mySqlstr = mySqlstr & " Order By Payitem "
                 Select Case myDatabasetype
                     Case 0
                         myAdapter = New OleDb.OleDbDataAdapter
-                        myAdapter.SelectCommand = New OleDbCommand(mysqlx2, myConn)
+                        myAdapter.SelectCommand = New OleDbCommand(mySqlstr, myConn)
                     Case 1
                         myAdapter = New SqlClient.SqlDataAdapter
-                        myAdapter.SelectCommand = New SqlClient.SqlCommand(mysqlx2, myConn)
+                        myAdapter.SelectCommand = New SqlClient.SqlCommand(mySqlstr, myConn)
                     Case 2
                         myAdapter = New MySqlClient.MySqlDataAdapter
-                        myAdapter.SelectCommand = New MySqlClient.MySqlCommand(mysqlx2, myConn)
+                        myAdapter.SelectCommand = New MySqlClient.MySqlCommand(mySqlstr, myConn)
                 End Select
 
                 myDataset = New DataSet
@@ -337,31 +337,31 @@ Public Class Frm_repmeter
                 End If
             End If
             If RadioButton2.Checked = True Then
-                mysqlx2 = "Select * From View_electric "
-                mysqlx2 = mysqlx2 & " Where Year(Days) =" & myYear & " "
+                mySqlstr = "Select * From View_electric "
+                mySqlstr = mySqlstr & " Where Year(Days) =" & myYear & " "
                 ' With both codes the filter is an inclusive range. With only one code it becomes
                 ' an exact match on that room, and with neither every room in the year is
                 ' included.
                 If Trim(TxtBegin.Text).Length > 0 And Trim(TxtEnd.Text).Length > 0 Then
-                    mysqlx2 = mysqlx2 & " And Roomcode Between " & ParamName("Begin") & _
+                    mySqlstr = mySqlstr & " And Roomcode Between " & ParamName("Begin") & _
                         " AND " & ParamName("End") & " "
                 ElseIf Trim(TxtBegin.Text).Length = 0 And Trim(TxtEnd.Text).Length > 0 Then
-                    mysqlx2 = mysqlx2 & " And Roomcode = " & ParamName("End") & " "
+                    mySqlstr = mySqlstr & " And Roomcode = " & ParamName("End") & " "
                 ElseIf Trim(TxtBegin.Text).Length > 0 And Trim(TxtEnd.Text).Length = 0 Then
-                    mysqlx2 = mysqlx2 & " And Roomcode = " & ParamName("Begin") & " "
+                    mySqlstr = mySqlstr & " And Roomcode = " & ParamName("Begin") & " "
                 End If
                 '        *** เรียง
-                mysqlx2 = mysqlx2 & " Order By Payitem "
+                mySqlstr = mySqlstr & " Order By Payitem "
                 Select Case myDatabasetype
                     Case 0
                         myAdapter = New OleDb.OleDbDataAdapter
-                        myAdapter.SelectCommand = New OleDbCommand(mysqlx2, myConn)
+                        myAdapter.SelectCommand = New OleDbCommand(mySqlstr, myConn)
                     Case 1
                         myAdapter = New SqlClient.SqlDataAdapter
-                        myAdapter.SelectCommand = New SqlClient.SqlCommand(mysqlx2, myConn)
+                        myAdapter.SelectCommand = New SqlClient.SqlCommand(mySqlstr, myConn)
                     Case 2
                         myAdapter = New MySqlClient.MySqlDataAdapter
-                        myAdapter.SelectCommand = New MySqlClient.MySqlCommand(mysqlx2, myConn)
+                        myAdapter.SelectCommand = New MySqlClient.MySqlCommand(mySqlstr, myConn)
                 End Select
                 ' The parameters are added after the command is created and must come from
                 ' AddRoomParams, so they line up with the placeholders chosen just above.
@@ -399,32 +399,32 @@ Public Class Frm_repmeter
                 End If
             End If
             If RadioButton3.Checked = True Then
-                mysqlx2 = " SELECT  Electricmeterhead.Payitem, Electricmeterdetail.Roomcode, Electricmeterdetail.Arcarddoc,"
-                mysqlx2 = mysqlx2 & " Electricmeterdetail.OldElectricmeter,Electricmeterdetail.Electricmeter,Electricmeterdetail.Electricrate,  "
+                mySqlstr = " SELECT  Electricmeterhead.Payitem, Electricmeterdetail.Roomcode, Electricmeterdetail.Arcarddoc,"
+                mySqlstr = mySqlstr & " Electricmeterdetail.OldElectricmeter,Electricmeterdetail.Electricmeter,Electricmeterdetail.Electricrate,  "
                 ' Roomcode.Buildcode is selected a second time as Builddes only to create that
                 ' column in the DataTable. The loop below overwrites it with the description from
                 ' Buildcode, or blank when no match is found.
-                mysqlx2 = mysqlx2 & " Electricmeterdetail.Electricmeterunit,Electricmeterdetail.Electricmoney, Roomcode.Buildcode , Roomcode.Buildcode As Builddes "
-                mysqlx2 = mysqlx2 & " FROM (Electricmeterhead INNER JOIN "
-                mysqlx2 = mysqlx2 & " Electricmeterdetail ON Electricmeterhead.Payitem = Electricmeterdetail.Payitem) INNER JOIN "
-                mysqlx2 = mysqlx2 & " Roomcode ON Electricmeterdetail.Roomcode = Roomcode.Roomcode "
+                mySqlstr = mySqlstr & " Electricmeterdetail.Electricmeterunit,Electricmeterdetail.Electricmoney, Roomcode.Buildcode , Roomcode.Buildcode As Builddes "
+                mySqlstr = mySqlstr & " FROM (Electricmeterhead INNER JOIN "
+                mySqlstr = mySqlstr & " Electricmeterdetail ON Electricmeterhead.Payitem = Electricmeterdetail.Payitem) INNER JOIN "
+                mySqlstr = mySqlstr & " Roomcode ON Electricmeterdetail.Roomcode = Roomcode.Roomcode "
                 ' The period key is built from the year exactly as typed plus the first two
                 ' characters of the month entry, e.g. year 2567 with month "03" gives '2567-03'.
                 ' Unlike the yearly reports, this year is not converted back.
-                mysqlx2 = mysqlx2 & " Where Electricmeterhead.Payitem = " & ParamName("Payitem") & " "
+                mySqlstr = mySqlstr & " Where Electricmeterhead.Payitem = " & ParamName("Payitem") & " "
                 ' Rooms with a blank building code are left out of the building report.
-                mysqlx2 = mysqlx2 & " And Roomcode.Buildcode <>'' "
+                mySqlstr = mySqlstr & " And Roomcode.Buildcode <>'' "
 
                 Select Case myDatabasetype
                     Case 0
                         myAdapter = New OleDb.OleDbDataAdapter
-                        myAdapter.SelectCommand = New OleDbCommand(mysqlx2, myConn)
+                        myAdapter.SelectCommand = New OleDbCommand(mySqlstr, myConn)
                     Case 1
                         myAdapter = New SqlClient.SqlDataAdapter
-                        myAdapter.SelectCommand = New SqlClient.SqlCommand(mysqlx2, myConn)
+                        myAdapter.SelectCommand = New SqlClient.SqlCommand(mySqlstr, myConn)
                     Case 2
                         myAdapter = New MySqlClient.MySqlDataAdapter
-                        myAdapter.SelectCommand = New MySqlClient.MySqlCommand(mysqlx2, myConn)
+                        myAdapter.SelectCommand = New MySqlClient.MySqlCommand(mySqlstr, myConn)
                 End Select
 
                 AddParam(myAdapter.SelectCommand, "Payitem", TxtYear.Text & "-" & Mid(ComboMonth.Text, 1, 2))
@@ -445,10 +445,10 @@ Public Class Frm_repmeter
                     ' PrintData never recreates myCmd, so this is the command object
                     ' CleckPermission created for the current database type, now pointed at the
                     ' new connection.
-                    mysqlx2 = "Select * From Buildcode Where Buildcode=" & ParamName("Buildcode") & " "
+                    mySqlstr = "Select * From Buildcode Where Buildcode=" & ParamName("Buildcode") & " "
                     With myCmd
                         .CommandType = CommandType.Text
-                        .CommandText = mysqlx2
+                        .CommandText = mySqlstr
                         .Connection = myConn
                         .Parameters.Clear()
                         AddParam(myCmd, "Buildcode", myDataset.Tables("View_electric").Rows(cntrow)("Buildcode"))
@@ -486,23 +486,23 @@ Public Class Frm_repmeter
                 End If
             End If
             If RadioButton4.Checked = True Then
-                mysqlx2 = "Select Payitem,Sum(Watermeterunit) As Watermeterunits,Sum(Watermoney) As Watermoneys "
-                mysqlx2 = mysqlx2 & " From View_water "
-                mysqlx2 = mysqlx2 & " Where Year(Days) =" & myYear & " "
+                mySqlstr = "Select Payitem,Sum(Watermeterunit) As Watermeterunits,Sum(Watermoney) As Watermoneys "
+                mySqlstr = mySqlstr & " From View_water "
+                mySqlstr = mySqlstr & " Where Year(Days) =" & myYear & " "
                 '        *** กลุ่ม
-                mysqlx2 = mysqlx2 & " Group By Payitem "
+                mySqlstr = mySqlstr & " Group By Payitem "
                 '        *** เรียง
-                mysqlx2 = mysqlx2 & " Order By Payitem "
+                mySqlstr = mySqlstr & " Order By Payitem "
                 Select Case myDatabasetype
                     Case 0
                         myAdapter = New OleDb.OleDbDataAdapter
-                        myAdapter.SelectCommand = New OleDbCommand(mysqlx2, myConn)
+                        myAdapter.SelectCommand = New OleDbCommand(mySqlstr, myConn)
                     Case 1
                         myAdapter = New SqlClient.SqlDataAdapter
-                        myAdapter.SelectCommand = New SqlClient.SqlCommand(mysqlx2, myConn)
+                        myAdapter.SelectCommand = New SqlClient.SqlCommand(mySqlstr, myConn)
                     Case 2
                         myAdapter = New MySqlClient.MySqlDataAdapter
-                        myAdapter.SelectCommand = New MySqlClient.MySqlCommand(mysqlx2, myConn)
+                        myAdapter.SelectCommand = New MySqlClient.MySqlCommand(mySqlstr, myConn)
                 End Select
 
                 myDataset = New DataSet
@@ -537,28 +537,28 @@ Public Class Frm_repmeter
                 End If
             End If
             If RadioButton5.Checked = True Then
-                mysqlx2 = "Select * From View_water "
-                mysqlx2 = mysqlx2 & " Where Year(Days) =" & myYear & " "
+                mySqlstr = "Select * From View_water "
+                mySqlstr = mySqlstr & " Where Year(Days) =" & myYear & " "
                 If Trim(TxtBegin.Text).Length > 0 And Trim(TxtEnd.Text).Length > 0 Then
-                    mysqlx2 = mysqlx2 & " And Roomcode Between " & ParamName("Begin") & _
+                    mySqlstr = mySqlstr & " And Roomcode Between " & ParamName("Begin") & _
                         " AND " & ParamName("End") & " "
                 ElseIf Trim(TxtBegin.Text).Length = 0 And Trim(TxtEnd.Text).Length > 0 Then
-                    mysqlx2 = mysqlx2 & " And Roomcode = " & ParamName("End") & " "
+                    mySqlstr = mySqlstr & " And Roomcode = " & ParamName("End") & " "
                 ElseIf Trim(TxtBegin.Text).Length > 0 And Trim(TxtEnd.Text).Length = 0 Then
-                    mysqlx2 = mysqlx2 & " And Roomcode = " & ParamName("Begin") & " "
+                    mySqlstr = mySqlstr & " And Roomcode = " & ParamName("Begin") & " "
                 End If
                 '        *** เรียง
-                mysqlx2 = mysqlx2 & " Order By Payitem "
+                mySqlstr = mySqlstr & " Order By Payitem "
                 Select Case myDatabasetype
                     Case 0
                         myAdapter = New OleDb.OleDbDataAdapter
-                        myAdapter.SelectCommand = New OleDbCommand(mysqlx2, myConn)
+                        myAdapter.SelectCommand = New OleDbCommand(mySqlstr, myConn)
                     Case 1
                         myAdapter = New SqlClient.SqlDataAdapter
-                        myAdapter.SelectCommand = New SqlClient.SqlCommand(mysqlx2, myConn)
+                        myAdapter.SelectCommand = New SqlClient.SqlCommand(mySqlstr, myConn)
                     Case 2
                         myAdapter = New MySqlClient.MySqlDataAdapter
-                        myAdapter.SelectCommand = New MySqlClient.MySqlCommand(mysqlx2, myConn)
+                        myAdapter.SelectCommand = New MySqlClient.MySqlCommand(mySqlstr, myConn)
                 End Select
                 AddRoomParams(myAdapter.SelectCommand)
 
@@ -594,25 +594,25 @@ Public Class Frm_repmeter
                 End If
             End If
             If RadioButton6.Checked = True Then
-                mysqlx2 = " SELECT  Watermeterhead.Payitem, Watermeterdetail.Roomcode, Watermeterdetail.Arcarddoc, "
-                mysqlx2 = mysqlx2 & " Watermeterdetail.OldWatermeter, Watermeterdetail.Watermeter, Watermeterdetail.Waterrate,  "
-                mysqlx2 = mysqlx2 & " Watermeterdetail.Watermeterunit, Watermeterdetail.Watermoney, Roomcode.Buildcode , Roomcode.Buildcode As Builddes "
-                mysqlx2 = mysqlx2 & " FROM (Watermeterhead INNER JOIN "
-                mysqlx2 = mysqlx2 & " Watermeterdetail ON Watermeterhead.Payitem = Watermeterdetail.Payitem) INNER JOIN "
-                mysqlx2 = mysqlx2 & " Roomcode ON Watermeterdetail.Roomcode = Roomcode.Roomcode "
-                mysqlx2 = mysqlx2 & " Where Watermeterhead.Payitem = " & ParamName("Payitem") & " "
-                mysqlx2 = mysqlx2 & " And Roomcode.Buildcode <>'' "
+                mySqlstr = " SELECT  Watermeterhead.Payitem, Watermeterdetail.Roomcode, Watermeterdetail.Arcarddoc, "
+                mySqlstr = mySqlstr & " Watermeterdetail.OldWatermeter, Watermeterdetail.Watermeter, Watermeterdetail.Waterrate,  "
+                mySqlstr = mySqlstr & " Watermeterdetail.Watermeterunit, Watermeterdetail.Watermoney, Roomcode.Buildcode , Roomcode.Buildcode As Builddes "
+                mySqlstr = mySqlstr & " FROM (Watermeterhead INNER JOIN "
+                mySqlstr = mySqlstr & " Watermeterdetail ON Watermeterhead.Payitem = Watermeterdetail.Payitem) INNER JOIN "
+                mySqlstr = mySqlstr & " Roomcode ON Watermeterdetail.Roomcode = Roomcode.Roomcode "
+                mySqlstr = mySqlstr & " Where Watermeterhead.Payitem = " & ParamName("Payitem") & " "
+                mySqlstr = mySqlstr & " And Roomcode.Buildcode <>'' "
 
                 Select Case myDatabasetype
                     Case 0
                         myAdapter = New OleDb.OleDbDataAdapter
-                        myAdapter.SelectCommand = New OleDbCommand(mysqlx2, myConn)
+                        myAdapter.SelectCommand = New OleDbCommand(mySqlstr, myConn)
                     Case 1
                         myAdapter = New SqlClient.SqlDataAdapter
-                        myAdapter.SelectCommand = New SqlClient.SqlCommand(mysqlx2, myConn)
+                        myAdapter.SelectCommand = New SqlClient.SqlCommand(mySqlstr, myConn)
                     Case 2
                         myAdapter = New MySqlClient.MySqlDataAdapter
-                        myAdapter.SelectCommand = New MySqlClient.MySqlCommand(mysqlx2, myConn)
+                        myAdapter.SelectCommand = New MySqlClient.MySqlCommand(mySqlstr, myConn)
                 End Select
 
                 AddParam(myAdapter.SelectCommand, "Payitem", TxtYear.Text & "-" & Mid(ComboMonth.Text, 1, 2))
@@ -628,10 +628,10 @@ Public Class Frm_repmeter
                 End If
                 '            *** design report
                 For cntrow = 0 To myDataset.Tables("View_water").Rows.Count - 1
-                    mysqlx2 = "Select * From Buildcode Where Buildcode=" & ParamName("Buildcode") & " "
+                    mySqlstr = "Select * From Buildcode Where Buildcode=" & ParamName("Buildcode") & " "
                     With myCmd
                         .CommandType = CommandType.Text
-                        .CommandText = mysqlx2
+                        .CommandText = mySqlstr
                         .Connection = myConn
                         .Parameters.Clear()
                         AddParam(myCmd, "Buildcode", myDataset.Tables("View_water").Rows(cntrow)("Buildcode"))
