@@ -24,8 +24,8 @@ Partial Public Class Frm_insuremoney
 
 
         Dim mDocno As String
-        Dim mSum130 As Decimal
-        Dim mSum230 As Decimal
+        Dim mSumrecvinsure As Decimal
+        Dim mSumpayinsure As Decimal
         Dim mRunno As Integer
         Dim mCurno As Integer
 
@@ -323,8 +323,8 @@ Partial Public Class Frm_insuremoney
             '***************************************************
             '*** Updatetotalsu ***
             '***************************************************
-            mSum130 = 0
-            mSum230 = 0
+            mSumrecvinsure = 0
+            mSumpayinsure = 0
             ' The sums run inside the same transaction, so they include the row just inserted. For
             ' example, received 5000 and 3000 and paid 2000 give Totalrecvinsure 8000,
             ' Totalpayinsure 2000 and Totalinsuremoney 6000.
@@ -347,19 +347,19 @@ Partial Public Class Frm_insuremoney
             If mySqldr.HasRows = True Then
                 ' Sum returns NULL when no row matches, and the totals then stay 0.
                 If Not IsDBNull(mySqldr.Item("Recvinsures")) Then
-                    mSum130 = mySqldr.Item("Recvinsures")
+                    mSumrecvinsure = mySqldr.Item("Recvinsures")
                 End If
                 If Not IsDBNull(mySqldr.Item("Payinsures")) Then
-                    mSum230 = mySqldr.Item("Payinsures")
+                    mSumpayinsure = mySqldr.Item("Payinsures")
                 End If
             End If
 
             mySqldr.Close()
 
             mSqlstr = "Update Arcardhead Set "
-            mSqlstr = mSqlstr & "Totalrecvinsure=" & mSum130 & ","
-            mSqlstr = mSqlstr & "Totalpayinsure=" & mSum230 & ","
-            mSqlstr = mSqlstr & "Totalinsuremoney=" & mSum130 - mSum230 & " "
+            mSqlstr = mSqlstr & "Totalrecvinsure=" & mSumrecvinsure & ","
+            mSqlstr = mSqlstr & "Totalpayinsure=" & mSumpayinsure & ","
+            mSqlstr = mSqlstr & "Totalinsuremoney=" & mSumrecvinsure - mSumpayinsure & " "
             mSqlstr = mSqlstr & " Where Roomcode=@Roomcode  "
             mSqlstr = mSqlstr & " And Arcarddoc=@Arcarddoc  "
             With myCmd
