@@ -60,7 +60,7 @@ Partial Public Class Frm_depositmoney
 
         End Select
 
-        Dim mComment As String = ""
+        Dim mSql As String = ""
         Dim mRefdoc As String = ""
         Dim mRecvdeposit As Decimal = 0.0
         Dim mOldRoomcode As String = ""
@@ -87,12 +87,12 @@ Partial Public Class Frm_depositmoney
             ' totals and the log commit or roll back together.
             myTr = myConn.BeginTransaction(IsolationLevel.ReadCommitted)
 
-            mComment = "Select * From Depositmoney "
-            mComment += " Where Docno='" & SqlText(TxtDocno.Text) & "'  "
+            mSql = "Select * From Depositmoney "
+            mSql += " Where Docno='" & SqlText(TxtDocno.Text) & "'  "
 
             With myCmd
                 .CommandType = CommandType.Text
-                .CommandText = mComment
+                .CommandText = mSql
                 .Connection = myConn
                 .Transaction = myTr
                 mySqldr = .ExecuteReader
@@ -113,35 +113,35 @@ Partial Public Class Frm_depositmoney
             mySqldr.Close()
 
 
-            mComment = "Update  Depositmoney Set "
-            mComment += "Refdoc='" & SqlText(TxtRefdoc.Text) & "',"
-            mComment += "Days='" & CheckDate(TxtDays.DateTime) & "',"
-            mComment += "Times='" & SqlText(TxtTimes.Text) & "',"
-            mComment += "Roomcode='" & SqlText(TxtRoomcode.Text) & "',"
-            mComment += "Arcarddoc='" & SqlText(TxtArcarddoc.Text) & "',"
-            mComment += "Doccode='" & SqlText(TxtDoccode.Text) & "',"
-            mComment += "Doctitle='" & SqlText(TxtDoctitle.Text) & "',"
-            mComment += "Docname='" & SqlText(TxtDocname.Text) & "',"
-            mComment += "Docaddr1='" & SqlText(TxtDocaddr1.Text) & "',"
-            mComment += "Docaddr2='" & SqlText(TxtDocaddr2.Text) & "',"
-            mComment += "Doctel='" & SqlText(TxtDoctel.Text) & "',"
-            mComment += "Docemail='" & SqlText(TxtDocemail.Text) & "',"
-            mComment += "Docidcard='" & SqlText(TxtDocidcard.Text) & "',"
-            mComment += "Docbranchcode='" & SqlText(TxtDocbranchcode.Text) & "',"
-            mComment += "Part='" & SqlText(TxtPart.Text) & "',"
-            mComment += "Recvdeposit=" & TxtRecvdeposit.Value & ","
-            mComment += "Paydeposit=" & TxtPaydeposit.Value & ","
-            mComment += "Acccode='" & SqlText(LbAcccode.Text) & "',"
-            mComment += "Accdes='" & SqlText(LbAccdes.Text) & "',"
-            mComment += "Acctype='" & SqlText(LbAcctype.Text) & "',"
-            mComment += "Paytype='" & SqlText(LbPaytype.Text) & "',"
-            mComment += "Comments='" & SqlText(TxtComments.Text) & "',"
-            mComment += "Usercode='" & SqlText(myUserCode) & "',"
-            mComment += "Username='" & SqlText(myUserName) & "' "
-            mComment += " Where Docno='" & SqlText(TxtDocno.Text) & "'  "
+            mSql = "Update  Depositmoney Set "
+            mSql += "Refdoc='" & SqlText(TxtRefdoc.Text) & "',"
+            mSql += "Days='" & CheckDate(TxtDays.DateTime) & "',"
+            mSql += "Times='" & SqlText(TxtTimes.Text) & "',"
+            mSql += "Roomcode='" & SqlText(TxtRoomcode.Text) & "',"
+            mSql += "Arcarddoc='" & SqlText(TxtArcarddoc.Text) & "',"
+            mSql += "Doccode='" & SqlText(TxtDoccode.Text) & "',"
+            mSql += "Doctitle='" & SqlText(TxtDoctitle.Text) & "',"
+            mSql += "Docname='" & SqlText(TxtDocname.Text) & "',"
+            mSql += "Docaddr1='" & SqlText(TxtDocaddr1.Text) & "',"
+            mSql += "Docaddr2='" & SqlText(TxtDocaddr2.Text) & "',"
+            mSql += "Doctel='" & SqlText(TxtDoctel.Text) & "',"
+            mSql += "Docemail='" & SqlText(TxtDocemail.Text) & "',"
+            mSql += "Docidcard='" & SqlText(TxtDocidcard.Text) & "',"
+            mSql += "Docbranchcode='" & SqlText(TxtDocbranchcode.Text) & "',"
+            mSql += "Part='" & SqlText(TxtPart.Text) & "',"
+            mSql += "Recvdeposit=" & TxtRecvdeposit.Value & ","
+            mSql += "Paydeposit=" & TxtPaydeposit.Value & ","
+            mSql += "Acccode='" & SqlText(LbAcccode.Text) & "',"
+            mSql += "Accdes='" & SqlText(LbAccdes.Text) & "',"
+            mSql += "Acctype='" & SqlText(LbAcctype.Text) & "',"
+            mSql += "Paytype='" & SqlText(LbPaytype.Text) & "',"
+            mSql += "Comments='" & SqlText(TxtComments.Text) & "',"
+            mSql += "Usercode='" & SqlText(myUserCode) & "',"
+            mSql += "Username='" & SqlText(myUserName) & "' "
+            mSql += " Where Docno='" & SqlText(TxtDocno.Text) & "'  "
             With myCmd
                 .CommandType = CommandType.Text
-                .CommandText = mComment
+                .CommandText = mSql
                 .Connection = myConn
                 .Transaction = myTr
                 .ExecuteNonQuery()
@@ -152,10 +152,10 @@ Partial Public Class Frm_depositmoney
 
             ' The journal entry is linked to the receipt by Refdoc. Its own Docno is kept so the
             ' rebuilt entry keeps the same number.
-            mComment = "Select * From Accdatahead Where Refdoc ='" & SqlText(TxtDocno.Text) & "' "
+            mSql = "Select * From Accdatahead Where Refdoc ='" & SqlText(TxtDocno.Text) & "' "
             With myCmd
                 .CommandType = CommandType.Text
-                .CommandText = mComment
+                .CommandText = mSql
                 .Connection = myConn
                 .Transaction = myTr
                 mySqldr = .ExecuteReader
@@ -172,73 +172,73 @@ Partial Public Class Frm_depositmoney
             ' rebuild.
             If Trim(mDocnoref).Length > 0 Then
             '-------------------------------------------------------------------
-            mComment = "Delete From Accdatahead "
+            mSql = "Delete From Accdatahead "
             ' Head and detail rows are deleted and reinserted rather than updated, so no detail
             ' line from the old amounts or accounts survives.
-            mComment += " Where Docno='" & SqlText(mDocnoref) & "' "
+            mSql += " Where Docno='" & SqlText(mDocnoref) & "' "
             With myCmd
                 .CommandType = CommandType.Text
-                .CommandText = mComment
+                .CommandText = mSql
                 .Connection = myConn
                 .Transaction = myTr
                 .ExecuteNonQuery()
             End With
 
-            mComment = "Delete From Accdatadetail "
-            mComment += " Where Docno='" & SqlText(mDocnoref) & "' "
+            mSql = "Delete From Accdatadetail "
+            mSql += " Where Docno='" & SqlText(mDocnoref) & "' "
             With myCmd
                 .CommandType = CommandType.Text
-                .CommandText = mComment
+                .CommandText = mSql
                 .Connection = myConn
                 .Transaction = myTr
                 .ExecuteNonQuery()
             End With
             '------------------Accdatahead Insert----------------------------------------------------
-            mComment = "Insert Into Accdatahead (Docno, Days, Times, Frmsrc, Srcdoc, Refdoc,Bookcode, Bookdes, Bookname, "
-            mComment &= " Bookacc, Totalrecvmoney, Totalpaymoney, Accstatus, Usercode, Username) "
-            mComment &= " Values ('" & SqlText(mDocnoref) & "',"
-            mComment &= "'" & CheckDate(TxtDays.DateTime) & "',"
-            mComment &= "'" & SqlText(TxtTimes.Text) & "',"
+            mSql = "Insert Into Accdatahead (Docno, Days, Times, Frmsrc, Srcdoc, Refdoc,Bookcode, Bookdes, Bookname, "
+            mSql &= " Bookacc, Totalrecvmoney, Totalpaymoney, Accstatus, Usercode, Username) "
+            mSql &= " Values ('" & SqlText(mDocnoref) & "',"
+            mSql &= "'" & CheckDate(TxtDays.DateTime) & "',"
+            mSql &= "'" & SqlText(TxtTimes.Text) & "',"
             ' Frmsrc records the form's Name and Srcdoc its caption, so the entry can be traced
             ' back to this form.
-            mComment &= "'" & SqlText(Name) & "',"
-            mComment &= "'" & SqlText(ShowFormText(Text)) & "',"
-            mComment &= "'" & SqlText(TxtDocno.Text) & "',"
-            mComment &= "'" & SqlText(LbBookcode.Text) & "',"
-            mComment &= "'" & SqlText(LbBookdes.Text) & "',"
-            mComment &= "'" & SqlText(LbBookname.Text) & "',"
-            mComment &= "'" & SqlText(LbBookacc.Text) & "',"
-            mComment &= "" & TxtRecvdeposit.Value & ","
-            mComment &= "" & TxtPaydeposit.Value & ","
+            mSql &= "'" & SqlText(Name) & "',"
+            mSql &= "'" & SqlText(ShowFormText(Text)) & "',"
+            mSql &= "'" & SqlText(TxtDocno.Text) & "',"
+            mSql &= "'" & SqlText(LbBookcode.Text) & "',"
+            mSql &= "'" & SqlText(LbBookdes.Text) & "',"
+            mSql &= "'" & SqlText(LbBookname.Text) & "',"
+            mSql &= "'" & SqlText(LbBookacc.Text) & "',"
+            mSql &= "" & TxtRecvdeposit.Value & ","
+            mSql &= "" & TxtPaydeposit.Value & ","
             ' The rebuilt head always starts with Accstatus 'N', whatever the old head held.
-            mComment &= "'N',"
-            mComment &= "'" & SqlText(myUserCode) & "',"
-            mComment &= "'" & SqlText(myUserName) & "')"
+            mSql &= "'N',"
+            mSql &= "'" & SqlText(myUserCode) & "',"
+            mSql &= "'" & SqlText(myUserName) & "')"
 
             With myCmd
                 .CommandType = CommandType.Text
-                .CommandText = mComment
+                .CommandText = mSql
                 .Connection = myConn
                 .Transaction = myTr
                 .ExecuteNonQuery()
             End With
             '--------------------Accdatadetail Insert-----------------------------------
             'Debit
-            mComment = "Insert Into Accdatadetail ( Docno, Docitems, Acccode, Accdes, Acctype, Paytype, Part, Recvmoney, Paymoney) "
-            mComment &= " Values ('" & SqlText(mDocnoref) & "',"
+            mSql = "Insert Into Accdatadetail ( Docno, Docitems, Acccode, Accdes, Acctype, Paytype, Part, Recvmoney, Paymoney) "
+            mSql &= " Values ('" & SqlText(mDocnoref) & "',"
             ' The entry gets one detail line, item 1, carrying both the received and the paid
             ' amount.
-            mComment &= "" & 1 & ","
-            mComment &= "'" & SqlText(LbAcccode.Text) & "',"
-            mComment &= "'" & SqlText(LbAccdes.Text) & "',"
-            mComment &= "'" & SqlText(LbAcctype.Text) & "',"
-            mComment &= "'" & SqlText(LbPaytype.Text) & "',"
-            mComment &= "'" & SqlText(TxtPart.Text) & "',"
-            mComment &= "" & TxtRecvdeposit.Value & ","
-            mComment &= "" & TxtPaydeposit.Value & ")"
+            mSql &= "" & 1 & ","
+            mSql &= "'" & SqlText(LbAcccode.Text) & "',"
+            mSql &= "'" & SqlText(LbAccdes.Text) & "',"
+            mSql &= "'" & SqlText(LbAcctype.Text) & "',"
+            mSql &= "'" & SqlText(LbPaytype.Text) & "',"
+            mSql &= "'" & SqlText(TxtPart.Text) & "',"
+            mSql &= "" & TxtRecvdeposit.Value & ","
+            mSql &= "" & TxtPaydeposit.Value & ")"
             With myCmd
                 .CommandType = CommandType.Text
-                .CommandText = mComment
+                .CommandText = mSql
                 .Connection = myConn
                 .Transaction = myTr
                 .ExecuteNonQuery()
@@ -259,13 +259,13 @@ Partial Public Class Frm_depositmoney
 
             ' This reads inside the same transaction, so the sums already include the receipt just
             ' updated.
-            mComment = "Select Sum(Recvdeposit) As Recvdeposits, Sum(Paydeposit) As Paydeposits From Depositmoney "
-            mComment += " Where Roomcode='" & SqlText(mRoomcodes(i)) & "'  "
-            mComment += " And Arcarddoc='" & SqlText(mArcarddocs(i)) & "'  "
+            mSql = "Select Sum(Recvdeposit) As Recvdeposits, Sum(Paydeposit) As Paydeposits From Depositmoney "
+            mSql += " Where Roomcode='" & SqlText(mRoomcodes(i)) & "'  "
+            mSql += " And Arcarddoc='" & SqlText(mArcarddocs(i)) & "'  "
 
             With myCmd
                 .CommandType = CommandType.Text
-                .CommandText = mComment
+                .CommandText = mSql
                 .Connection = myConn
                 .Transaction = myTr
                 mySqldr = .ExecuteReader
@@ -284,19 +284,19 @@ Partial Public Class Frm_depositmoney
             End If
             mySqldr.Close()
 
-            mComment = "Update Arcardhead Set "
-            mComment += "Totalrecvdeposit=" & mTotalrecvdeposit & ","
-            mComment += "Totalpaydeposit=" & mTotalpaydeposit & ","
+            mSql = "Update Arcardhead Set "
+            mSql += "Totalrecvdeposit=" & mTotalrecvdeposit & ","
+            mSql += "Totalpaydeposit=" & mTotalpaydeposit & ","
             ' The net deposit is received minus paid. For example, receipts of 5000/0 and 0/2000
             ' give totals of 5000 and 2000, and 3000 held.
-            mComment += "Totaldepositmoney=" & mTotalrecvdeposit - mTotalpaydeposit & " "
+            mSql += "Totaldepositmoney=" & mTotalrecvdeposit - mTotalpaydeposit & " "
 
-            mComment += " Where Roomcode='" & SqlText(mRoomcodes(i)) & "'  "
-            mComment += " And Arcarddoc='" & SqlText(mArcarddocs(i)) & "'  "
+            mSql += " Where Roomcode='" & SqlText(mRoomcodes(i)) & "'  "
+            mSql += " And Arcarddoc='" & SqlText(mArcarddocs(i)) & "'  "
 
             With myCmd
                 .CommandType = CommandType.Text
-                .CommandText = mComment
+                .CommandText = mSql
                 .Connection = myConn
                 .Transaction = myTr
                 .ExecuteNonQuery()
