@@ -7,7 +7,7 @@ Partial Public Class Frm_personcode
     Inherits System.Windows.Forms.Form
 
     Private Sub AddData()
-        Dim x As String
+        Dim mSql As String
         Dim myOdr As OleDbDataReader
         Dim myOletr As OleDbTransaction
         Dim mysdr As SqlDataReader
@@ -44,7 +44,7 @@ Partial Public Class Frm_personcode
                 myDbType = New MySqlDbType
         End Select
 
-        x = ""
+        mSql = ""
         Try
             With myConn
                 If .State = ConnectionState.Open Then .Close()
@@ -53,10 +53,10 @@ Partial Public Class Frm_personcode
             End With
             myTr = myConn.BeginTransaction(IsolationLevel.ReadCommitted)
 
-            x = "Select * From  Personcode Where Personcode=@Personcodes"
+            mSql = "Select * From  Personcode Where Personcode=@Personcodes"
             With myCmd
                 .CommandType = CommandType.Text
-                .CommandText = x
+                .CommandText = mSql
                 .Connection = myConn
                 .Transaction = myTr
                 .Parameters.Clear()
@@ -76,28 +76,28 @@ Partial Public Class Frm_personcode
                 myfile = System.IO.File.ReadAllBytes(mPathfile)
             End If
 
-            x = "Insert Into Personcode (Personcode,Persontitle,Personname,Personnickname,Personidcard,Depart,Positions,Personaddr1,Personaddr2,"
-            x = x + "Persontel,Personfax,Personmail,Personwebsite,Prguser,Passwords,Comments) "
-            x = x + " Values (@Personcode,"
-            x = x + "@Persontitle,"
-            x = x + "@Personname,"
-            x = x + "@Personnickname,"
-            x = x + "@Personidcard,"
-            x = x + "@Depart,"
-            x = x + "@Positions,"
-            x = x + "@Personaddr1,"
-            x = x + "@Personaddr2,"
-            x = x + "@Persontel,"
-            x = x + "@Personfax,"
-            x = x + "@Personmail,"
-            x = x + "@Personwebsite,"
-            x = x + "@Prguser,"
-            x = x + "@Passwords,"
-            x = x + "@Comments)"
+            mSql = "Insert Into Personcode (Personcode,Persontitle,Personname,Personnickname,Personidcard,Depart,Positions,Personaddr1,Personaddr2,"
+            mSql = mSql + "Persontel,Personfax,Personmail,Personwebsite,Prguser,Passwords,Comments) "
+            mSql = mSql + " Values (@Personcode,"
+            mSql = mSql + "@Persontitle,"
+            mSql = mSql + "@Personname,"
+            mSql = mSql + "@Personnickname,"
+            mSql = mSql + "@Personidcard,"
+            mSql = mSql + "@Depart,"
+            mSql = mSql + "@Positions,"
+            mSql = mSql + "@Personaddr1,"
+            mSql = mSql + "@Personaddr2,"
+            mSql = mSql + "@Persontel,"
+            mSql = mSql + "@Personfax,"
+            mSql = mSql + "@Personmail,"
+            mSql = mSql + "@Personwebsite,"
+            mSql = mSql + "@Prguser,"
+            mSql = mSql + "@Passwords,"
+            mSql = mSql + "@Comments)"
 
             With myCmd
                 .CommandType = CommandType.Text
-                .CommandText = x
+                .CommandText = mSql
                 .Connection = myConn
                 .Transaction = myTr
                 .Parameters.Clear()
@@ -124,12 +124,12 @@ Partial Public Class Frm_personcode
             Select Case myDatabasetype
                 Case 0
 
-                    x = "Update Personcode Set "
-                    x = x & "Personpicture=Personpictures "
-                    x = x & "Where Personcode=Personcodes "
+                    mSql = "Update Personcode Set "
+                    mSql = mSql & "Personpicture=Personpictures "
+                    mSql = mSql & "Where Personcode=Personcodes "
                     With myCmd
                         .CommandType = CommandType.Text
-                        .CommandText = x
+                        .CommandText = mSql
                         .Connection = myConn
                         If mPathfile.Length > 0 Then
                             .Parameters.Add("Personpictures", myDbType.Binary, myfile.Length).Value = myfile
@@ -148,12 +148,12 @@ Partial Public Class Frm_personcode
                     End With
                 Case 1
 
-                    x = "Update Personcode Set "
-                    x = x & "Personpicture=@Personpictures "
-                    x = x & "Where Personcode=@Personcodes "
+                    mSql = "Update Personcode Set "
+                    mSql = mSql & "Personpicture=@Personpictures "
+                    mSql = mSql & "Where Personcode=@Personcodes "
                     With myCmd
                         .CommandType = CommandType.Text
-                        .CommandText = x
+                        .CommandText = mSql
                         .Connection = myConn
                         If mPathfile.Length > 0 Then
                             .Parameters.Add("@Personpictures", myDbType.Image, myfile.Length).Value = myfile
@@ -172,12 +172,12 @@ Partial Public Class Frm_personcode
                     End With
                 Case 2
 
-                    x = "Update Personcode Set "
-                    x = x & "Personpicture=@Personpictures "
-                    x = x & "Where Personcode=@Personcodes "
+                    mSql = "Update Personcode Set "
+                    mSql = mSql & "Personpicture=@Personpictures "
+                    mSql = mSql & "Where Personcode=@Personcodes "
                     With myCmd
                         .CommandType = CommandType.Text
-                        .CommandText = x
+                        .CommandText = mSql
                         .Connection = myConn
                         If mPathfile.Length > 0 Then
                             .Parameters.Add("@Personpictures", myDbType.LongBlob, myfile.Length).Value = myfile
