@@ -3,7 +3,7 @@ Partial Public Class Frm_pay
 
 #Region "Show"
     Sub ShowPay(ByVal SeekCode As String)
-        Dim Database_Name As String
+        Dim mSql As String
 
         If SeekCode.Length = 0 Then Exit Sub
         mChkLoop = False
@@ -27,7 +27,7 @@ Partial Public Class Frm_pay
         ' parameter name.
         Dim DocParam As String = If(myDatabasetype = 0, "?", "@Docno")
 
-        Database_Name = ""
+        mSql = ""
         Try
             ' ConnectionString cannot be changed while the connection is open, so an open
             ' connection is closed first.
@@ -36,10 +36,10 @@ Partial Public Class Frm_pay
             End With
             ' Only headers with Billingstatus 'N' load. Any other status falls to ClearText as if
             ' the document did not exist.
-            Database_Name = "Select * From  Payhead Where Docno=" & DocParam & " And Billingstatus = 'N' "
+            mSql = "Select * From  Payhead Where Docno=" & DocParam & " And Billingstatus = 'N' "
             With myCmd
                 .CommandType = CommandType.Text
-                .CommandText = Database_Name
+                .CommandText = mSql
                 .Parameters.Clear()
                 .Parameters.AddWithValue(DocParam, SeekCode)
                 .Connection = myConn : mysqldr = .ExecuteReader()
@@ -90,18 +90,18 @@ Partial Public Class Frm_pay
                 mysqldr.Close()
 
                 ''CALDAT
-                Database_Name = "Select * From  Paydetail Where Docno=" & DocParam & " "
-                Database_Name = Database_Name & " Order by Items,Acccode "
+                mSql = "Select * From  Paydetail Where Docno=" & DocParam & " "
+                mSql = mSql & " Order by Items,Acccode "
                 Select Case myDatabasetype
                     Case 0
                         myAdapter = New OleDb.OleDbDataAdapter
-                        myAdapter.SelectCommand = New OleDb.OleDbCommand(Database_Name, myConn)
+                        myAdapter.SelectCommand = New OleDb.OleDbCommand(mSql, myConn)
                     Case 1
                         myAdapter = New SqlClient.SqlDataAdapter
-                        myAdapter.SelectCommand = New SqlClient.SqlCommand(Database_Name, myConn)
+                        myAdapter.SelectCommand = New SqlClient.SqlCommand(mSql, myConn)
                     Case 2
                         myAdapter = New MySql.Data.MySqlClient.MySqlDataAdapter
-                        myAdapter.SelectCommand = New MySql.Data.MySqlClient.MySqlCommand(Database_Name, myConn)
+                        myAdapter.SelectCommand = New MySql.Data.MySqlClient.MySqlCommand(mSql, myConn)
                 End Select
                 myAdapter.SelectCommand.Parameters.AddWithValue(DocParam, TxtDocno.Text)
 
@@ -111,10 +111,10 @@ Partial Public Class Frm_pay
                 ''CALDAT
 
                 ''CALHEAD
-                Database_Name = "Select * From Accdatahead Where Refdoc=" & DocParam & " And Accstatus ='N' "
+                mSql = "Select * From Accdatahead Where Refdoc=" & DocParam & " And Accstatus ='N' "
                 With myCmd
                     .CommandType = CommandType.Text
-                    .CommandText = Database_Name
+                    .CommandText = mSql
                     .Parameters.Clear()
                     .Parameters.AddWithValue(DocParam, SeekCode)
                     .Connection = myConn : mysqldr = .ExecuteReader()
@@ -156,7 +156,7 @@ Partial Public Class Frm_pay
     End Sub
 
     Private Sub Rundoc()
-        Dim Database_Name As String
+        Dim mSql As String
 
         ' When myRunDoc is "N", no number is proposed and TxtDocno keeps its current text.
         If myRunDoc = "N" Then Exit Sub
@@ -172,7 +172,7 @@ Partial Public Class Frm_pay
                 myCmd = New MySql.Data.MySqlClient.MySqlCommand
         End Select
 
-        Database_Name = ""
+        mSql = ""
 
         Try
 
@@ -182,10 +182,10 @@ Partial Public Class Frm_pay
                 .Open()
             End With
 
-            Database_Name = "Select * From Docno"
+            mSql = "Select * From Docno"
             With myCmd
                 .CommandType = CommandType.Text
-                .CommandText = Database_Name
+                .CommandText = mSql
                 .Connection = myConn : mysqldr = .ExecuteReader()
             End With
 
