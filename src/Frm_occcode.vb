@@ -125,7 +125,7 @@ Public Class Frm_occcode
                 myCmd = New MySql.Data.MySqlClient.MySqlCommand
         End Select
 
-        Dim mOpenform As String = ""
+        Dim mSql As String = ""
         Dim mFormname As String = Me.Name
         Try
 
@@ -134,11 +134,11 @@ Public Class Frm_occcode
                 .ConnectionString = myStrConn
                 .Open()
             End With
-            mOpenform = "Select * From Permission Where Usercode=" & ParamName("Usercode") & " "
-            mOpenform = mOpenform & "And Formname=" & ParamName("Formname")
+            mSql = "Select * From Permission Where Usercode=" & ParamName("Usercode") & " "
+            mSql = mSql & "And Formname=" & ParamName("Formname")
             With myCmd
                 .CommandType = CommandType.Text
-                .CommandText = mOpenform
+                .CommandText = mSql
                 .Connection = myConn
                 .Parameters.Clear()
                 AddParam("Usercode", myUserCode)
