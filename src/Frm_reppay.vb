@@ -39,20 +39,20 @@ Public Class Frm_reppay
     ''' the designer texts and the default messages.
     ''' </summary>
     Private Sub SetLanguage()
-        Dim mySqlr As StreamReader
+        Dim myReader As StreamReader
         Dim myline As String
         Dim mySplitstr() As String
         Dim myTrim As String
 
         Dim mypath As String = System.Windows.Forms.Application.StartupPath & "\Language\" & Me.Name & ".ns"
         If System.IO.File.Exists(mypath) = False Then Return
-        mySqlr = System.IO.File.OpenText(mypath)
+        myReader = System.IO.File.OpenText(mypath)
         Try
             ' The designer's tax-type items are emptied here. ClearText later sets SelectedIndex
             ' to 0, so once a language file exists it must leave at least one item in
             ' ComboTaxtype, or that assignment fails during Load.
             ComboTaxtype.Items.Clear()
-            myline = mySqlr.ReadLine
+            myline = myReader.ReadLine
             Do While Not myline Is Nothing
                 mySplitstr = Split(myline, ",")
                 myTrim = Trim(mySplitstr(0))
@@ -72,18 +72,18 @@ Public Class Frm_reppay
                     If mySplitstr(1) = "NFD" Then mNotFoundMsg = myModule.ShowLangMSG(mySplitstr(1), mySplitstr)
                     If mySplitstr(1) = "ERR" Then mErrorMsg = myModule.ShowLangMSG(mySplitstr(1), mySplitstr)
                 End If
-                myline = mySqlr.ReadLine
+                myline = myReader.ReadLine
                 ' Reading stops at end of file and also at the first blank line, so entries after
                 ' a blank line are never applied. Trim of Nothing yields "" here, which is what
                 ' ends the loop at end of file.
                 If Trim(myline).Length = 0 Then Exit Do
             Loop
-            mySqlr.Close()
+            myReader.Close()
         Finally
             ' Close runs only on the normal path. This Dispose also releases the file when a
             ' language handler throws partway through.
-            If Not mySqlr Is Nothing Then
-                CType(mySqlr, IDisposable).Dispose()
+            If Not myReader Is Nothing Then
+                CType(myReader, IDisposable).Dispose()
             End If
         End Try
     End Sub
