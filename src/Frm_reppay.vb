@@ -83,7 +83,7 @@ Public Class Frm_reppay
             ' Close runs only on the normal path. This Dispose also releases the file when a
             ' language handler throws partway through.
             If Not myReader Is Nothing Then
-                CType(myReader, IDisposable).Dispose()
+                myReader.Dispose()
             End If
         End Try
     End Sub
