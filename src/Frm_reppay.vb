@@ -42,7 +42,7 @@ Public Class Frm_reppay
         Dim myReader As StreamReader
         Dim myline As String
         Dim mySplitstr() As String
-        Dim myTrim As String
+        Dim myTag As String
 
         Dim mypath As String = System.Windows.Forms.Application.StartupPath & "\Language\" & Me.Name & ".ns"
         If System.IO.File.Exists(mypath) = False Then Return
@@ -55,15 +55,15 @@ Public Class Frm_reppay
             myline = myReader.ReadLine
             Do While Not myline Is Nothing
                 mySplitstr = Split(myline, ",")
-                myTrim = Trim(mySplitstr(0))
-                If myTrim = "LAB" Or myTrim = "BTN" Or myTrim = "CHB" Or myTrim = "TOT" Or myTrim = "GRB" Or myTrim = "TAB" Then
+                myTag = Trim(mySplitstr(0))
+                If myTag = "LAB" Or myTag = "BTN" Or myTag = "CHB" Or myTag = "TOT" Or myTag = "GRB" Or myTag = "TAB" Then
                     myModule.ShowLangText(Me, TabControl, ToolTip, mySplitstr)
                 End If
-                If myTrim = "RBT" Then myModule.ShowLangRadio(Me, TabControl, mySplitstr)
-                If myTrim = "CMB" Then myModule.ShowLangCombo(Me, TabControl, mySplitstr)
-                If myTrim = "FRM" Then myModule.ShowLangForm(Me, mySplitstr)
-                If myTrim = "TST" Or myTrim = "TSP" Then myModule.ShowLangToolStrip(Me, mySplitstr)
-                If myTrim = "MSG" Then
+                If myTag = "RBT" Then myModule.ShowLangRadio(Me, TabControl, mySplitstr)
+                If myTag = "CMB" Then myModule.ShowLangCombo(Me, TabControl, mySplitstr)
+                If myTag = "FRM" Then myModule.ShowLangForm(Me, mySplitstr)
+                If myTag = "TST" Or myTag = "TSP" Then myModule.ShowLangToolStrip(Me, mySplitstr)
+                If myTag = "MSG" Then
                     ' MSG lines need a key in the second field. Only WAN1, WAN2, DUP, NFD and ERR
                     ' replace a message, and other keys are ignored.
                     If mySplitstr(1) = "WAN1" Then mWarningMsg1 = myModule.ShowLangMSG(mySplitstr(1), mySplitstr)
