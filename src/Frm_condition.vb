@@ -124,7 +124,7 @@ Public Class Frm_condition
             sr.Close()
         Finally
             If sr IsNot Nothing Then
-                CType(sr, IDisposable).Dispose()
+                sr.Dispose()
             End If
         End Try
 
