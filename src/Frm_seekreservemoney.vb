@@ -70,7 +70,7 @@ Public Class Frm_seekreservemoney
                 obj.Close()
             Finally
                 If obj IsNot Nothing Then
-                    CType(obj, IDisposable).Dispose()
+                    obj.Dispose()
                 End If
             End Try
         End If
