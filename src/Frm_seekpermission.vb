@@ -99,7 +99,7 @@ Public Class Frm_seekpermission
 
         Finally
             ' Disposing in Finally closes the file even when a line fails to apply.
-            If Not mReader Is Nothing Then CType(mReader, IDisposable).Dispose()
+            If Not mReader Is Nothing Then mReader.Dispose()
         End Try
     End Sub
 
@@ -178,7 +178,7 @@ Public Class Frm_seekpermission
                 mReader.Close()
 
             Finally
-                If Not mReader Is Nothing Then CType(mReader, IDisposable).Dispose()
+                If Not mReader Is Nothing Then mReader.Dispose()
             End Try
 
             Dim mView As DataView = myDset.Tables("Permission").DefaultView
