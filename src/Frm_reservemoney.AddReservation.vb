@@ -169,8 +169,8 @@ Partial Public Class Frm_reservemoney
                 SqlStr = SqlStr & "@Part,"
                 ' The same two amounts go into Reservemoney, the Accdatahead totals and the single
                 ' Accdatadetail line, so the header totals always equal that line.
-                SqlStr = SqlStr & "" & CType(TxtRecvreserve.Value, Decimal) & ","
-                SqlStr = SqlStr & "" & CType(TxtPayreserve.Value, Decimal) & ","
+                SqlStr = SqlStr & "" & TxtRecvreserve.Value & ","
+                SqlStr = SqlStr & "" & TxtPayreserve.Value & ","
                 SqlStr = SqlStr & "@Acccode,"
                 SqlStr = SqlStr & "@Accdes,"
                 SqlStr = SqlStr & "@Acctype,"
@@ -258,8 +258,8 @@ Partial Public Class Frm_reservemoney
                 SqlStr = SqlStr & "@Bookdes,"
                 SqlStr = SqlStr & "@Bookname,"
                 SqlStr = SqlStr & "@Bookacc,"
-                SqlStr = SqlStr & "" & CType(TxtRecvreserve.Value, Decimal) & ","
-                SqlStr = SqlStr & "" & CType(TxtPayreserve.Value, Decimal) & ","
+                SqlStr = SqlStr & "" & TxtRecvreserve.Value & ","
+                SqlStr = SqlStr & "" & TxtPayreserve.Value & ","
                 ' Every new entry starts with Accstatus N.
                 SqlStr = SqlStr & "'N',"
                 SqlStr = SqlStr & "@Usercode,"
@@ -301,8 +301,8 @@ Partial Public Class Frm_reservemoney
                 SqlStr = SqlStr & "@Acctype,"
                 SqlStr = SqlStr & "@Paytype,"
                 SqlStr = SqlStr & "@Part,"
-                SqlStr = SqlStr & "" & CType(TxtRecvreserve.Value, Decimal) & ","
-                SqlStr = SqlStr & "" & CType(TxtPayreserve.Value, Decimal) & ")"
+                SqlStr = SqlStr & "" & TxtRecvreserve.Value & ","
+                SqlStr = SqlStr & "" & TxtPayreserve.Value & ")"
                 With myCmd
                     .CommandType = CommandType.Text
                     .CommandText = SqlStr
