@@ -205,9 +205,9 @@ Partial Public Class Frm_apcode
             myReport.Compile()
 
             myReport.Item("Companyname") = myCompanyName
-            myReport.Item("Companyaddr") = CType(myCompanyAddr1 & " " & myCompanyAddr2, String)
+            myReport.Item("Companyaddr") = myCompanyAddr1 & " " & myCompanyAddr2
             myReport.Item("Companytel") = myCompanyTel
-            myReport.Item("Printname") = CType(myUserName, String)
+            myReport.Item("Printname") = myUserName
             myReport.RegData(myDs)
 
             If mChkprintdata = "P" Then
