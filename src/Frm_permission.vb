@@ -802,10 +802,10 @@ Public Class Frm_permission
         NewFrm.Location = New Point(myScreenX, myScreenY)
         NewFrm.ShowDialog(Me)
         If Trim(myFormParameterStrA).Length > 0 Then
-            ShowFoemselect(myFormParameterStrA)
+            ShowFormselect(myFormParameterStrA)
         End If
     End Sub
-    Private Sub ShowFoemselect(ByVal mSeekname As String)
+    Private Sub ShowFormselect(ByVal mSeekname As String)
         If mSeekname.Length = 0 Then
             Exit Sub
         End If
