@@ -536,11 +536,11 @@ Public Class Frm_permission
         NewFrm.Location = New Point(myScreenX, myScreenY)
         NewFrm.ShowDialog(Me)
         If Trim(myFormParameterStrA).Length > 0 Then
-            ShowPermistion(myFormParameterStrA)
+            ShowPermission(myFormParameterStrA)
             TxtUsercode.Text = myFormParameterStrA
         End If
     End Sub
-    Private Sub ShowPermistion(SeekCode As String)
+    Private Sub ShowPermission(SeekCode As String)
         If SeekCode.Length = 0 Then
             Exit Sub
         End If
@@ -893,7 +893,7 @@ Public Class Frm_permission
     End Sub
     Private Sub TxtUsercode_Leave(sender As Object, e As EventArgs) Handles TxtUsercode.Leave
         If Trim(TxtUsercode.Text).Length > 0 Then
-            ShowPermistion(TxtUsercode.Text)
+            ShowPermission(TxtUsercode.Text)
         End If
     End Sub
 
