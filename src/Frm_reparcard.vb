@@ -1171,7 +1171,7 @@ Public Class Frm_reparcard
         ProgressBar.Visible = False
     End Sub
 
-    Private Sub RadioButto7_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton7.CheckedChanged
+    Private Sub RadioButton7_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton7.CheckedChanged
         LbCardstatus.Visible = True : ComboCardstatus.Visible = True
         LbMonth.Visible = False : LbRenttype.Visible = False
         LbBegincard.Visible = False : LbEndcard.Visible = False
