@@ -232,7 +232,7 @@ Partial Public Class Frm_electricmeter
     ''' Example: old 99994, new 5 gives base 10^5 = 100000, so units = (100000 - 99994) + 5 = 11.
     ''' </summary>
     Private Sub CalMeterno()
-        Dim pDblBase As Decimal
+        Dim mBase As Decimal
         Dim mOldElectricmeter, mElectricmeter, mElectricmeterunit As Decimal
         Dim mCurrentdigit As String
         Try
@@ -246,8 +246,8 @@ Partial Public Class Frm_electricmeter
                 mElectricmeterunit = mElectricmeter - mOldElectricmeter
                 If mElectricmeterunit <= 0.0 Then
                     mCurrentdigit = CType(CType(mOldElectricmeter, Integer), String).Length
-                    pDblBase = 10 ^ CDbl(mCurrentdigit)
-                    mElectricmeterunit = (pDblBase - mOldElectricmeter) + mElectricmeter
+                    mBase = 10 ^ CDbl(mCurrentdigit)
+                    mElectricmeterunit = (mBase - mOldElectricmeter) + mElectricmeter
                 End If
                 GridView.SetFocusedRowCellValue(GridView.Columns("Electricmeterunit"), mElectricmeterunit)
                 GridView.UpdateTotalSummary()
@@ -258,8 +258,8 @@ Partial Public Class Frm_electricmeter
                     mElectricmeterunit = mElectricmeter - mOldElectricmeter
                     If mElectricmeterunit < 0.0 Then 'hard disk 99994 + 1
                         mCurrentdigit = CType(CType(mOldElectricmeter, Integer), String).Length
-                        pDblBase = 10 ^ CDbl(mCurrentdigit)
-                        mElectricmeterunit = (pDblBase - mOldElectricmeter) + mElectricmeter
+                        mBase = 10 ^ CDbl(mCurrentdigit)
+                        mElectricmeterunit = (mBase - mOldElectricmeter) + mElectricmeter
                     End If
                 End If
                 GridView.SetFocusedRowCellValue(GridView.Columns("Electricmeterunit"), mElectricmeterunit)
