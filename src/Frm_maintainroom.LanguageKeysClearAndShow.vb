@@ -11,8 +11,8 @@ Partial Public Class Frm_maintainroom
     ''' If the language file is missing, the form keeps its designer text and combo items.
     ''' </summary>
     Private Sub SetLanguage()
-        Dim myStationFile1 = Application.StartupPath & "\Language\" & Me.Name & ".ns"
-        If System.IO.File.Exists(myStationFile1) = False Then
+        Dim myLanguageFile = Application.StartupPath & "\Language\" & Me.Name & ".ns"
+        If System.IO.File.Exists(myLanguageFile) = False Then
             Exit Sub
         End If
 
@@ -22,7 +22,7 @@ Partial Public Class Frm_maintainroom
         Me.ComboRefbilltype.Items.Clear()
 
 
-        Using reader As System.IO.StreamReader = System.IO.File.OpenText(myStationFile1)
+        Using reader As System.IO.StreamReader = System.IO.File.OpenText(myLanguageFile)
             Dim line As String = reader.ReadLine()
 
             Dim mControlname As String
