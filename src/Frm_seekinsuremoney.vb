@@ -15,15 +15,15 @@ Public Class Frm_seekinsuremoney
         End If 'ต้องการให้แสดง Data ทั้งหมดเมื่อเปิดฟอร์ม
     End Sub
     Public Sub SetLanguage()
-        Dim strSystemLibraryPath, strFieldName As String
+        Dim strLanguageFile, strFieldName As String
         Dim bytStrArray() As String
 
-        strSystemLibraryPath = Application.StartupPath & "\Language\" & Me.Name & ".ns"
-        If Not System.IO.File.Exists(strSystemLibraryPath) Then
+        strLanguageFile = Application.StartupPath & "\Language\" & Me.Name & ".ns"
+        If Not System.IO.File.Exists(strLanguageFile) Then
             Exit Sub
         End If
 
-        Using sr As System.IO.StreamReader = System.IO.File.OpenText(strSystemLibraryPath)
+        Using sr As System.IO.StreamReader = System.IO.File.OpenText(strLanguageFile)
             Dim strRecord As String = sr.ReadLine
             While Not strRecord Is Nothing
                 bytStrArray = Split(strRecord, ",")
