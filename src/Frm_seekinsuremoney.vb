@@ -15,7 +15,7 @@ Public Class Frm_seekinsuremoney
         End If 'ต้องการให้แสดง Data ทั้งหมดเมื่อเปิดฟอร์ม
     End Sub
     Public Sub SetLanguage()
-        Dim strLanguageFile, strFieldName As String
+        Dim strLanguageFile, strTag As String
         Dim bytStrArray() As String
 
         strLanguageFile = Application.StartupPath & "\Language\" & Me.Name & ".ns"
@@ -27,28 +27,28 @@ Public Class Frm_seekinsuremoney
             Dim strRecord As String = sr.ReadLine
             While Not strRecord Is Nothing
                 bytStrArray = Split(strRecord, ",")
-                strFieldName = Trim$(bytStrArray(0))
+                strTag = Trim$(bytStrArray(0))
                 ' The first comma field is a tag that selects which helper applies the rest of the
                 ' line.
-                If strFieldName = "LAB" Or strFieldName = "BTN" Or strFieldName = "CHB" Or strFieldName = "TOT" Or strFieldName = "GRB" Or strFieldName = "TAB" Then
+                If strTag = "LAB" Or strTag = "BTN" Or strTag = "CHB" Or strTag = "TOT" Or strTag = "GRB" Or strTag = "TAB" Then
                     Call ShowLangText(Me, TabControl, ToolTip, bytStrArray)
                 End If
-                If strFieldName = "RBT" Then
+                If strTag = "RBT" Then
                     Call ShowLangRadio(Me, TabControl, bytStrArray)
                 End If
-                If strFieldName = "CMB" Then
+                If strTag = "CMB" Then
                     Call ShowLangCombo(Me, TabControl, bytStrArray)
                 End If
-                If strFieldName = "FRM" Then
+                If strTag = "FRM" Then
                     Call ShowLangForm(Me, bytStrArray)
                 End If
-                If strFieldName = "TST" Or strFieldName = "TSP" Then
+                If strTag = "TST" Or strTag = "TSP" Then
                     Call ShowLangToolStrip(Me, bytStrArray)
                 End If
-                If strFieldName = "GRD" Then
+                If strTag = "GRD" Then
                     Call ShowLangGrid(Me, GridView, bytStrArray)
                 End If
-                If strFieldName = "MSG" Then
+                If strTag = "MSG" Then
                     ' Only the ERR message replaces mErrorMsg. Other MSG lines are ignored here.
                     If bytStrArray(1) = "ERR" Then
                         mErrorMsg = ShowLangMSG(bytStrArray(1), bytStrArray)
