@@ -16,7 +16,7 @@ Public Class Frm_seekinsuremoney
     End Sub
     Public Sub SetLanguage()
         Dim strLanguageFile, strTag As String
-        Dim bytStrArray() As String
+        Dim strFields() As String
 
         strLanguageFile = Application.StartupPath & "\Language\" & Me.Name & ".ns"
         If Not System.IO.File.Exists(strLanguageFile) Then
@@ -26,32 +26,32 @@ Public Class Frm_seekinsuremoney
         Using sr As System.IO.StreamReader = System.IO.File.OpenText(strLanguageFile)
             Dim strRecord As String = sr.ReadLine
             While Not strRecord Is Nothing
-                bytStrArray = Split(strRecord, ",")
-                strTag = Trim$(bytStrArray(0))
+                strFields = Split(strRecord, ",")
+                strTag = Trim$(strFields(0))
                 ' The first comma field is a tag that selects which helper applies the rest of the
                 ' line.
                 If strTag = "LAB" Or strTag = "BTN" Or strTag = "CHB" Or strTag = "TOT" Or strTag = "GRB" Or strTag = "TAB" Then
-                    Call ShowLangText(Me, TabControl, ToolTip, bytStrArray)
+                    Call ShowLangText(Me, TabControl, ToolTip, strFields)
                 End If
                 If strTag = "RBT" Then
-                    Call ShowLangRadio(Me, TabControl, bytStrArray)
+                    Call ShowLangRadio(Me, TabControl, strFields)
                 End If
                 If strTag = "CMB" Then
-                    Call ShowLangCombo(Me, TabControl, bytStrArray)
+                    Call ShowLangCombo(Me, TabControl, strFields)
                 End If
                 If strTag = "FRM" Then
-                    Call ShowLangForm(Me, bytStrArray)
+                    Call ShowLangForm(Me, strFields)
                 End If
                 If strTag = "TST" Or strTag = "TSP" Then
-                    Call ShowLangToolStrip(Me, bytStrArray)
+                    Call ShowLangToolStrip(Me, strFields)
                 End If
                 If strTag = "GRD" Then
-                    Call ShowLangGrid(Me, GridView, bytStrArray)
+                    Call ShowLangGrid(Me, GridView, strFields)
                 End If
                 If strTag = "MSG" Then
                     ' Only the ERR message replaces mErrorMsg. Other MSG lines are ignored here.
-                    If bytStrArray(1) = "ERR" Then
-                        mErrorMsg = ShowLangMSG(bytStrArray(1), bytStrArray)
+                    If strFields(1) = "ERR" Then
+                        mErrorMsg = ShowLangMSG(strFields(1), strFields)
                     End If
                 End If
                 strRecord = sr.ReadLine
