@@ -239,8 +239,7 @@ Partial Public Class Frm_insuremoney
 
     Private Sub BtnSeek_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtnSeek.Click
         Dim seekiden As New Frm_seekinsuremoney
-        Dim winpoint1 As New Point(myScreenX, myScreenY)
-        seekiden.Location = winpoint1
+        seekiden.Location = New Point(myScreenX, myScreenY)
         seekiden.ShowDialog(Me)
         ' The seek dialog hands back its choice through myFormParameterStrA. A blank value skips
         ' the lookup.
