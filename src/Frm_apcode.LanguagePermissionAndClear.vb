@@ -4,7 +4,7 @@ Partial Public Class Frm_apcode
 
     Private Sub SetLanguage()
         Dim mFile As String
-        Dim mRecno As String
+        Dim mLine As String
         Dim mStrField() As String
         Dim mChk As String
         Dim mFileExists As Boolean
@@ -16,11 +16,11 @@ Partial Public Class Frm_apcode
         If mFileExists = False Then Exit Sub
         Using mRsd As StreamReader = File.OpenText(mFile)
             '-------------------------------------------------------------
-            mRecno = mRsd.ReadLine()
-            While Not mRecno Is Nothing
+            mLine = mRsd.ReadLine()
+            While Not mLine Is Nothing
                 ' Each line is comma-separated with a tag in the first field. A line with only a
                 ' tag and no comma leaves mStrField(1) out of range for MSG.
-                mStrField = Split(mRecno, ",")
+                mStrField = Split(mLine, ",")
                 mChk = Trim(mStrField(0))
                 '--------------LAB BTN CKB TOT GRB TAB-------------
                 If mChk = "LAB" Or mChk = "BTN" Or mChk = "CHB" Or mChk = "TOT" Or mChk = "GRB" Or mChk = "TAB" Then
@@ -69,10 +69,10 @@ Partial Public Class Frm_apcode
                     If mStrField(1) = "ERR" Then mErrorMsg = ShowLangMSG(mStrField(1), mStrField)
                 End If
                 '-------------------------------------------------------------
-                mRecno = mRsd.ReadLine()
+                mLine = mRsd.ReadLine()
                 ' Trim of Nothing gives "", so this ends the loop at end of file and also at the
                 ' first blank line. Any lines after a blank line are never read.
-                If Trim(mRecno).Length = 0 Then Exit While
+                If Trim(mLine).Length = 0 Then Exit While
             End While
             '-------------------------------------------------------------
             mRsd.Close()
