@@ -14,9 +14,9 @@ Partial Public Class Frm_apcode
         mFile = Application.StartupPath & "\Language\" & Me.Name & ".ns"
         mFileExists = File.Exists(mFile)
         If mFileExists = False Then Exit Sub
-        Using mRsd As StreamReader = File.OpenText(mFile)
+        Using mReader As StreamReader = File.OpenText(mFile)
             '-------------------------------------------------------------
-            mLine = mRsd.ReadLine()
+            mLine = mReader.ReadLine()
             While Not mLine Is Nothing
                 ' Each line is comma-separated with a tag in the first field. A line with only a
                 ' tag and no comma leaves mStrField(1) out of range for MSG.
@@ -69,13 +69,13 @@ Partial Public Class Frm_apcode
                     If mStrField(1) = "ERR" Then mErrorMsg = ShowLangMSG(mStrField(1), mStrField)
                 End If
                 '-------------------------------------------------------------
-                mLine = mRsd.ReadLine()
+                mLine = mReader.ReadLine()
                 ' Trim of Nothing gives "", so this ends the loop at end of file and also at the
                 ' first blank line. Any lines after a blank line are never read.
                 If Trim(mLine).Length = 0 Then Exit While
             End While
             '-------------------------------------------------------------
-            mRsd.Close()
+            mReader.Close()
         End Using
     End Sub
 
