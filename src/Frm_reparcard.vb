@@ -55,7 +55,7 @@ Public Class Frm_reparcard
         End If
         Dim vRec As String
         Dim vFields() As String
-        Dim vGroupname As String
+        Dim vTag As String
         Dim oFile As System.IO.StreamReader
         ' The four combos are emptied before reading. When a language file exists, it must refill
         ' them through CMB lines. ClearText sets SelectedIndex up to 1 on ComboCardstatus and up
@@ -71,26 +71,26 @@ Public Class Frm_reparcard
                 ' Split on a bare comma, so translated text containing a comma is cut into extra
                 ' fields.
                 vFields = Split(vRec, ",")
-                vGroupname = Trim(vFields(0))
-                If vGroupname = "LAB" Or vGroupname = "BTN" Or vGroupname = "CHB" Or vGroupname = "TOT" _
-                    Or vGroupname = "GRB" Or vGroupname = "TAB" Then
+                vTag = Trim(vFields(0))
+                If vTag = "LAB" Or vTag = "BTN" Or vTag = "CHB" Or vTag = "TOT" _
+                    Or vTag = "GRB" Or vTag = "TAB" Then
                     ShowLangText(Me, Me.TabControl, Me.ToolTip, vFields)
                 End If
-                If vGroupname = "RBT" Then
+                If vTag = "RBT" Then
                     ShowLangRadio(Me, Me.TabControl, vFields)
                 End If
 
-                If vGroupname = "CMB" Then
+                If vTag = "CMB" Then
                     ShowLangCombo(Me, Me.TabControl, vFields)
                 End If
-                If vGroupname = "FRM" Then
+                If vTag = "FRM" Then
                     myModule.ShowLangForm(Me, vFields)
                 End If
-                If vGroupname = "TST" Or vGroupname = "TSP" Then
+                If vTag = "TST" Or vTag = "TSP" Then
                     myModule.ShowLangToolStrip(Me, vFields)
                 End If
 
-                If vGroupname = "MSG" Then
+                If vTag = "MSG" Then
                     ' vFields(1) is the message code. Only these five codes are recognised; other
                     ' MSG lines are ignored.
                     If vFields(1) = "WAN1" Then mWarningMsg1 = ShowLangMSG(vFields(1), vFields)
