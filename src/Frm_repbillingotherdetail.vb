@@ -50,23 +50,23 @@ Public Class Frm_repbillingotherdetail
             Dim data As String = fs.ReadLine
             Do Until data Is Nothing
                 Dim ss() As String = Split(data, ",")
-                Dim txtName As String = Trim(ss(0))
-                If txtName = "LAB" Or txtName = "BTN" Or txtName = "CHB" Or txtName = "TOT" Or txtName = "GRB" Or txtName = "TAB" Then
+                Dim strTag As String = Trim(ss(0))
+                If strTag = "LAB" Or strTag = "BTN" Or strTag = "CHB" Or strTag = "TOT" Or strTag = "GRB" Or strTag = "TAB" Then
                     myModule.ShowLangText(Me, TabControl, ToolTip, ss)
                 End If
 
-                If txtName = "RBT" Then
+                If strTag = "RBT" Then
                     myModule.ShowLangRadio(Me, TabControl, ss)
                 End If
-                If txtName = "CMB" Then
+                If strTag = "CMB" Then
                     myModule.ShowLangCombo(Me, TabControl, ss)
                 End If
 
-                If txtName = "FRM" Then myModule.ShowLangForm(Me, ss)
-                If txtName = "TST" Or txtName = "TSP" Then myModule.ShowLangToolStrip(Me, ss)
+                If strTag = "FRM" Then myModule.ShowLangForm(Me, ss)
+                If strTag = "TST" Or strTag = "TSP" Then myModule.ShowLangToolStrip(Me, ss)
                 ' MSG lines need a key in the second field. A line with no comma would fail on
                 ' ss(1).
-                If txtName = "MSG" Then
+                If strTag = "MSG" Then
                     If ss(1) = "WAN1" Then mWarningMsg1 = myModule.ShowLangMSG(ss(1), ss)
                     If ss(1) = "WAN2" Then mWarningMsg2 = myModule.ShowLangMSG(ss(1), ss)
                     If ss(1) = "DUP" Then mDupMsg = myModule.ShowLangMSG(ss(1), ss)
