@@ -55,29 +55,29 @@ Public Class Frm_occcode
         End If
         Dim mFile As StreamReader = System.IO.File.OpenText(mMsgFile)
         Dim mRecord As String
-        Dim mKeyData As String
+        Dim mTag As String
         Dim mArray() As String
         Try
             mRecord = mFile.ReadLine()
 
             Do While Not mRecord Is Nothing
                 mArray = Split(mRecord, ",")
-                mKeyData = Trim(mArray(0))
+                mTag = Trim(mArray(0))
 
-                If mKeyData = "LAB" Or mKeyData = "BTN" Or mKeyData = "CHB" Or mKeyData = "TOT" Or mKeyData = "GRB" Or _
-                    mKeyData = "TAB" Then
+                If mTag = "LAB" Or mTag = "BTN" Or mTag = "CHB" Or mTag = "TOT" Or mTag = "GRB" Or _
+                    mTag = "TAB" Then
                     Call ShowLangText(Me, Me.TabControl, Me.ToolTip, mArray)
                 End If
-                If mKeyData = "RBT" Then Call ShowLangRadio(Me, Me.TabControl, mArray)
-                If mKeyData = "CMB" Then Call ShowLangCombo(Me, Me.TabControl, mArray)
-                If mKeyData = "FRM" Then Call ShowLangForm(Me, mArray)
+                If mTag = "RBT" Then Call ShowLangRadio(Me, Me.TabControl, mArray)
+                If mTag = "CMB" Then Call ShowLangCombo(Me, Me.TabControl, mArray)
+                If mTag = "FRM" Then Call ShowLangForm(Me, mArray)
 
-                If mKeyData = "TST" Or mKeyData = "TSP" Then Call ShowLangToolStrip(Me, mArray)
+                If mTag = "TST" Or mTag = "TSP" Then Call ShowLangToolStrip(Me, mArray)
 
-                If mKeyData = "GRD" Then Call ShowLangGrid(Me, Me.GridView, mArray)
+                If mTag = "GRD" Then Call ShowLangGrid(Me, Me.GridView, mArray)
 
                 ' For MSG lines the second field picks which prompt is replaced.
-                If mKeyData = "MSG" Then
+                If mTag = "MSG" Then
                     If mArray(1) = "ADD" Then mAddMsg = ShowLangMSG(mArray(1), mArray)
                     If mArray(1) = "EDT" Then mEditMsg = ShowLangMSG(mArray(1), mArray)
                     If mArray(1) = "DEL" Then mDeleteMsg = ShowLangMSG(mArray(1), mArray)
