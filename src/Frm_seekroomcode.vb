@@ -28,40 +28,40 @@ Public Class Frm_seekroomcode
 
         Dim myInputTmp As String
         Dim myArrInp() As String
-        Dim myControlName As String
+        Dim myTag As String
         Using StrReader As System.IO.StreamReader = System.IO.File.OpenText(myLangfile)
             myInputTmp = StrReader.ReadLine()
             Do Until myInputTmp Is Nothing
                 ' Each line is comma-separated, and its first field is a tag naming the kind of
                 ' control.
                 myArrInp = Split(myInputTmp, ",")
-                myControlName = Trim(myArrInp(0))
+                myTag = Trim(myArrInp(0))
                 '---
-                If myControlName = "LAB" Or myControlName = "BTN" Or myControlName = "CHB" Or myControlName = "TOT" Or myControlName = "GRB" Or myControlName = "TAB" Then
+                If myTag = "LAB" Or myTag = "BTN" Or myTag = "CHB" Or myTag = "TOT" Or myTag = "GRB" Or myTag = "TAB" Then
                     ShowLangText(Me, TabControl, ToolTip, myArrInp)
                 End If
                 '---
-                If myControlName = "RBT" Then
+                If myTag = "RBT" Then
                     ShowLangRadio(Me, TabControl, myArrInp)
                 End If
                 '---
-                If myControlName = "CMB" Then
+                If myTag = "CMB" Then
                     ShowLangCombo(Me, TabControl, myArrInp)
                 End If
                 '---
-                If myControlName = "FRM" Then
+                If myTag = "FRM" Then
                     ShowLangForm(Me, myArrInp)
                 End If
                 '---
-                If myControlName = "TST" Or myControlName = "TSP" Then
+                If myTag = "TST" Or myTag = "TSP" Then
                     ShowLangToolStrip(Me, myArrInp)
                 End If
                 '---
-                If myControlName = "GRD" Then
+                If myTag = "GRD" Then
                     ShowLangGrid(Me, GridView, myArrInp)
                 End If
                 '---
-                If myControlName = "MSG" Then
+                If myTag = "MSG" Then
                     If myArrInp(1) = "ERR" Then
                         ' Only an ERR message replaces the prefix shown before database errors.
                         mErrorMsg = ShowLangMSG(myArrInp(1), myArrInp)
