@@ -25,32 +25,32 @@ Partial Public Class Frm_maintainroom
         Using reader As System.IO.StreamReader = System.IO.File.OpenText(myLanguageFile)
             Dim line As String = reader.ReadLine()
 
-            Dim mControlname As String
+            Dim mTag As String
             Do While ((line) IsNot Nothing)
                 ' The first comma field is the control-type tag. For MSG lines, the second field
                 ' picks which message variable is set.
                 Dim s2() = Split(line, ",")
-                mControlname = Trim(s2(0))
+                mTag = Trim(s2(0))
 
-                If mControlname = "LAB" Or mControlname = "BTN" Or mControlname = "CHB" Or mControlname = "TOT" Or mControlname = "GRB" _
-                    Or mControlname = "TAB" Then
+                If mTag = "LAB" Or mTag = "BTN" Or mTag = "CHB" Or mTag = "TOT" Or mTag = "GRB" _
+                    Or mTag = "TAB" Then
                     Call ShowLangText(Me, TabControl, ToolTip, s2)
                 End If
-                If mControlname = "RBT" Then
+                If mTag = "RBT" Then
                     Call ShowLangRadio(Me, Me.TabControl, s2)
                 End If
-                If mControlname = "FRM" Then
+                If mTag = "FRM" Then
                     Call ShowLangForm(Me, s2)
                 End If
-                If mControlname = "CMB" Then
+                If mTag = "CMB" Then
                     Call ShowLangCombo(Me, TabControl, s2)
 
                 End If
-                If mControlname = "TST" Or mControlname = "TSP" Then
+                If mTag = "TST" Or mTag = "TSP" Then
                     Call ShowLangToolStrip(Me, s2)
                 End If
 
-                If mControlname = "MSG" Then
+                If mTag = "MSG" Then
                     If s2(1) = "ADD" Then mAddMsg = ShowLangMSG(s2(1), s2)
                     If s2(1) = "EDT" Then mEditMsg = ShowLangMSG(s2(1), s2)
                     If s2(1) = "DEL" Then mDeleteMsg = ShowLangMSG(s2(1), s2)
