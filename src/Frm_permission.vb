@@ -30,27 +30,27 @@ Public Class Frm_permission
             Do Until myReadLine Is Nothing
 
                 Dim myVStr As String() = Split(myReadLine, ",")
-                Dim myName As String = Trim(myVStr(0))
+                Dim myTag As String = Trim(myVStr(0))
 
-                If myName = "LAB" Or myName = "BTN" Or myName = "CHB" Or myName = "TOT" Or myName = "GRB" Or myName = "TAB" Then
+                If myTag = "LAB" Or myTag = "BTN" Or myTag = "CHB" Or myTag = "TOT" Or myTag = "GRB" Or myTag = "TAB" Then
                     ShowLangText(Me, TabControl, ToolTip, myVStr)
                 End If
-                If myName = "RBT" Then
+                If myTag = "RBT" Then
                     ShowLangRadio(Me, TabControl, myVStr)
                 End If
-                If myName = "CMB" Then
+                If myTag = "CMB" Then
                     ShowLangCombo(Me, TabControl, myVStr)
                 End If
-                If myName = "FRM" Then
+                If myTag = "FRM" Then
                     ShowLangForm(Me, myVStr)
                 End If
-                If myName = "TST" Or myName = "TSP" Then
+                If myTag = "TST" Or myTag = "TSP" Then
                     ShowLangToolStrip(Me, myVStr)
                 End If
-                If myName = "GRD" Then
+                If myTag = "GRD" Then
                     ShowLangGrid(Me, GridView, myVStr)
                 End If
-                If myName = "MSG" Then
+                If myTag = "MSG" Then
                     If myVStr(1) = "ERR" Then
                         mErrorMsg = ShowLangMSG(myVStr(1), myVStr)
                     End If
