@@ -241,18 +241,19 @@ Partial Public Class Frm_depositmoney
             ' all.
             mySqldr.Read()
 
+            ' The tenant fields are cleared first, so an earlier room's tenant does not stay.
+            TxtArcarddoc.Text = ""
+            TxtDoccode.Text = ""
+            TxtDoctitle.Text = ""
+            TxtDocname.Text = ""
+            TxtDocaddr1.Text = ""
+            TxtDocaddr2.Text = ""
+            TxtDoctel.Text = ""
+            TxtDocemail.Text = ""
+            TxtDocidcard.Text = ""
+            TxtDocbranchcode.Text = ""
             If mySqldr.HasRows = True Then
                 TxtRoomcode.Text = mySqldr.Item("Roomcode")
-                TxtArcarddoc.Text = ""
-                TxtDoccode.Text = ""
-                TxtDoctitle.Text = ""
-                TxtDocname.Text = ""
-                TxtDocaddr1.Text = ""
-                TxtDocaddr2.Text = ""
-                TxtDoctel.Text = ""
-                TxtDocemail.Text = ""
-                TxtDocidcard.Text = ""
-                TxtDocbranchcode.Text = ""
                 ' A room with an empty Refdoc shows its code with empty tenant fields.
                 If mySqldr.Item("Refdoc") <> "" Then
                     ' The first reader must be closed before the command runs again, because the
@@ -291,19 +292,8 @@ Partial Public Class Frm_depositmoney
                     End If
                 End If
             Else
-                ' When no occupied room matches, the typed code is kept and all tenant fields are
-                ' cleared.
+                ' When no occupied room matches, the typed code is kept.
                 TxtRoomcode.Text = SeekDoc
-                TxtArcarddoc.Text = ""
-                TxtDoccode.Text = ""
-                TxtDoctitle.Text = ""
-                TxtDocname.Text = ""
-                TxtDocaddr1.Text = ""
-                TxtDocaddr2.Text = ""
-                TxtDoctel.Text = ""
-                TxtDocemail.Text = ""
-                TxtDocidcard.Text = ""
-                TxtDocbranchcode.Text = ""
             End If
             mySqldr.Close()
             myConn.Close()

@@ -100,18 +100,19 @@ Partial Public Class Frm_insuremoney
             ' Only the first row is used; Order by Roomcode decides which row that is when several
             ' match.
             mySqldr.Read()
+            ' The tenant fields are cleared first, so an earlier room's tenant does not stay.
+            TxtArcarddoc.Text = ""
+            TxtDoccode.Text = ""
+            TxtDoctitle.Text = ""
+            TxtDocname.Text = ""
+            TxtDocaddr1.Text = ""
+            TxtDocaddr2.Text = ""
+            TxtDoctel.Text = ""
+            TxtDocemail.Text = ""
+            TxtDocidcard.Text = ""
+            TxtDocbranchcode.Text = ""
             If mySqldr.HasRows = True Then
                 TxtRoomcode.Text = mySqldr("Roomcode")
-                TxtArcarddoc.Text = ""
-                TxtDoccode.Text = ""
-                TxtDoctitle.Text = ""
-                TxtDocname.Text = ""
-                TxtDocaddr1.Text = ""
-                TxtDocaddr2.Text = ""
-                TxtDoctel.Text = ""
-                TxtDocemail.Text = ""
-                TxtDocidcard.Text = ""
-                TxtDocbranchcode.Text = ""
                 ' The first reader must be closed before the second query runs on the same
                 ' connection, because a connection allows only one open reader at a time.
                 If mySqldr("Refdoc") <> "" Then
@@ -149,19 +150,8 @@ Partial Public Class Frm_insuremoney
 
                 End If
             Else
-                ' No occupied room matched. The typed code is kept, and the tenant fields are
-                ' cleared so data from an earlier room does not stay on screen.
+                ' No occupied room matched. The typed code is kept.
                 TxtRoomcode.Text = SeekDoc
-                TxtArcarddoc.Text = ""
-                TxtDoccode.Text = ""
-                TxtDoctitle.Text = ""
-                TxtDocname.Text = ""
-                TxtDocaddr1.Text = ""
-                TxtDocaddr2.Text = ""
-                TxtDoctel.Text = ""
-                TxtDocemail.Text = ""
-                TxtDocidcard.Text = ""
-                TxtDocbranchcode.Text = ""
             End If
 
             mySqldr.Close()

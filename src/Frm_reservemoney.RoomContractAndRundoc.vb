@@ -85,18 +85,19 @@ Partial Public Class Frm_reservemoney
             ' Only the first row is used. The results are ordered by Roomcode, so that row has the
             ' lowest code.
             mySqldr.Read()
+            ' The tenant fields are cleared first, so an earlier room's tenant does not stay.
+            TxtArcarddoc.Text = ""
+            TxtDoccode.Text = ""
+            TxtDoctitle.Text = ""
+            TxtDocname.Text = ""
+            TxtDocaddr1.Text = ""
+            TxtDocaddr2.Text = ""
+            TxtDoctel.Text = ""
+            TxtDocemail.Text = ""
+            TxtDocidcard.Text = ""
+            TxtDocbranchcode.Text = ""
             If mySqldr.HasRows = True Then
                 TxtRoomcode.Text = mySqldr.Item("Roomcode")
-                TxtArcarddoc.Text = ""
-                TxtDoccode.Text = ""
-                TxtDoctitle.Text = ""
-                TxtDocname.Text = ""
-                TxtDocaddr1.Text = ""
-                TxtDocaddr2.Text = ""
-                TxtDoctel.Text = ""
-                TxtDocemail.Text = ""
-                TxtDocidcard.Text = ""
-                TxtDocbranchcode.Text = ""
                 ' An occupied room with a non-empty Refdoc also loads its open card (Cardstatus
                 ' 'N'). With an empty Refdoc the tenant fields stay empty.
                 If mySqldr.Item("Refdoc") <> "" Then
@@ -131,19 +132,8 @@ Partial Public Class Frm_reservemoney
                     End If
                 End If
             Else
-                ' No occupied room matched, so the typed code is kept and the tenant fields are
-                ' blanked. This stops a previous tenant's details from staying on screen.
+                ' No occupied room matched, so the typed code is kept.
                 TxtRoomcode.Text = SeekDoc
-                TxtArcarddoc.Text = ""
-                TxtDoccode.Text = ""
-                TxtDoctitle.Text = ""
-                TxtDocname.Text = ""
-                TxtDocaddr1.Text = ""
-                TxtDocaddr2.Text = ""
-                TxtDoctel.Text = ""
-                TxtDocemail.Text = ""
-                TxtDocidcard.Text = ""
-                TxtDocbranchcode.Text = ""
             End If
             mySqldr.Close()
             myConn.Close()
