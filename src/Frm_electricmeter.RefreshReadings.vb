@@ -236,25 +236,7 @@ Partial Public Class Frm_electricmeter
                                 ' The latest history row gives the previous reading through its
                                 ' Electricendno.
                                 If mySqldr.HasRows = True Then
-                                    mydr = myDs2.Tables("Electricmeterdetail").NewRow
-                                    mydr("Roomcode") = myDs.Tables("Arcardhead").Rows(myR).Item("Roomcode")
-                                    mydr("Arcarddoc") = myDs.Tables("Arcardhead").Rows(myR).Item("Arcarddoc")
-                                    mydr("OldElectricmeter") = mySqldr.Item("Electricendno")
-                                    mydr("Electricmeter") = 0
-                                    mydr("Electricmeterunit") = 0.0
-                                    mydr("Electricrate") = 0.0
-                                    ' Type 2 starts with the card's fixed charge Electricfixrate,
-                                    ' and types 1 and 3 start at 0. Any other type leaves
-                                    ' Electricmoney unset.
-                                    If myDs.Tables("Arcardhead").Rows(myR).Item("Electrictype") = 1 Then
-                                        mydr("Electricmoney") = 0.0
-                                    ElseIf myDs.Tables("Arcardhead").Rows(myR).Item("Electrictype") = 2 Then
-                                        mydr("Electricmoney") = myDs.Tables("Arcardhead").Rows(myR).Item("Electricfixrate")
-                                    ElseIf myDs.Tables("Arcardhead").Rows(myR).Item("Electrictype") = 3 Then
-                                        mydr("Electricmoney") = 0.0
-                                    End If
-                                    mydr("Electrictype") = myDs.Tables("Arcardhead").Rows(myR).Item("Electrictype")
-                                    myDs2.Tables("Electricmeterdetail").Rows.Add(mydr)
+                                    AddFreshRow(myDs2.Tables("Electricmeterdetail"), myDs.Tables("Arcardhead").Rows(myR), mySqldr.Item("Electricendno"))
                                 Else
                                     mySqldr.Close()
                                     myCmd.Parameters.Clear()
@@ -269,42 +251,12 @@ Partial Public Class Frm_electricmeter
                                     End With
                                     mySqldr.Read()
                                     If mySqldr.HasRows = True Then
-                                        mydr = myDs2.Tables("Electricmeterdetail").NewRow
-                                        mydr("Roomcode") = myDs.Tables("Arcardhead").Rows(myR).Item("Roomcode")
-                                        mydr("Arcarddoc") = myDs.Tables("Arcardhead").Rows(myR).Item("Arcarddoc")
-                                        mydr("OldElectricmeter") = myDs.Tables("Arcardhead").Rows(myR).Item("Electricbegin")
-                                        mydr("Electricmeter") = 0
-                                        mydr("Electricmeterunit") = 0.0
-                                        mydr("Electricrate") = 0.0
-                                        If myDs.Tables("Arcardhead").Rows(myR).Item("Electrictype") = 1 Then
-                                            mydr("Electricmoney") = 0.0
-                                        ElseIf myDs.Tables("Arcardhead").Rows(myR).Item("Electrictype") = 2 Then
-                                            mydr("Electricmoney") = myDs.Tables("Arcardhead").Rows(myR).Item("Electricfixrate")
-                                        ElseIf myDs.Tables("Arcardhead").Rows(myR).Item("Electrictype") = 3 Then
-                                            mydr("Electricmoney") = 0.0
-                                        End If
-                                        mydr("Electrictype") = myDs.Tables("Arcardhead").Rows(myR).Item("Electrictype")
-                                        myDs2.Tables("Electricmeterdetail").Rows.Add(mydr)
+                                        AddFreshRow(myDs2.Tables("Electricmeterdetail"), myDs.Tables("Arcardhead").Rows(myR), myDs.Tables("Arcardhead").Rows(myR).Item("Electricbegin"))
                                     End If
                                 End If
                                 mySqldr.Close()
                             Else
-                                mydr = myDs2.Tables("Electricmeterdetail").NewRow
-                                mydr("Roomcode") = myDs.Tables("Arcardhead").Rows(myR).Item("Roomcode")
-                                mydr("Arcarddoc") = myDs.Tables("Arcardhead").Rows(myR).Item("Arcarddoc")
-                                mydr("OldElectricmeter") = myDs.Tables("Arcardhead").Rows(myR).Item("Electricbegin")
-                                mydr("Electricmeter") = 0
-                                mydr("Electricmeterunit") = 0.0
-                                mydr("Electricrate") = 0.0
-                                If myDs.Tables("Arcardhead").Rows(myR).Item("Electrictype") = 1 Then
-                                    mydr("Electricmoney") = 0.0
-                                ElseIf myDs.Tables("Arcardhead").Rows(myR).Item("Electrictype") = 2 Then
-                                    mydr("Electricmoney") = myDs.Tables("Arcardhead").Rows(myR).Item("Electricfixrate")
-                                ElseIf myDs.Tables("Arcardhead").Rows(myR).Item("Electrictype") = 3 Then
-                                    mydr("Electricmoney") = 0.0
-                                End If
-                                mydr("Electrictype") = myDs.Tables("Arcardhead").Rows(myR).Item("Electrictype")
-                                myDs2.Tables("Electricmeterdetail").Rows.Add(mydr)
+                                AddFreshRow(myDs2.Tables("Electricmeterdetail"), myDs.Tables("Arcardhead").Rows(myR), myDs.Tables("Arcardhead").Rows(myR).Item("Electricbegin"))
                             End If
                             mySqldr.Close()
 
@@ -446,42 +398,12 @@ Partial Public Class Frm_electricmeter
                                             .Connection = myConn : mySqldr = .ExecuteReader
                                         End With
                                         mySqldr.Read()
-                                        mydr = myDs2.Tables("Electricmeterdetail").NewRow
-                                        mydr("Roomcode") = myDs.Tables("Arcardhead").Rows(myR).Item("Roomcode")
-                                        mydr("Arcarddoc") = myDs.Tables("Arcardhead").Rows(myR).Item("Arcarddoc")
-                                        mydr("OldElectricmeter") = If(mySqldr.HasRows, mySqldr.Item("Electricendno"), myDs.Tables("Arcardhead").Rows(myR).Item("Electricbegin"))
-                                        mydr("Electricmeter") = 0
-                                        mydr("Electricmeterunit") = 0.0
-                                        mydr("Electricrate") = 0.0
-                                        If myDs.Tables("Arcardhead").Rows(myR).Item("Electrictype") = 1 Then
-                                            mydr("Electricmoney") = 0.0
-                                        ElseIf myDs.Tables("Arcardhead").Rows(myR).Item("Electrictype") = 2 Then
-                                            mydr("Electricmoney") = myDs.Tables("Arcardhead").Rows(myR).Item("Electricfixrate")
-                                        ElseIf myDs.Tables("Arcardhead").Rows(myR).Item("Electrictype") = 3 Then
-                                            mydr("Electricmoney") = 0.0
-                                        End If
-                                        mydr("Electrictype") = myDs.Tables("Arcardhead").Rows(myR).Item("Electrictype")
-                                        myDs2.Tables("Electricmeterdetail").Rows.Add(mydr)
+                                        AddFreshRow(myDs2.Tables("Electricmeterdetail"), myDs.Tables("Arcardhead").Rows(myR), If(mySqldr.HasRows, mySqldr.Item("Electricendno"), myDs.Tables("Arcardhead").Rows(myR).Item("Electricbegin")))
                                     End If
                                     mySqldr.Close()
                                 Else
                                     mySqldr.Close()
-                                    mydr = myDs2.Tables("Electricmeterdetail").NewRow
-                                    mydr("Roomcode") = myDs.Tables("Arcardhead").Rows(myR).Item("Roomcode")
-                                    mydr("Arcarddoc") = myDs.Tables("Arcardhead").Rows(myR).Item("Arcarddoc")
-                                    mydr("OldElectricmeter") = myDs.Tables("Arcardhead").Rows(myR).Item("Electricbegin")
-                                    mydr("Electricmeter") = 0
-                                    mydr("Electricmeterunit") = 0.0
-                                    mydr("Electricrate") = 0.0
-                                    If myDs.Tables("Arcardhead").Rows(myR).Item("Electrictype") = 1 Then
-                                        mydr("Electricmoney") = 0.0
-                                    ElseIf myDs.Tables("Arcardhead").Rows(myR).Item("Electrictype") = 2 Then
-                                        mydr("Electricmoney") = myDs.Tables("Arcardhead").Rows(myR).Item("Electricfixrate")
-                                    ElseIf myDs.Tables("Arcardhead").Rows(myR).Item("Electrictype") = 3 Then
-                                        mydr("Electricmoney") = 0.0
-                                    End If
-                                    mydr("Electrictype") = myDs.Tables("Arcardhead").Rows(myR).Item("Electrictype")
-                                    myDs2.Tables("Electricmeterdetail").Rows.Add(mydr)
+                                    AddFreshRow(myDs2.Tables("Electricmeterdetail"), myDs.Tables("Arcardhead").Rows(myR), myDs.Tables("Arcardhead").Rows(myR).Item("Electricbegin"))
                                 End If
                                 mySqldr.Close()
 
@@ -502,6 +424,30 @@ Partial Public Class Frm_electricmeter
             MessageBox.Show(mErrorMsg & ex.Message, "Message", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             myConn.Close()
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Adds to mTable a fresh row for the card mCard, with no reading yet and mOldmeter as the
+    ''' previous reading. Types 1 and 3 start with no charge, and type 2 starts with the card's
+    ''' fixed rate. Any other type leaves Electricmoney unset.
+    ''' </summary>
+    Private Sub AddFreshRow(ByVal mTable As DataTable, ByVal mCard As DataRow, ByVal mOldmeter As Object)
+        Dim mRow As DataRow = mTable.NewRow
+        mRow("Roomcode") = mCard.Item("Roomcode")
+        mRow("Arcarddoc") = mCard.Item("Arcarddoc")
+        mRow("OldElectricmeter") = mOldmeter
+        mRow("Electricmeter") = 0
+        mRow("Electricmeterunit") = 0.0
+        mRow("Electricrate") = 0.0
+        If mCard.Item("Electrictype") = 1 Then
+            mRow("Electricmoney") = 0.0
+        ElseIf mCard.Item("Electrictype") = 2 Then
+            mRow("Electricmoney") = mCard.Item("Electricfixrate")
+        ElseIf mCard.Item("Electrictype") = 3 Then
+            mRow("Electricmoney") = 0.0
+        End If
+        mRow("Electrictype") = mCard.Item("Electrictype")
+        mTable.Rows.Add(mRow)
     End Sub
 
     Private Function QueryParamMark(ByVal name As String) As String

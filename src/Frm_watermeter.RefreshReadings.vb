@@ -291,28 +291,10 @@ Partial Public Class Frm_watermeter
                                 If mySqldr.HasRows = True Then
                                     'Filter Master AR for work with : Hire Contract.
                                     '********************Bind WaterMeter Detail ******************************
-                                    mRow = mySet.Tables("Watermeterdetail").NewRow
-                                    mRow("Roomcode") = DtSet.Tables("Arcardhead").Rows(r)("Roomcode")
-                                    mRow("Arcarddoc") = DtSet.Tables("Arcardhead").Rows(r)("Arcarddoc")
                                     ' The previous reading carries over from the end reading of
                                     ' the contract's latest Arcardwater record, the one with the
                                     ' highest Items.
-                                    mRow("OldWatermeter") = mySqldr.Item("Waterendno")
-                                    mRow("Watermeter") = 0.0
-                                    mRow("Watermeterunit") = 0.0
-                                    mRow("Waterrate") = 0.0
-                                    ' Types 1 and 3 start with no charge, and type 2 starts with
-                                    ' the contract's fixed rate. Any other type leaves Watermoney
-                                    ' unset.
-                                    If DtSet.Tables("Arcardhead").Rows(r)("Watertype") = 1 Then
-                                        mRow("Watermoney") = 0.0
-                                    ElseIf DtSet.Tables("Arcardhead").Rows(r)("Watertype") = 2 Then
-                                        mRow("Watermoney") = DtSet.Tables("Arcardhead").Rows(r)("Waterfixrate")
-                                    ElseIf DtSet.Tables("Arcardhead").Rows(r)("Watertype") = 3 Then
-                                        mRow("Watermoney") = 0.0
-                                    End If
-                                    mRow("Watertype") = DtSet.Tables("Arcardhead").Rows(r)("Watertype")
-                                    mySet.Tables("Watermeterdetail").Rows.Add(mRow)
+                                    AddFreshRow(mySet.Tables("Watermeterdetail"), DtSet.Tables("Arcardhead").Rows(r), mySqldr.Item("Waterendno"))
 
                                 Else
                                     'Filter Master AR for work with : Hire Contract.
@@ -336,24 +318,9 @@ Partial Public Class Frm_watermeter
                                     If mySqldr.HasRows = True Then
 
                                         '********************Bind WaterMeter Detail ******************************
-                                        mRow = mySet.Tables("Watermeterdetail").NewRow
-                                        mRow("Roomcode") = DtSet.Tables("Arcardhead").Rows(r)("Roomcode")
-                                        mRow("Arcarddoc") = DtSet.Tables("Arcardhead").Rows(r)("Arcarddoc")
                                         ' Without a water record, the contract's starting reading
                                         ' is used as the previous reading.
-                                        mRow("OldWatermeter") = DtSet.Tables("Arcardhead").Rows(r)("Waterbegin")
-                                        mRow("Watermeter") = 0.0
-                                        mRow("Watermeterunit") = 0.0
-                                        mRow("Waterrate") = 0.0
-                                        If DtSet.Tables("Arcardhead").Rows(r)("Watertype") = 1 Then
-                                            mRow("Watermoney") = 0.0
-                                        ElseIf DtSet.Tables("Arcardhead").Rows(r)("Watertype") = 2 Then
-                                            mRow("Watermoney") = DtSet.Tables("Arcardhead").Rows(r)("Waterfixrate")
-                                        ElseIf DtSet.Tables("Arcardhead").Rows(r)("Watertype") = 3 Then
-                                            mRow("Watermoney") = 0.0
-                                        End If
-                                        mRow("Watertype") = DtSet.Tables("Arcardhead").Rows(r)("Watertype")
-                                        mySet.Tables("Watermeterdetail").Rows.Add(mRow)
+                                        AddFreshRow(mySet.Tables("Watermeterdetail"), DtSet.Tables("Arcardhead").Rows(r), DtSet.Tables("Arcardhead").Rows(r)("Waterbegin"))
 
                                     End If
 
@@ -361,22 +328,7 @@ Partial Public Class Frm_watermeter
                                 mySqldr.Close()
                             Else
                                 mySqldr.Close()
-                                mRow = mySet.Tables("Watermeterdetail").NewRow
-                                mRow("Roomcode") = DtSet.Tables("Arcardhead").Rows(r)("Roomcode")
-                                mRow("Arcarddoc") = DtSet.Tables("Arcardhead").Rows(r)("Arcarddoc")
-                                mRow("OldWatermeter") = DtSet.Tables("Arcardhead").Rows(r)("Waterbegin")
-                                mRow("Watermeter") = 0.0
-                                mRow("Watermeterunit") = 0.0
-                                mRow("Waterrate") = 0.0
-                                If DtSet.Tables("Arcardhead").Rows(r)("Watertype") = 1 Then
-                                    mRow("Watermoney") = 0.0
-                                ElseIf DtSet.Tables("Arcardhead").Rows(r)("Watertype") = 2 Then
-                                    mRow("Watermoney") = DtSet.Tables("Arcardhead").Rows(r)("Waterfixrate")
-                                ElseIf DtSet.Tables("Arcardhead").Rows(r)("Watertype") = 3 Then
-                                    mRow("Watermoney") = 0.0
-                                End If
-                                mRow("Watertype") = DtSet.Tables("Arcardhead").Rows(r)("Watertype")
-                                mySet.Tables("Watermeterdetail").Rows.Add(mRow)
+                                AddFreshRow(mySet.Tables("Watermeterdetail"), DtSet.Tables("Arcardhead").Rows(r), DtSet.Tables("Arcardhead").Rows(r)("Waterbegin"))
                             End If
                             mySqldr.Close()
                         End If
@@ -538,46 +490,12 @@ Partial Public Class Frm_watermeter
                                             mySqldr = .ExecuteReader
                                         End With
                                         mySqldr.Read()
-                                        mRow1 = mySet1.Tables("Watermeterdetail").NewRow
-                                        mRow1("Roomcode") = DtSet.Tables("Arcardhead").Rows(r1)("Roomcode")
-                                        mRow1("Arcarddoc") = DtSet.Tables("Arcardhead").Rows(r1)("Arcarddoc")
-                                        If mySqldr.HasRows = True Then
-                                            mRow1("OldWatermeter") = mySqldr.Item("Waterendno")
-                                        Else
-                                            mRow1("OldWatermeter") = DtSet.Tables("Arcardhead").Rows(r1)("Waterbegin")
-                                        End If
-                                        mRow1("Watermeter") = 0.0
-                                        mRow1("Watermeterunit") = 0.0
-                                        mRow1("Waterrate") = 0.0
-                                        If DtSet.Tables("Arcardhead").Rows(r1)("Watertype") = 1 Then
-                                            mRow1("Watermoney") = 0.0
-                                        ElseIf DtSet.Tables("Arcardhead").Rows(r1)("Watertype") = 2 Then
-                                            mRow1("Watermoney") = DtSet.Tables("Arcardhead").Rows(r1)("Waterfixrate")
-                                        ElseIf DtSet.Tables("Arcardhead").Rows(r1)("Watertype") = 3 Then
-                                            mRow1("Watermoney") = 0.0
-                                        End If
-                                        mRow1("Watertype") = DtSet.Tables("Arcardhead").Rows(r1)("Watertype")
-                                        mySet1.Tables("Watermeterdetail").Rows.Add(mRow1)
+                                        AddFreshRow(mySet1.Tables("Watermeterdetail"), DtSet.Tables("Arcardhead").Rows(r1), If(mySqldr.HasRows, mySqldr.Item("Waterendno"), DtSet.Tables("Arcardhead").Rows(r1)("Waterbegin")))
                                     End If
                                     mySqldr.Close()
                                 Else
                                     mySqldr.Close()
-                                    mRow1 = mySet1.Tables("Watermeterdetail").NewRow
-                                    mRow1("Roomcode") = DtSet.Tables("Arcardhead").Rows(r1)("Roomcode")
-                                    mRow1("Arcarddoc") = DtSet.Tables("Arcardhead").Rows(r1)("Arcarddoc")
-                                    mRow1("OldWatermeter") = DtSet.Tables("Arcardhead").Rows(r1)("Waterbegin")
-                                    mRow1("Watermeter") = 0.0
-                                    mRow1("Watermeterunit") = 0.0
-                                    mRow1("Waterrate") = 0.0
-                                    If DtSet.Tables("Arcardhead").Rows(r1)("Watertype") = 1 Then
-                                        mRow1("Watermoney") = 0.0
-                                    ElseIf DtSet.Tables("Arcardhead").Rows(r1)("Watertype") = 2 Then
-                                        mRow1("Watermoney") = DtSet.Tables("Arcardhead").Rows(r1)("Waterfixrate")
-                                    ElseIf DtSet.Tables("Arcardhead").Rows(r1)("Watertype") = 3 Then
-                                        mRow1("Watermoney") = 0.0
-                                    End If
-                                    mRow1("Watertype") = DtSet.Tables("Arcardhead").Rows(r1)("Watertype")
-                                    mySet1.Tables("Watermeterdetail").Rows.Add(mRow1)
+                                    AddFreshRow(mySet1.Tables("Watermeterdetail"), DtSet.Tables("Arcardhead").Rows(r1), DtSet.Tables("Arcardhead").Rows(r1)("Waterbegin"))
                                 End If
                                 mySqldr.Close()
 
@@ -632,6 +550,30 @@ Partial Public Class Frm_watermeter
             MessageBox.Show(mErrorMsg & ex.Message, "Message", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             myConn.Close()
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Adds to mTable a fresh row for the card mCard, with no reading yet and mOldmeter as the
+    ''' previous reading. Types 1 and 3 start with no charge, and type 2 starts with the card's
+    ''' fixed rate. Any other type leaves Watermoney unset.
+    ''' </summary>
+    Private Sub AddFreshRow(ByVal mTable As DataTable, ByVal mCard As DataRow, ByVal mOldmeter As Object)
+        Dim mRow As DataRow = mTable.NewRow
+        mRow("Roomcode") = mCard("Roomcode")
+        mRow("Arcarddoc") = mCard("Arcarddoc")
+        mRow("OldWatermeter") = mOldmeter
+        mRow("Watermeter") = 0.0
+        mRow("Watermeterunit") = 0.0
+        mRow("Waterrate") = 0.0
+        If mCard("Watertype") = 1 Then
+            mRow("Watermoney") = 0.0
+        ElseIf mCard("Watertype") = 2 Then
+            mRow("Watermoney") = mCard("Waterfixrate")
+        ElseIf mCard("Watertype") = 3 Then
+            mRow("Watermoney") = 0.0
+        End If
+        mRow("Watertype") = mCard("Watertype")
+        mTable.Rows.Add(mRow)
     End Sub
 
     Private Function ParamMark(ByVal name As String) As String
