@@ -266,10 +266,9 @@ Public Class Frm_repaccdata
             Dim yy As Integer
             Dim mm As Integer
             Dim Nday As DateTime
-            ' Opening balances are summed from this fixed date. CDate parses the string with the
-            ' current culture's date order and calendar, so the date it yields depends on the
-            ' machine settings.
-            Nday = CDate("01/01/2550")
+            ' Opening balances are summed from this fixed date, 1 January 2007 (2550 in Buddhist
+            ' Era). New Date takes Gregorian year, month and day whatever the machine's culture.
+            Nday = New Date(2007, 1, 1)
             ' The day before the start date closes the opening-balance range, so entries on the
             ' start date count only in the report body. For example, a start of 15/03 sums entries
             ' up to 14/03.

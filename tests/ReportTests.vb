@@ -387,6 +387,14 @@ Public Class ReportTests
         Dim rpt As StiReport = PrintReport(f)
         Assert.Equal({"AC04"}, Column(rpt, "Docno"))
         Assert.Equal(6000D, CDec(rpt("Totalremain")))
+        ' The same balance before on a machine whose culture uses the Gregorian calendar.
+        Dim mCulture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Try
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
+            Assert.Equal(6000D, CDec(PrintReport(f)("Totalremain")))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = mCulture
+        End Try
     End Sub
 
     <Fact>
