@@ -40,11 +40,13 @@ Partial Public Class Frm_arcard
                     .ConnectionString = myStrConn
                     .Open()
                 End With
-                mySQL = "Select * From  Arcardhead Where Arcarddoc='" & TxtArcarddoc.Text & "' "
+                mySQL = "Select * From  Arcardhead Where Arcarddoc=" & ParamMark("Arcarddoc") & " "
                 With myCmd
                     .CommandType = CommandType.Text
                     .CommandText = mySQL
                     .Connection = myConn
+                    .Parameters.Clear()
+                    .Parameters.AddWithValue("@Arcarddoc", TxtArcarddoc.Text)
                     mySqldr = .ExecuteReader
                 End With
                 mySqldr.Read()
@@ -55,13 +57,15 @@ Partial Public Class Frm_arcard
                     Exit Sub
                 End If
                 mySqldr.Close()
-                mySQL = "Select * From  Roomcode Where Roomcode='" & TxtRoomcode.Text & "'  "
+                mySQL = "Select * From  Roomcode Where Roomcode=" & ParamMark("Roomcode") & "  "
                 mySQL = mySQL & " And Refdoc<>''  "
                 With myCmd
                     .CommandType = CommandType.Text
                     .CommandText = mySQL
                     .Connection = myConn
                     .Transaction = myTr
+                    .Parameters.Clear()
+                    .Parameters.AddWithValue("@Roomcode", TxtRoomcode.Text)
                     mySqldr = .ExecuteReader
                 End With
                 mySqldr.Read()
@@ -75,12 +79,14 @@ Partial Public Class Frm_arcard
                 End If
                 mySqldr.Close()
                 myTr = myConn.BeginTransaction(IsolationLevel.ReadCommitted)
-                mySQL = "Select * From  Arcardhead Where Arcarddoc='" & TxtArcarddoc.Text & "' "
+                mySQL = "Select * From  Arcardhead Where Arcarddoc=" & ParamMark("Arcarddoc") & " "
                 With myCmd
                     .CommandType = CommandType.Text
                     .CommandText = mySQL
                     .Connection = myConn
                     .Transaction = myTr
+                    .Parameters.Clear()
+                    .Parameters.AddWithValue("@Arcarddoc", TxtArcarddoc.Text)
                     mySqldr = .ExecuteReader
                 End With
                 mySqldr.Read()
@@ -90,89 +96,134 @@ Partial Public Class Frm_arcard
                     mySQL = "Update Roomcode Set "
                     mySQL = mySQL & " Refdoc =" & "'" & "" & "',"
                     mySQL = mySQL & " Roomstatus = 'EMP' "
-                    mySQL = mySQL & " Where Roomcode='" & mRoomcode & "' "
+                    mySQL = mySQL & " Where Roomcode=" & ParamMark("Roomcode") & " "
                     With myCmd
                         .CommandType = CommandType.Text
                         .CommandText = mySQL
                         .Connection = myConn
                         .Transaction = myTr
+                        .Parameters.Clear()
+                        .Parameters.AddWithValue("@Roomcode", mRoomcode)
                         .ExecuteNonQuery()
                     End With
                 End If
                 mySqldr.Close()
                 mySQL = "Update Roomcode Set "
-                mySQL = mySQL & " Refdoc =" & "'" & TxtArcarddoc.Text & "',"
+                mySQL = mySQL & " Refdoc =" & ParamMark("Refdoc") & ","
                 mySQL = mySQL & " Roomstatus = 'OCC' "
-                mySQL = mySQL & " Where Roomcode='" & TxtRoomcode.Text & "' "
+                mySQL = mySQL & " Where Roomcode=" & ParamMark("Roomcode") & " "
                 With myCmd
                     .CommandType = CommandType.Text
                     .CommandText = mySQL
                     .Connection = myConn
                     .Transaction = myTr
+                    .Parameters.Clear()
+                    .Parameters.AddWithValue("@Refdoc", TxtArcarddoc.Text)
+                    .Parameters.AddWithValue("@Roomcode", TxtRoomcode.Text)
                     .ExecuteNonQuery()
                 End With
                 mySQL = "Update Arcardhead Set "
-                mySQL = mySQL & "Groupdoc=" & "'" & GetGroupdoc() & "',"
-                mySQL = mySQL & "Days=" & "'" & CheckDate(TxtDays.DateTime) & "',"
-                mySQL = mySQL & "Times=" & "'" & TxtTimes.Text & "',"
-                mySQL = mySQL & "Contractday=" & "'" & CheckDate(TxtContractday.DateTime) & "',"
-                mySQL = mySQL & "Doccode=" & "'" & TxtDoccode.Text & "',"
-                mySQL = mySQL & "Doctitle=" & "'" & TxtDoctitle.Text & "',"
-                mySQL = mySQL & "Docname=" & "'" & TxtDocname.Text & "',"
-                mySQL = mySQL & "Docaddr1=" & "'" & TxtDocaddr1.Text & "',"
-                mySQL = mySQL & "Docaddr2=" & "'" & TxtDocaddr2.Text & "',"
-                mySQL = mySQL & "Doctel=" & "'" & TxtDoctel.Text & "',"
-                mySQL = mySQL & "Docfax=" & "'" & TxtDocfax.Text & "',"
-                mySQL = mySQL & "Docemail=" & "'" & TxtDocemail.Text & "',"
-                mySQL = mySQL & "Docwebsite=" & "'" & TxtDocwebsite.Text & "',"
-                mySQL = mySQL & "Docidcard=" & "'" & TxtDocidcard.Text & "',"
-                mySQL = mySQL & "Docbranchcode=" & "'" & TxtDocbranchcode.Text & "',"
-                mySQL = mySQL & "Docvisa=" & "'" & TxtDocvisa.Text & "',"
-                mySQL = mySQL & "Docpassport=" & "'" & TxtDocpassport.Text & "',"
-                mySQL = mySQL & "Nationcode=" & "'" & ComboNationcode.Text & "',"
-                mySQL = mySQL & "Occcode=" & "'" & ComboOcccode.Text & "',"
-                mySQL = mySQL & "Docbirthday=" & "'" & TxtDocbirthday.Text & "',"
-                mySQL = mySQL & "Renttype=" & "'" & Mid(ComboRenttype.Text, 1, 1) & "',"
-                mySQL = mySQL & "Begindaycontract=" & "'" & CheckDate(TxtBegindaycontract.DateTime) & "',"
-                mySQL = mySQL & "Enddaycontract=" & "'" & CheckDate(TxtEnddaycontract.DateTime) & "',"
-                mySQL = mySQL & "Checkendday=" & "'" & Mid(ComboCheckendday.Text, 1, 1) & "',"
-                mySQL = mySQL & "Taxtype=" & "'" & Mid(ComboTaxtype.Text, 1, 1) & "',"
+                mySQL = mySQL & "Groupdoc=" & ParamMark("Groupdoc") & ","
+                mySQL = mySQL & "Days=" & ParamMark("Days") & ","
+                mySQL = mySQL & "Times=" & ParamMark("Times") & ","
+                mySQL = mySQL & "Contractday=" & ParamMark("Contractday") & ","
+                mySQL = mySQL & "Doccode=" & ParamMark("Doccode") & ","
+                mySQL = mySQL & "Doctitle=" & ParamMark("Doctitle") & ","
+                mySQL = mySQL & "Docname=" & ParamMark("Docname") & ","
+                mySQL = mySQL & "Docaddr1=" & ParamMark("Docaddr1") & ","
+                mySQL = mySQL & "Docaddr2=" & ParamMark("Docaddr2") & ","
+                mySQL = mySQL & "Doctel=" & ParamMark("Doctel") & ","
+                mySQL = mySQL & "Docfax=" & ParamMark("Docfax") & ","
+                mySQL = mySQL & "Docemail=" & ParamMark("Docemail") & ","
+                mySQL = mySQL & "Docwebsite=" & ParamMark("Docwebsite") & ","
+                mySQL = mySQL & "Docidcard=" & ParamMark("Docidcard") & ","
+                mySQL = mySQL & "Docbranchcode=" & ParamMark("Docbranchcode") & ","
+                mySQL = mySQL & "Docvisa=" & ParamMark("Docvisa") & ","
+                mySQL = mySQL & "Docpassport=" & ParamMark("Docpassport") & ","
+                mySQL = mySQL & "Nationcode=" & ParamMark("Nationcode") & ","
+                mySQL = mySQL & "Occcode=" & ParamMark("Occcode") & ","
+                mySQL = mySQL & "Docbirthday=" & ParamMark("Docbirthday") & ","
+                mySQL = mySQL & "Renttype=" & ParamMark("Renttype") & ","
+                mySQL = mySQL & "Begindaycontract=" & ParamMark("Begindaycontract") & ","
+                mySQL = mySQL & "Enddaycontract=" & ParamMark("Enddaycontract") & ","
+                mySQL = mySQL & "Checkendday=" & ParamMark("Checkendday") & ","
+                mySQL = mySQL & "Taxtype=" & ParamMark("Taxtype") & ","
                 mySQL = mySQL & "Taxrate=" & TxtTaxrate.Value & ","
                 mySQL = mySQL & "Payday=" & TxtPayday.Value & ","
-                mySQL = mySQL & "Beginpayitem=" & "'" & TxtYear.Text & "-" & ComboMonth.Text & "',"
+                mySQL = mySQL & "Beginpayitem=" & ParamMark("Beginpayitem") & ","
                 mySQL = mySQL & "Contractmin=" & TxtContractmin.Value & ","
                 mySQL = mySQL & "Rentmoney=" & TxtRentmoney.Value & ","
-                mySQL = mySQL & "Renttaxcalc=" & "'" & Mid(ComboRenttaxcalc.Text, 1, 1) & "',"
-                mySQL = mySQL & "Watertype=" & "'" & Mid(ComboWatertype.Text, 1, 1) & "',"
-                mySQL = mySQL & "Watertaxcalc=" & "'" & Mid(ComboWatertaxcalc.Text, 1, 1) & "',"
-                mySQL = mySQL & "Watercondition=" & "'" & TxtWatercondition.Text & "',"
+                mySQL = mySQL & "Renttaxcalc=" & ParamMark("Renttaxcalc") & ","
+                mySQL = mySQL & "Watertype=" & ParamMark("Watertype") & ","
+                mySQL = mySQL & "Watertaxcalc=" & ParamMark("Watertaxcalc") & ","
+                mySQL = mySQL & "Watercondition=" & ParamMark("Watercondition") & ","
                 mySQL = mySQL & "Waterfixrate=" & TxtWaterfixrate.Value & ","
                 mySQL = mySQL & "Waterrate=" & TxtWaterrate.Value & ","
                 mySQL = mySQL & "Waterbegin=" & TxtWaterbegin.Value & ","
-                mySQL = mySQL & "Electrictype=" & "'" & Mid(ComboElectrictype.Text, 1, 1) & "',"
-                mySQL = mySQL & "Electrictaxcalc=" & "'" & Mid(ComboElectrictaxcalc.Text, 1, 1) & "',"
-                mySQL = mySQL & "Electriccondition=" & "'" & TxtElectriccondition.Text & "',"
+                mySQL = mySQL & "Electrictype=" & ParamMark("Electrictype") & ","
+                mySQL = mySQL & "Electrictaxcalc=" & ParamMark("Electrictaxcalc") & ","
+                mySQL = mySQL & "Electriccondition=" & ParamMark("Electriccondition") & ","
                 mySQL = mySQL & "Electricfixrate=" & TxtElectricfixrate.Value & ","
                 mySQL = mySQL & "Electricrate=" & TxtElectricrate.Value & ","
                 mySQL = mySQL & "Electricbegin=" & TxtElectricbegin.Value & ","
-                mySQL = mySQL & "Comments=" & "'" & TxtComments.Text & "',"
-                mySQL = mySQL & "Usercode=" & "'" & myUserCode & "',"
-                mySQL = mySQL & "Username=" & "'" & myUserName & "' "
-                mySQL = mySQL & "Where Arcarddoc='" & TxtArcarddoc.Text & "' "
+                mySQL = mySQL & "Comments=" & ParamMark("Comments") & ","
+                mySQL = mySQL & "Usercode=" & ParamMark("Usercode") & ","
+                mySQL = mySQL & "Username=" & ParamMark("Username") & " "
+                mySQL = mySQL & "Where Arcarddoc=" & ParamMark("Arcarddoc") & " "
                 With myCmd
                     .CommandType = CommandType.Text
                     .CommandText = mySQL
                     .Connection = myConn
                     .Transaction = myTr
+                    .Parameters.Clear()
+                    .Parameters.AddWithValue("@Groupdoc", GetGroupdoc())
+                    .Parameters.AddWithValue("@Days", CheckDate(TxtDays.DateTime))
+                    .Parameters.AddWithValue("@Times", TxtTimes.Text)
+                    .Parameters.AddWithValue("@Contractday", CheckDate(TxtContractday.DateTime))
+                    .Parameters.AddWithValue("@Doccode", TxtDoccode.Text)
+                    .Parameters.AddWithValue("@Doctitle", TxtDoctitle.Text)
+                    .Parameters.AddWithValue("@Docname", TxtDocname.Text)
+                    .Parameters.AddWithValue("@Docaddr1", TxtDocaddr1.Text)
+                    .Parameters.AddWithValue("@Docaddr2", TxtDocaddr2.Text)
+                    .Parameters.AddWithValue("@Doctel", TxtDoctel.Text)
+                    .Parameters.AddWithValue("@Docfax", TxtDocfax.Text)
+                    .Parameters.AddWithValue("@Docemail", TxtDocemail.Text)
+                    .Parameters.AddWithValue("@Docwebsite", TxtDocwebsite.Text)
+                    .Parameters.AddWithValue("@Docidcard", TxtDocidcard.Text)
+                    .Parameters.AddWithValue("@Docbranchcode", TxtDocbranchcode.Text)
+                    .Parameters.AddWithValue("@Docvisa", TxtDocvisa.Text)
+                    .Parameters.AddWithValue("@Docpassport", TxtDocpassport.Text)
+                    .Parameters.AddWithValue("@Nationcode", ComboNationcode.Text)
+                    .Parameters.AddWithValue("@Occcode", ComboOcccode.Text)
+                    .Parameters.AddWithValue("@Docbirthday", TxtDocbirthday.Text)
+                    .Parameters.AddWithValue("@Renttype", Mid(ComboRenttype.Text, 1, 1))
+                    .Parameters.AddWithValue("@Begindaycontract", CheckDate(TxtBegindaycontract.DateTime))
+                    .Parameters.AddWithValue("@Enddaycontract", CheckDate(TxtEnddaycontract.DateTime))
+                    .Parameters.AddWithValue("@Checkendday", Mid(ComboCheckendday.Text, 1, 1))
+                    .Parameters.AddWithValue("@Taxtype", Mid(ComboTaxtype.Text, 1, 1))
+                    .Parameters.AddWithValue("@Beginpayitem", TxtYear.Text & "-" & ComboMonth.Text)
+                    .Parameters.AddWithValue("@Renttaxcalc", Mid(ComboRenttaxcalc.Text, 1, 1))
+                    .Parameters.AddWithValue("@Watertype", Mid(ComboWatertype.Text, 1, 1))
+                    .Parameters.AddWithValue("@Watertaxcalc", Mid(ComboWatertaxcalc.Text, 1, 1))
+                    .Parameters.AddWithValue("@Watercondition", TxtWatercondition.Text)
+                    .Parameters.AddWithValue("@Electrictype", Mid(ComboElectrictype.Text, 1, 1))
+                    .Parameters.AddWithValue("@Electrictaxcalc", Mid(ComboElectrictaxcalc.Text, 1, 1))
+                    .Parameters.AddWithValue("@Electriccondition", TxtElectriccondition.Text)
+                    .Parameters.AddWithValue("@Comments", TxtComments.Text)
+                    .Parameters.AddWithValue("@Usercode", "" & myUserCode)
+                    .Parameters.AddWithValue("@Username", "" & myUserName)
+                    .Parameters.AddWithValue("@Arcarddoc", TxtArcarddoc.Text)
                     .ExecuteNonQuery()
                 End With
                 mySQL = "Delete From Arcardroommoney "
-                mySQL = mySQL & "Where Arcarddoc='" & TxtArcarddoc.Text & "' "
+                mySQL = mySQL & "Where Arcarddoc=" & ParamMark("Arcarddoc") & " "
                 With myCmd
                     .CommandType = CommandType.Text
                     .CommandText = mySQL
                     .Connection = myConn
                     .Transaction = myTr
+                    .Parameters.Clear()
+                    .Parameters.AddWithValue("@Arcarddoc", TxtArcarddoc.Text)
                     .ExecuteNonQuery()
                 End With
                 GridView.MoveFirst()
@@ -180,23 +231,33 @@ Partial Public Class Frm_arcard
                     If GridView.GetFocusedRowCellValue("Acccode") <> "" Then
                         mySQL = "Insert Into Arcardroommoney (Roomcode, Arcarddoc, Items, Acccode, Accdes, Acctype, Paytype,"
                         mySQL = mySQL & " Quan, Usecount, Price, Sumprice, Taxcalc) "
-                        mySQL = mySQL & " Values ('" & TxtRoomcode.Text & "',"
-                        mySQL = mySQL & "'" & TxtArcarddoc.Text & "',"
-                        mySQL = mySQL & "'" & i + 1 & "',"
-                        mySQL = mySQL & "'" & GridView.GetFocusedRowCellValue("Acccode") & "',"
-                        mySQL = mySQL & "'" & GridView.GetFocusedDataRow().Item("Accdes") & "',"
-                        mySQL = mySQL & "'" & GridView.GetFocusedDataRow().Item("Acctype") & "',"
-                        mySQL = mySQL & "'" & GridView.GetFocusedDataRow().Item("Paytype") & "',"
+                        mySQL = mySQL & " Values (" & ParamMark("Roomcode") & ","
+                        mySQL = mySQL & ParamMark("Arcarddoc") & ","
+                        mySQL = mySQL & ParamMark("Items") & ","
+                        mySQL = mySQL & ParamMark("Acccode") & ","
+                        mySQL = mySQL & ParamMark("Accdes") & ","
+                        mySQL = mySQL & ParamMark("Acctype") & ","
+                        mySQL = mySQL & ParamMark("Paytype") & ","
                         mySQL = mySQL & "" & GridView.GetFocusedDataRow().Item("Quan") & ","
-                        mySQL = mySQL & "'" & GridView.GetFocusedDataRow().Item("Usecount") & "',"
+                        mySQL = mySQL & ParamMark("Usecount") & ","
                         mySQL = mySQL & "" & GridView.GetFocusedDataRow().Item("Price") & ","
                         mySQL = mySQL & "" & GridView.GetFocusedDataRow().Item("Sumprice") & ","
-                        mySQL = mySQL & "'" & Mid(GridView.GetFocusedDataRow().Item("Taxcalc"), 1, 1) & "')"
+                        mySQL = mySQL & ParamMark("Taxcalc") & ")"
                         With myCmd
                             .CommandType = CommandType.Text
                             .CommandText = mySQL
                             .Connection = myConn
                             .Transaction = myTr
+                            .Parameters.Clear()
+                            .Parameters.AddWithValue("@Roomcode", TxtRoomcode.Text)
+                            .Parameters.AddWithValue("@Arcarddoc", TxtArcarddoc.Text)
+                            .Parameters.AddWithValue("@Items", "" & i + 1)
+                            .Parameters.AddWithValue("@Acccode", "" & GridView.GetFocusedRowCellValue("Acccode"))
+                            .Parameters.AddWithValue("@Accdes", "" & GridView.GetFocusedDataRow().Item("Accdes"))
+                            .Parameters.AddWithValue("@Acctype", "" & GridView.GetFocusedDataRow().Item("Acctype"))
+                            .Parameters.AddWithValue("@Paytype", "" & GridView.GetFocusedDataRow().Item("Paytype"))
+                            .Parameters.AddWithValue("@Usecount", "" & GridView.GetFocusedDataRow().Item("Usecount"))
+                            .Parameters.AddWithValue("@Taxcalc", Mid(GridView.GetFocusedDataRow().Item("Taxcalc"), 1, 1))
                             .ExecuteNonQuery()
                         End With
                     End If
@@ -204,12 +265,14 @@ Partial Public Class Frm_arcard
                 Next i
                 GridView.MoveFirst()
                 mySQL = "Delete From Arcardinroom "
-                mySQL = mySQL & "Where Arcarddoc='" & TxtArcarddoc.Text & "' "
+                mySQL = mySQL & "Where Arcarddoc=" & ParamMark("Arcarddoc") & " "
                 With myCmd
                     .CommandType = CommandType.Text
                     .CommandText = mySQL
                     .Connection = myConn
                     .Transaction = myTr
+                    .Parameters.Clear()
+                    .Parameters.AddWithValue("@Arcarddoc", TxtArcarddoc.Text)
                     .ExecuteNonQuery()
                 End With
                 GridViewGuest.MoveFirst()
@@ -217,21 +280,32 @@ Partial Public Class Frm_arcard
                     If GridViewGuest.GetFocusedRowCellValue("Arcode") <> "" Then
                         mySQL = "Insert Into Arcardinroom (Roomcode, Arcarddoc, Items, Arcode, Artitle, Arname,"
                         mySQL = mySQL & " Arnickname, Artel, Arfax, Aremail) "
-                        mySQL = mySQL & " Values ('" & TxtRoomcode.Text & "',"
-                        mySQL = mySQL & "'" & TxtArcarddoc.Text & "',"
-                        mySQL = mySQL & "'" & k + 1 & "',"
-                        mySQL = mySQL & "'" & GridViewGuest.GetFocusedRowCellValue("Arcode") & "',"
-                        mySQL = mySQL & "'" & GridViewGuest.GetFocusedDataRow().Item("Artitle") & "',"
-                        mySQL = mySQL & "'" & GridViewGuest.GetFocusedDataRow().Item("Arname") & "',"
-                        mySQL = mySQL & "'" & GridViewGuest.GetFocusedDataRow().Item("Arnickname") & "',"
-                        mySQL = mySQL & "'" & GridViewGuest.GetFocusedDataRow().Item("Artel") & "',"
-                        mySQL = mySQL & "'" & GridViewGuest.GetFocusedDataRow().Item("Arfax") & "',"
-                        mySQL = mySQL & "'" & GridViewGuest.GetFocusedDataRow().Item("Aremail") & "') "
+                        mySQL = mySQL & " Values (" & ParamMark("Roomcode") & ","
+                        mySQL = mySQL & ParamMark("Arcarddoc") & ","
+                        mySQL = mySQL & ParamMark("Items") & ","
+                        mySQL = mySQL & ParamMark("Arcode") & ","
+                        mySQL = mySQL & ParamMark("Artitle") & ","
+                        mySQL = mySQL & ParamMark("Arname") & ","
+                        mySQL = mySQL & ParamMark("Arnickname") & ","
+                        mySQL = mySQL & ParamMark("Artel") & ","
+                        mySQL = mySQL & ParamMark("Arfax") & ","
+                        mySQL = mySQL & ParamMark("Aremail") & ") "
                         With myCmd
                             .CommandType = CommandType.Text
                             .CommandText = mySQL
                             .Connection = myConn
                             .Transaction = myTr
+                            .Parameters.Clear()
+                            .Parameters.AddWithValue("@Roomcode", TxtRoomcode.Text)
+                            .Parameters.AddWithValue("@Arcarddoc", TxtArcarddoc.Text)
+                            .Parameters.AddWithValue("@Items", "" & k + 1)
+                            .Parameters.AddWithValue("@Arcode", "" & GridViewGuest.GetFocusedRowCellValue("Arcode"))
+                            .Parameters.AddWithValue("@Artitle", "" & GridViewGuest.GetFocusedDataRow().Item("Artitle"))
+                            .Parameters.AddWithValue("@Arname", "" & GridViewGuest.GetFocusedDataRow().Item("Arname"))
+                            .Parameters.AddWithValue("@Arnickname", "" & GridViewGuest.GetFocusedDataRow().Item("Arnickname"))
+                            .Parameters.AddWithValue("@Artel", "" & GridViewGuest.GetFocusedDataRow().Item("Artel"))
+                            .Parameters.AddWithValue("@Arfax", "" & GridViewGuest.GetFocusedDataRow().Item("Arfax"))
+                            .Parameters.AddWithValue("@Aremail", "" & GridViewGuest.GetFocusedDataRow().Item("Aremail"))
                             .ExecuteNonQuery()
                         End With
                     End If

@@ -105,10 +105,19 @@ Public Class ContractTests
         WithDialog(Of Frm_seekarcard)(Sub() Press(f, "BtnSeek"), Sub(d) Pick(d, "R101"))
         Assert.Equal("CT00001", f.TxtArcarddoc.Text)
         Assert.Equal("E", ChkMode(f.Text))
-        f.TxtDocname.Text = "Somsri"
+        f.TxtDocname.Text = "Som'sri"
+        f.TxtDocaddr1.Text = "1 King's Road"
         f.TxtRentmoney.Value = 4000
+        f.GridView.FocusedRowHandle = 0
+        f.GridView.SetFocusedRowCellValue(f.GridView.Columns("Accdes"), "Room's rent")
+        Press(f, "BtnaddrowGuest")
+        f.GridViewGuest.SetFocusedRowCellValue(f.GridViewGuest.Columns("Arcode"), "T01")
+        f.GridViewGuest.SetFocusedRowCellValue(f.GridViewGuest.Columns("Arname"), "Nok's friend")
         Press(f, "ToolStripSave")
-        Assert.Equal("Somsri", Scalar("Select Docname From Arcardhead Where Arcarddoc='CT00001'"))
+        Assert.Equal("Som'sri", Scalar("Select Docname From Arcardhead Where Arcarddoc='CT00001'"))
+        Assert.Equal("1 King's Road", Scalar("Select Docaddr1 From Arcardhead Where Arcarddoc='CT00001'"))
+        Assert.Equal("Room's rent", Scalar("Select Accdes From Arcardroommoney Where Arcarddoc='CT00001'"))
+        Assert.Equal("Nok's friend", Scalar("Select Arname From Arcardinroom Where Arcarddoc='CT00001'"))
         Assert.Equal(4000D, CDec(Scalar("Select Rentmoney From Arcardhead Where Arcarddoc='CT00001'")))
         Assert.Equal(1L, Scalar("Select Count(*) From Arcardhead"))
         Assert.Equal("CT00001", Scalar("Select Refdoc From Roomcode Where Roomcode='R101'"))
