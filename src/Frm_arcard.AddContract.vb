@@ -49,11 +49,13 @@ Partial Public Class Frm_arcard
                 .ConnectionString = myStrConn
                 .Open()
             End With
-            mSQL = "Select * From  Arcardhead Where Arcarddoc='" & TxtArcarddoc.Text & "' "
+            mSQL = "Select * From  Arcardhead Where Arcarddoc=" & ParamMark("Arcarddoc") & " "
             With myCmd
                 .CommandType = CommandType.Text
                 .CommandText = mSQL
                 .Connection = myConn
+                .Parameters.Clear()
+                .Parameters.AddWithValue("@Arcarddoc", TxtArcarddoc.Text)
                 mySqldr = .ExecuteReader
             End With
             mySqldr.Read()
@@ -65,13 +67,15 @@ Partial Public Class Frm_arcard
             End If
             mySqldr.Close()
 
-            mSQL = "Select * From  Roomcode Where Roomcode='" & TxtRoomcode.Text & "'  "
+            mSQL = "Select * From  Roomcode Where Roomcode=" & ParamMark("Roomcode") & "  "
             mSQL += " And Refdoc<>''  "
             With myCmd
                 .CommandType = CommandType.Text
                 .CommandText = mSQL
                 .Connection = myConn
                 .Transaction = myTr
+                .Parameters.Clear()
+                .Parameters.AddWithValue("@Roomcode", TxtRoomcode.Text)
                 mySqldr = .ExecuteReader
             End With
             mySqldr.Read()
@@ -92,6 +96,7 @@ Partial Public Class Frm_arcard
                         .CommandText = mSQL
                         .Connection = myConn
                         .Transaction = myTr
+                        .Parameters.Clear()
                         mySqldr = .ExecuteReader
                     End With
                     mySqldr.Read()
@@ -121,53 +126,53 @@ Partial Public Class Frm_arcard
             mSQL += " Electrictype, Electrictaxcalc, Electriccondition, Electricfixrate, Electricrate, Electricbegin, Totalrecvdeposit, Totalpaydeposit, "
             mSQL += " Totaldepositmoney, Totalrecvreserve, Totalpayreserve, Totalreservemoney, Totalrecvinsure, Totalpayinsure, "
             mSQL += " Totalinsuremoney, Comments, Usercode, Username) "
-            mSQL += " Values ('" & TxtArcarddoc.Text & "',"
-            mSQL += "'" & GetGroupdoc() & "',"
-            mSQL += "'" & CheckDate(TxtDays.DateTime) & "',"
-            mSQL += "'" & TxtTimes.Text & "',"
-            mSQL += "'" & CheckDate(TxtContractday.DateTime) & "',"
-            mSQL += "'" & TxtRoomcode.Text & "',"
-            mSQL += "'" & TxtRoomname.Text & "',"
-            mSQL += "'" & TxtRoomtypecode.Text & "',"
-            mSQL += "'" & TxtFloorcode.Text & "',"
-            mSQL += "'" & TxtBuildcode.Text & "',"
-            mSQL += "'" & TxtDoccode.Text & "',"
-            mSQL += "'" & TxtDoctitle.Text & "',"
-            mSQL += "'" & TxtDocname.Text & "',"
-            mSQL += "'" & TxtDocaddr1.Text & "',"
-            mSQL += "'" & TxtDocaddr2.Text & "',"
-            mSQL += "'" & TxtDoctel.Text & "',"
-            mSQL += "'" & TxtDocfax.Text & "',"
-            mSQL += "'" & TxtDocemail.Text & "',"
-            mSQL += "'" & TxtDocwebsite.Text & "',"
-            mSQL += "'" & TxtDocidcard.Text & "',"
-            mSQL += "'" & TxtDocbranchcode.Text & "',"
-            mSQL += "'" & TxtDocvisa.Text & "',"
-            mSQL += "'" & TxtDocpassport.Text & "',"
-            mSQL += "'" & ComboNationcode.Text & "',"
-            mSQL += "'" & ComboOcccode.Text & "',"
-            mSQL += "'" & TxtDocbirthday.Text & "',"
-            mSQL += "'" & Mid(ComboRenttype.Text, 1, 1) & "',"
-            mSQL += "'" & CheckDate(TxtBegindaycontract.DateTime) & "',"
-            mSQL += "'" & CheckDate(TxtEnddaycontract.DateTime) & "',"
-            mSQL += "'" & Mid(ComboCheckendday.Text, 1, 1) & "',"
-            mSQL += "'" & Mid(ComboTaxtype.Text, 1, 1) & "',"
+            mSQL += " Values (" & ParamMark("Arcarddoc") & ","
+            mSQL += "" & ParamMark("Groupdoc") & ","
+            mSQL += "" & ParamMark("Days") & ","
+            mSQL += "" & ParamMark("Times") & ","
+            mSQL += "" & ParamMark("Contractday") & ","
+            mSQL += "" & ParamMark("Roomcode") & ","
+            mSQL += "" & ParamMark("Roomname") & ","
+            mSQL += "" & ParamMark("Roomtypecode") & ","
+            mSQL += "" & ParamMark("Floorcode") & ","
+            mSQL += "" & ParamMark("Buildcode") & ","
+            mSQL += "" & ParamMark("Doccode") & ","
+            mSQL += "" & ParamMark("Doctitle") & ","
+            mSQL += "" & ParamMark("Docname") & ","
+            mSQL += "" & ParamMark("Docaddr1") & ","
+            mSQL += "" & ParamMark("Docaddr2") & ","
+            mSQL += "" & ParamMark("Doctel") & ","
+            mSQL += "" & ParamMark("Docfax") & ","
+            mSQL += "" & ParamMark("Docemail") & ","
+            mSQL += "" & ParamMark("Docwebsite") & ","
+            mSQL += "" & ParamMark("Docidcard") & ","
+            mSQL += "" & ParamMark("Docbranchcode") & ","
+            mSQL += "" & ParamMark("Docvisa") & ","
+            mSQL += "" & ParamMark("Docpassport") & ","
+            mSQL += "" & ParamMark("Nationcode") & ","
+            mSQL += "" & ParamMark("Occcode") & ","
+            mSQL += "" & ParamMark("Docbirthday") & ","
+            mSQL += "" & ParamMark("Renttype") & ","
+            mSQL += "" & ParamMark("Begindaycontract") & ","
+            mSQL += "" & ParamMark("Enddaycontract") & ","
+            mSQL += "" & ParamMark("Checkendday") & ","
+            mSQL += "" & ParamMark("Taxtype") & ","
             mSQL += "" & TxtTaxrate.Value & ","
             mSQL += "" & TxtPayday.Value & ","
-            mSQL += "'" & TxtYear.Text & "-" & ComboMonth.Text & "',"
+            mSQL += "" & ParamMark("Beginpayitem") & ","
             mSQL += "" & TxtContractmin.Value & ","
             mSQL += "'N',"
             mSQL += "" & TxtRentmoney.Value & ","
-            mSQL += "'" & Mid(ComboRenttaxcalc.Text, 1, 1) & "',"
-            mSQL += "'" & Mid(ComboWatertype.Text, 1, 1) & "',"
-            mSQL += "'" & Mid(ComboWatertaxcalc.Text, 1, 1) & "',"
-            mSQL += "'" & TxtWatercondition.Text & "',"
+            mSQL += "" & ParamMark("Renttaxcalc") & ","
+            mSQL += "" & ParamMark("Watertype") & ","
+            mSQL += "" & ParamMark("Watertaxcalc") & ","
+            mSQL += "" & ParamMark("Watercondition") & ","
             mSQL += "" & TxtWaterfixrate.Value & ","
             mSQL += "" & TxtWaterrate.Value & ","
             mSQL += "" & TxtWaterbegin.Value & ","
-            mSQL += "'" & Mid(ComboElectrictype.Text, 1, 1) & "',"
-            mSQL += "'" & Mid(ComboElectrictaxcalc.Text, 1, 1) & "',"
-            mSQL += "'" & TxtElectriccondition.Text & "',"
+            mSQL += "" & ParamMark("Electrictype") & ","
+            mSQL += "" & ParamMark("Electrictaxcalc") & ","
+            mSQL += "" & ParamMark("Electriccondition") & ","
             mSQL += "" & TxtElectricfixrate.Value & ","
             mSQL += "" & TxtElectricrate.Value & ","
             mSQL += "" & TxtElectricbegin.Value & ","
@@ -180,27 +185,73 @@ Partial Public Class Frm_arcard
             mSQL += "" & TxtTotalrecvinsure.Value & ","
             mSQL += "" & TxtTotalpayinsure.Value & ","
             mSQL += "" & TxtTotalinsuremoney.Value & ","
-            mSQL += "'" & TxtComments.Text & "',"
-            mSQL += "'" & myUserCode & "',"
-            mSQL += "'" & myUserName & "')"
+            mSQL += "" & ParamMark("Comments") & ","
+            mSQL += "" & ParamMark("Usercode") & ","
+            mSQL += "" & ParamMark("Username") & ")"
 
             With myCmd
                 .CommandType = CommandType.Text
                 .CommandText = mSQL
                 .Connection = myConn
                 .Transaction = myTr
+                .Parameters.Clear()
+                .Parameters.AddWithValue("@Arcarddoc", TxtArcarddoc.Text)
+                .Parameters.AddWithValue("@Groupdoc", GetGroupdoc())
+                .Parameters.AddWithValue("@Days", CheckDate(TxtDays.DateTime))
+                .Parameters.AddWithValue("@Times", TxtTimes.Text)
+                .Parameters.AddWithValue("@Contractday", CheckDate(TxtContractday.DateTime))
+                .Parameters.AddWithValue("@Roomcode", TxtRoomcode.Text)
+                .Parameters.AddWithValue("@Roomname", TxtRoomname.Text)
+                .Parameters.AddWithValue("@Roomtypecode", TxtRoomtypecode.Text)
+                .Parameters.AddWithValue("@Floorcode", TxtFloorcode.Text)
+                .Parameters.AddWithValue("@Buildcode", TxtBuildcode.Text)
+                .Parameters.AddWithValue("@Doccode", TxtDoccode.Text)
+                .Parameters.AddWithValue("@Doctitle", TxtDoctitle.Text)
+                .Parameters.AddWithValue("@Docname", TxtDocname.Text)
+                .Parameters.AddWithValue("@Docaddr1", TxtDocaddr1.Text)
+                .Parameters.AddWithValue("@Docaddr2", TxtDocaddr2.Text)
+                .Parameters.AddWithValue("@Doctel", TxtDoctel.Text)
+                .Parameters.AddWithValue("@Docfax", TxtDocfax.Text)
+                .Parameters.AddWithValue("@Docemail", TxtDocemail.Text)
+                .Parameters.AddWithValue("@Docwebsite", TxtDocwebsite.Text)
+                .Parameters.AddWithValue("@Docidcard", TxtDocidcard.Text)
+                .Parameters.AddWithValue("@Docbranchcode", TxtDocbranchcode.Text)
+                .Parameters.AddWithValue("@Docvisa", TxtDocvisa.Text)
+                .Parameters.AddWithValue("@Docpassport", TxtDocpassport.Text)
+                .Parameters.AddWithValue("@Nationcode", ComboNationcode.Text)
+                .Parameters.AddWithValue("@Occcode", ComboOcccode.Text)
+                .Parameters.AddWithValue("@Docbirthday", TxtDocbirthday.Text)
+                .Parameters.AddWithValue("@Renttype", Mid(ComboRenttype.Text, 1, 1))
+                .Parameters.AddWithValue("@Begindaycontract", CheckDate(TxtBegindaycontract.DateTime))
+                .Parameters.AddWithValue("@Enddaycontract", CheckDate(TxtEnddaycontract.DateTime))
+                .Parameters.AddWithValue("@Checkendday", Mid(ComboCheckendday.Text, 1, 1))
+                .Parameters.AddWithValue("@Taxtype", Mid(ComboTaxtype.Text, 1, 1))
+                .Parameters.AddWithValue("@Beginpayitem", TxtYear.Text & "-" & ComboMonth.Text)
+                .Parameters.AddWithValue("@Renttaxcalc", Mid(ComboRenttaxcalc.Text, 1, 1))
+                .Parameters.AddWithValue("@Watertype", Mid(ComboWatertype.Text, 1, 1))
+                .Parameters.AddWithValue("@Watertaxcalc", Mid(ComboWatertaxcalc.Text, 1, 1))
+                .Parameters.AddWithValue("@Watercondition", TxtWatercondition.Text)
+                .Parameters.AddWithValue("@Electrictype", Mid(ComboElectrictype.Text, 1, 1))
+                .Parameters.AddWithValue("@Electrictaxcalc", Mid(ComboElectrictaxcalc.Text, 1, 1))
+                .Parameters.AddWithValue("@Electriccondition", TxtElectriccondition.Text)
+                .Parameters.AddWithValue("@Comments", TxtComments.Text)
+                .Parameters.AddWithValue("@Usercode", "" & myUserCode)
+                .Parameters.AddWithValue("@Username", "" & myUserName)
                 .ExecuteNonQuery()
             End With
 
             mSQL = "Update Roomcode Set "
-            mSQL += " Refdoc ='" & TxtArcarddoc.Text & "',"
+            mSQL += " Refdoc =" & ParamMark("Refdoc") & ","
             mSQL += " Roomstatus = 'OCC' "
-            mSQL += " Where Roomcode='" & TxtRoomcode.Text & "' "
+            mSQL += " Where Roomcode=" & ParamMark("Roomcode") & " "
             With myCmd
                 .CommandType = CommandType.Text
                 .CommandText = mSQL
                 .Connection = myConn
                 .Transaction = myTr
+                .Parameters.Clear()
+                .Parameters.AddWithValue("@Refdoc", TxtArcarddoc.Text)
+                .Parameters.AddWithValue("@Roomcode", TxtRoomcode.Text)
                 .ExecuteNonQuery()
             End With
 
@@ -210,23 +261,33 @@ Partial Public Class Frm_arcard
                 If GridView.GetFocusedRowCellValue("Acccode") <> "" Then
                     mSQL = "Insert Into Arcardroommoney (Roomcode, Arcarddoc, Items, Acccode, Accdes, Acctype, Paytype,"
                     mSQL += " Quan, Usecount, Price, Sumprice, Taxcalc) "
-                    mSQL += " Values ('" & TxtRoomcode.Text & "',"
-                    mSQL += "'" & TxtArcarddoc.Text & "',"
-                    mSQL += "'" & RC + 1 & "',"
-                    mSQL += "'" & GridView.GetFocusedRowCellValue("Acccode") & "',"
-                    mSQL += "'" & GridView.GetFocusedDataRow()("Accdes") & "',"
-                    mSQL += "'" & GridView.GetFocusedDataRow()("Acctype") & "',"
-                    mSQL += "'" & GridView.GetFocusedDataRow()("Paytype") & "',"
+                    mSQL += " Values (" & ParamMark("Roomcode") & ","
+                    mSQL += "" & ParamMark("Arcarddoc") & ","
+                    mSQL += "" & ParamMark("Items") & ","
+                    mSQL += "" & ParamMark("Acccode") & ","
+                    mSQL += "" & ParamMark("Accdes") & ","
+                    mSQL += "" & ParamMark("Acctype") & ","
+                    mSQL += "" & ParamMark("Paytype") & ","
                     mSQL += "" & GridView.GetFocusedDataRow()("Quan") & ","
-                    mSQL += "'" & GridView.GetFocusedDataRow()("Usecount") & "',"
+                    mSQL += "" & ParamMark("Usecount") & ","
                     mSQL += "" & GridView.GetFocusedDataRow()("Price") & ","
                     mSQL += "" & GridView.GetFocusedDataRow()("Sumprice") & ","
-                    mSQL += "'" & Mid(GridView.GetFocusedDataRow()("Taxcalc"), 1, 1) & "')"
+                    mSQL += "" & ParamMark("Taxcalc") & ")"
                     With myCmd
                         .CommandType = CommandType.Text
                         .CommandText = mSQL
                         .Connection = myConn
                         .Transaction = myTr
+                        .Parameters.Clear()
+                        .Parameters.AddWithValue("@Roomcode", TxtRoomcode.Text)
+                        .Parameters.AddWithValue("@Arcarddoc", TxtArcarddoc.Text)
+                        .Parameters.AddWithValue("@Items", "" & RC + 1)
+                        .Parameters.AddWithValue("@Acccode", "" & GridView.GetFocusedRowCellValue("Acccode"))
+                        .Parameters.AddWithValue("@Accdes", "" & GridView.GetFocusedDataRow()("Accdes"))
+                        .Parameters.AddWithValue("@Acctype", "" & GridView.GetFocusedDataRow()("Acctype"))
+                        .Parameters.AddWithValue("@Paytype", "" & GridView.GetFocusedDataRow()("Paytype"))
+                        .Parameters.AddWithValue("@Usecount", "" & GridView.GetFocusedDataRow()("Usecount"))
+                        .Parameters.AddWithValue("@Taxcalc", Mid(GridView.GetFocusedDataRow()("Taxcalc"), 1, 1))
                         .ExecuteNonQuery()
                     End With
                 End If
@@ -240,22 +301,33 @@ Partial Public Class Frm_arcard
                 If GridViewGuest.GetFocusedRowCellValue("Arcode") <> "" Then
                     mSQL = "Insert Into Arcardinroom (Roomcode, Arcarddoc, Items, Arcode, Artitle, Arname,"
                     mSQL += " Arnickname, Artel, Arfax, Aremail) "
-                    mSQL += " Values ('" & TxtRoomcode.Text & "',"
-                    mSQL += "'" & TxtArcarddoc.Text & "',"
-                    mSQL += "'" & RC1 + 1 & "',"
-                    mSQL += "'" & GridViewGuest.GetFocusedRowCellValue("Arcode") & "',"
-                    mSQL += "'" & GridViewGuest.GetFocusedDataRow()("Artitle") & "',"
-                    mSQL += "'" & GridViewGuest.GetFocusedDataRow()("Arname") & "',"
-                    mSQL += "'" & GridViewGuest.GetFocusedDataRow()("Arnickname") & "',"
-                    mSQL += "'" & GridViewGuest.GetFocusedDataRow()("Artel") & "',"
-                    mSQL += "'" & GridViewGuest.GetFocusedDataRow()("Arfax") & "',"
-                    mSQL += "'" & GridViewGuest.GetFocusedDataRow()("Aremail") & "') "
+                    mSQL += " Values (" & ParamMark("Roomcode") & ","
+                    mSQL += "" & ParamMark("Arcarddoc") & ","
+                    mSQL += "" & ParamMark("Items") & ","
+                    mSQL += "" & ParamMark("Arcode") & ","
+                    mSQL += "" & ParamMark("Artitle") & ","
+                    mSQL += "" & ParamMark("Arname") & ","
+                    mSQL += "" & ParamMark("Arnickname") & ","
+                    mSQL += "" & ParamMark("Artel") & ","
+                    mSQL += "" & ParamMark("Arfax") & ","
+                    mSQL += "" & ParamMark("Aremail") & ") "
 
                     With myCmd
                         .CommandType = CommandType.Text
                         .CommandText = mSQL
                         .Connection = myConn
                         .Transaction = myTr
+                        .Parameters.Clear()
+                        .Parameters.AddWithValue("@Roomcode", TxtRoomcode.Text)
+                        .Parameters.AddWithValue("@Arcarddoc", TxtArcarddoc.Text)
+                        .Parameters.AddWithValue("@Items", "" & RC1 + 1)
+                        .Parameters.AddWithValue("@Arcode", "" & GridViewGuest.GetFocusedRowCellValue("Arcode"))
+                        .Parameters.AddWithValue("@Artitle", "" & GridViewGuest.GetFocusedDataRow()("Artitle"))
+                        .Parameters.AddWithValue("@Arname", "" & GridViewGuest.GetFocusedDataRow()("Arname"))
+                        .Parameters.AddWithValue("@Arnickname", "" & GridViewGuest.GetFocusedDataRow()("Arnickname"))
+                        .Parameters.AddWithValue("@Artel", "" & GridViewGuest.GetFocusedDataRow()("Artel"))
+                        .Parameters.AddWithValue("@Arfax", "" & GridViewGuest.GetFocusedDataRow()("Arfax"))
+                        .Parameters.AddWithValue("@Aremail", "" & GridViewGuest.GetFocusedDataRow()("Aremail"))
                         .ExecuteNonQuery()
                     End With
                 End If

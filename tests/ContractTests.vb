@@ -47,11 +47,21 @@ Public Class ContractTests
     Public Sub Arcard_SavesTheContractAndOccupiesItsRoom()
         Start()
         Dim f As Frm_arcard = NewContract()
+        f.TxtDocaddr1.Text = "9 Lad'prao Road"
+        f.TxtComments.Text = "Tenant's car in bay 2"
+        f.GridView.SetFocusedRowCellValue(f.GridView.Columns("Accdes"), "Rent, Lad'prao")
+        f.GridViewGuest.FocusedRowHandle = 0
+        f.GridViewGuest.SetFocusedRowCellValue(f.GridViewGuest.Columns("Arcode"), "T01")
+        f.GridViewGuest.SetFocusedRowCellValue(f.GridViewGuest.Columns("Arnickname"), "Noi's")
         Press(f, "ToolStripSave")
         Dim mHead As DataRow = Query("Select * From Arcardhead").Rows(0)
         Assert.Equal("CT00001", mHead("Arcarddoc"))
         Assert.Equal("R101", mHead("Roomcode"))
         Assert.Equal("Somchai", mHead("Docname"))
+        Assert.Equal("9 Lad'prao Road", mHead("Docaddr1"))
+        Assert.Equal("Tenant's car in bay 2", mHead("Comments"))
+        Assert.Equal("Rent, Lad'prao", Scalar("Select Accdes From Arcardroommoney Where Arcarddoc='CT00001'"))
+        Assert.Equal("Noi's", Scalar("Select Arnickname From Arcardinroom Where Arcarddoc='CT00001' And Arname='Somchai'"))
         Assert.Equal(3500D, CDec(mHead("Rentmoney")))
         Assert.Equal("N", mHead("Cardstatus"))
         Dim mRoom As DataRow = Query("Select * From Roomcode Where Roomcode='R101'").Rows(0)
