@@ -242,7 +242,7 @@ Partial Public Class Frm_calccard
 
                 strSql = "Select * From Arcarddetail "
                 strSql &= " Where Payitem='" & TxtYear.Text & "-" & Mid(ComboMonth.Text, 1, 2) & "' "
-                strSql &= " And Arcarddoc='" & ArcardDoc & "' "
+                strSql &= " And Arcarddoc='" & ArcardDoc.Replace("'", "''") & "' "
                 strSql &= " And Paystatus='Y' "
                 With myCmd
                     .CommandType = CommandType.Text
@@ -266,8 +266,8 @@ Partial Public Class Frm_calccard
                 If PayID = True Then
                     strSql = "Select * From Calccardhead "
                     strSql &= " Where Payitem='" & TxtYear.Text & "-" & Mid(ComboMonth.Text, 1, 2) & "' "
-                    strSql &= " And Roomcode='" & RoomCode & "' "
-                    strSql &= " And Arcarddoc='" & ArcardDoc & "' "
+                    strSql &= " And Roomcode='" & RoomCode.Replace("'", "''") & "' "
+                    strSql &= " And Arcarddoc='" & ArcardDoc.Replace("'", "''") & "' "
                     strSql &= " And Calccardstatus='N' "
                     With myCmd
                         .CommandType = CommandType.Text
@@ -418,8 +418,8 @@ Partial Public Class Frm_calccard
                                 strSql &= " Values ('" & Paydocno & "',"
                                 strSql &= "'" & TxtYear.Text & "-" & Mid(ComboMonth.Text, 1, 2) & "',"
                                 strSql &= "" & ItemDetail & ","
-                                strSql &= "'" & Acccode & "',"
-                                strSql &= "'" & Accdes & "',"
+                                strSql &= "'" & Acccode.Replace("'", "''") & "',"
+                                strSql &= "'" & Accdes.Replace("'", "''") & "',"
                                 strSql &= "'1',"
                                 strSql &= "'11',"
                                 strSql &= "'" & myDatasetDetail.Tables("Arcardhead").Rows(r).Item("Renttaxcalc") & "',"
@@ -452,8 +452,8 @@ Partial Public Class Frm_calccard
                             strSql &= " Values ('" & Paydocno & "',"
                             strSql &= "'" & TxtYear.Text & "-" & Mid(ComboMonth.Text, 1, 2) & "',"
                             strSql &= "" & ItemDetail & ","
-                            strSql &= "'" & Acccode & "',"
-                            strSql &= "'" & Accdes & "',"
+                            strSql &= "'" & Acccode.Replace("'", "''") & "',"
+                            strSql &= "'" & Accdes.Replace("'", "''") & "',"
                             strSql &= "'1',"
                             strSql &= "'11',"
                             strSql &= "'" & myDatasetDetail.Tables("Arcardhead").Rows(r).Item("Renttaxcalc") & "',"
@@ -506,8 +506,8 @@ Partial Public Class Frm_calccard
                         'load water meterRead
                         strSql = "Select * From Arcardwater  "
                         strSql &= " Where  Payitem='" & TxtYear.Text & "-" & Mid(ComboMonth.Text, 1, 2) & "' "
-                        strSql &= " And Roomcode ='" & RoomCode & "' "
-                        strSql &= " And Arcarddoc ='" & ArcardDoc & "' "
+                        strSql &= " And Roomcode ='" & RoomCode.Replace("'", "''") & "' "
+                        strSql &= " And Arcarddoc ='" & ArcardDoc.Replace("'", "''") & "' "
                         With myCmd
                             .CommandType = CommandType.Text
                             .CommandText = strSql
@@ -554,8 +554,8 @@ Partial Public Class Frm_calccard
                             strSql &= " Values ('" & Paydocno & "',"
                             strSql &= "'" & TxtYear.Text & "-" & Mid(ComboMonth.Text, 1, 2) & "',"
                             strSql &= "" & ItemDetail & ","
-                            strSql &= "'" & AccCodeWater & "',"
-                            strSql &= "'" & AccDesWater & "',"
+                            strSql &= "'" & AccCodeWater.Replace("'", "''") & "',"
+                            strSql &= "'" & AccDesWater.Replace("'", "''") & "',"
                             strSql &= "'1',"
                             strSql &= "'12',"
                             strSql &= "'" & myDatasetDetail.Tables("Arcardhead").Rows(r).Item("Watertaxcalc") & "',"
@@ -610,8 +610,8 @@ Partial Public Class Frm_calccard
                         'Begin calc Electric
                         strSql = "Select * From Arcardelectric  "
                         strSql &= " Where  Payitem='" & TxtYear.Text & "-" & Mid(ComboMonth.Text, 1, 2) & "' "
-                        strSql &= " And Roomcode ='" & RoomCode & "' "
-                        strSql &= " And Arcarddoc ='" & ArcardDoc & "' "
+                        strSql &= " And Roomcode ='" & RoomCode.Replace("'", "''") & "' "
+                        strSql &= " And Arcarddoc ='" & ArcardDoc.Replace("'", "''") & "' "
                         With myCmd
                             .CommandType = CommandType.Text
                             .CommandText = strSql
@@ -658,8 +658,8 @@ Partial Public Class Frm_calccard
                             strSql &= " Values ('" & Paydocno & "',"
                             strSql &= "'" & TxtYear.Text & "-" & Mid(ComboMonth.Text, 1, 2) & "',"
                             strSql &= "" & ItemDetail & ","
-                            strSql &= "'" & AccCodeEnergy & "',"
-                            strSql &= "'" & AccDesEnergy & "',"
+                            strSql &= "'" & AccCodeEnergy.Replace("'", "''") & "',"
+                            strSql &= "'" & AccDesEnergy.Replace("'", "''") & "',"
                             strSql &= "'1',"
                             strSql &= "'13',"
                             strSql &= "'" & myDatasetDetail.Tables("Arcardhead").Rows(r).Item("Electrictaxcalc") & "',"
@@ -691,7 +691,7 @@ Partial Public Class Frm_calccard
                     mySqldr.Close()
 
                     'Begin load arcardroommoney boardinghouse
-                    strSql = "Select * From Arcardroommoney Where  Arcarddoc='" & ArcardDoc & "'  Order by Items,Arcarddoc "
+                    strSql = "Select * From Arcardroommoney Where  Arcarddoc='" & ArcardDoc.Replace("'", "''") & "'  Order by Items,Arcarddoc "
                     Select Case myDatabasetype
                         Case 0
                             myAdapter = New OleDb.OleDbDataAdapter
@@ -732,14 +732,14 @@ Partial Public Class Frm_calccard
                         strSql &= " Values ('" & Paydocno & "',"
                         strSql &= "'" & TxtYear.Text & "-" & Mid(ComboMonth.Text, 1, 2) & "',"
                         strSql &= "" & ItemDetail & ","
-                        strSql &= "'" & myDatasetCopy.Tables("Arcardroommoney").Rows(i).Item("Acccode") & "',"
-                        strSql &= "'" & myDatasetCopy.Tables("Arcardroommoney").Rows(i).Item("Accdes") & "',"
-                        strSql &= "'" & myDatasetCopy.Tables("Arcardroommoney").Rows(i).Item("Acctype") & "',"
-                        strSql &= "'" & myDatasetCopy.Tables("Arcardroommoney").Rows(i).Item("Paytype") & "',"
-                        strSql &= "'" & myDatasetCopy.Tables("Arcardroommoney").Rows(i).Item("Taxcalc") & "',"
+                        strSql &= "'" & myDatasetCopy.Tables("Arcardroommoney").Rows(i).Item("Acccode").ToString().Replace("'", "''") & "',"
+                        strSql &= "'" & myDatasetCopy.Tables("Arcardroommoney").Rows(i).Item("Accdes").ToString().Replace("'", "''") & "',"
+                        strSql &= "'" & myDatasetCopy.Tables("Arcardroommoney").Rows(i).Item("Acctype").ToString().Replace("'", "''") & "',"
+                        strSql &= "'" & myDatasetCopy.Tables("Arcardroommoney").Rows(i).Item("Paytype").ToString().Replace("'", "''") & "',"
+                        strSql &= "'" & myDatasetCopy.Tables("Arcardroommoney").Rows(i).Item("Taxcalc").ToString().Replace("'", "''") & "',"
                         strSql &= "" & 0.0 & ","
                         strSql &= "" & 0.0 & ","
-                        strSql &= "'" & myDatasetCopy.Tables("Arcardroommoney").Rows(i).Item("Usecount") & "',"
+                        strSql &= "'" & myDatasetCopy.Tables("Arcardroommoney").Rows(i).Item("Usecount").ToString().Replace("'", "''") & "',"
                         strSql &= "" & myDatasetCopy.Tables("Arcardroommoney").Rows(i).Item("Quan") & ","
                         strSql &= "" & myDatasetCopy.Tables("Arcardroommoney").Rows(i).Item("Price") & ","
                         strSql &= "" & myDatasetCopy.Tables("Arcardroommoney").Rows(i).Item("Sumprice") & ","
@@ -762,7 +762,7 @@ Partial Public Class Frm_calccard
 
                     Next i
 
-                    strSql = "Select * From View_otherpay Where  Arcarddoc='" & ArcardDoc & "' "
+                    strSql = "Select * From View_otherpay Where  Arcarddoc='" & ArcardDoc.Replace("'", "''") & "' "
                     strSql &= " And Payitem='" & TxtYear.Text & "-" & Mid(ComboMonth.Text, 1, 2) & "' "
                     strSql &= " Order by Items,Acccode "
                     Select Case myDatabasetype
@@ -787,14 +787,14 @@ Partial Public Class Frm_calccard
                         strSql &= " Values ('" & Paydocno & "',"
                         strSql &= "'" & TxtYear.Text & "-" & Mid(ComboMonth.Text, 1, 2) & "',"
                         strSql &= "" & ItemDetail & ","
-                        strSql &= "'" & myDatasetCopy.Tables("View_otherpay").Rows(j).Item("Acccode") & "',"
-                        strSql &= "'" & myDatasetCopy.Tables("View_otherpay").Rows(j).Item("Accdes") & " (" & myDatasetCopy.Tables("View_otherpay").Rows(j).Item("Docno") & ")',"
-                        strSql &= "'" & myDatasetCopy.Tables("View_otherpay").Rows(j).Item("Acctype") & "',"
-                        strSql &= "'" & myDatasetCopy.Tables("View_otherpay").Rows(j).Item("Paytype") & "',"
-                        strSql &= "'" & myDatasetCopy.Tables("View_otherpay").Rows(j).Item("Taxcalc") & "',"
+                        strSql &= "'" & myDatasetCopy.Tables("View_otherpay").Rows(j).Item("Acccode").ToString().Replace("'", "''") & "',"
+                        strSql &= "'" & myDatasetCopy.Tables("View_otherpay").Rows(j).Item("Accdes").ToString().Replace("'", "''") & " (" & myDatasetCopy.Tables("View_otherpay").Rows(j).Item("Docno") & ")',"
+                        strSql &= "'" & myDatasetCopy.Tables("View_otherpay").Rows(j).Item("Acctype").ToString().Replace("'", "''") & "',"
+                        strSql &= "'" & myDatasetCopy.Tables("View_otherpay").Rows(j).Item("Paytype").ToString().Replace("'", "''") & "',"
+                        strSql &= "'" & myDatasetCopy.Tables("View_otherpay").Rows(j).Item("Taxcalc").ToString().Replace("'", "''") & "',"
                         strSql &= "0.0,"
                         strSql &= "0.0,"
-                        strSql &= "'" & myDatasetCopy.Tables("View_otherpay").Rows(j).Item("Usecount") & "',"
+                        strSql &= "'" & myDatasetCopy.Tables("View_otherpay").Rows(j).Item("Usecount").ToString().Replace("'", "''") & "',"
                         strSql &= "" & myDatasetCopy.Tables("View_otherpay").Rows(j).Item("Quan") & ","
                         strSql &= "" & myDatasetCopy.Tables("View_otherpay").Rows(j).Item("Price") & ","
                         strSql &= "" & myDatasetCopy.Tables("View_otherpay").Rows(j).Item("Sumprice") & ","
@@ -850,7 +850,7 @@ Partial Public Class Frm_calccard
                     TotalReserve = 0
                     strSql = "Select Sum(Recvreserve) AS Recvreserves,Sum(Payreserve) As Payreserves "
                     strSql &= " From Reservemoney  "
-                    strSql &= " Where  Arcarddoc='" & ArcardDoc & "' "
+                    strSql &= " Where  Arcarddoc='" & ArcardDoc.Replace("'", "''") & "' "
                     With myCmd
                         .CommandType = CommandType.Text
                         .CommandText = strSql
@@ -879,7 +879,7 @@ Partial Public Class Frm_calccard
                     TotalInsurre = 0
                     strSql = "Select Sum(Recvinsure) AS Recvinsures,Sum(Payinsure) As Payinsures "
                     strSql &= " From Insuremoney  "
-                    strSql &= " Where  Arcarddoc='" & ArcardDoc & "' "
+                    strSql &= " Where  Arcarddoc='" & ArcardDoc.Replace("'", "''") & "' "
                     With myCmd
                         .CommandType = CommandType.Text
                         .CommandText = strSql
@@ -909,7 +909,7 @@ Partial Public Class Frm_calccard
                     TotalDepositmoney = 0
                     strSql = "Select Sum(Recvdeposit) AS Recvdeposits,Sum(Paydeposit) As Paydeposits "
                     strSql &= " From Depositmoney  "
-                    strSql &= " Where  Arcarddoc='" & ArcardDoc & "' "
+                    strSql &= " Where  Arcarddoc='" & ArcardDoc.Replace("'", "''") & "' "
                     With myCmd
                         .CommandType = CommandType.Text
                         .CommandText = strSql
@@ -943,9 +943,9 @@ Partial Public Class Frm_calccard
                     strSql &= " Totalreducemoney, Totalall, Usercode, Username, Comments, Calccardstatus) "
                     strSql &= " Values ('" & Paydocno & "',"
                     strSql &= "'" & TxtYear.Text & "-" & Mid(ComboMonth.Text, 1, 2) & "',"
-                    strSql &= "'" & RoomCode & "',"
-                    strSql &= "'" & myDatasetDetail.Tables("Arcardhead").Rows(r).Item("Roomname") & "',"
-                    strSql &= "'" & ArcardDoc & "',"
+                    strSql &= "'" & RoomCode.Replace("'", "''") & "',"
+                    strSql &= "'" & myDatasetDetail.Tables("Arcardhead").Rows(r).Item("Roomname").ToString().Replace("'", "''") & "',"
+                    strSql &= "'" & ArcardDoc.Replace("'", "''") & "',"
                     strSql &= "'" & CheckDate(Date.Now) & "',"
                     strSql &= "'" & Timenow() & "',"
                     strSql &= "'" & CheckDate(Datebeginday) & "',"
@@ -969,9 +969,9 @@ Partial Public Class Frm_calccard
                     strSql &= "" & 0 & ","
                     strSql &= "" & 0 & ","
                     strSql &= "" & Totals & ","
-                    strSql &= "'" & myUserCode & "',"
-                    strSql &= "'" & myUserName & "',"
-                    strSql &= "'" & myDatasetDetail.Tables("Arcardhead").Rows(r).Item("Comments") & "',"
+                    strSql &= "'" & myUserCode.Replace("'", "''") & "',"
+                    strSql &= "'" & myUserName.Replace("'", "''") & "',"
+                    strSql &= "'" & myDatasetDetail.Tables("Arcardhead").Rows(r).Item("Comments").ToString().Replace("'", "''") & "',"
                     strSql &= "'" & "N" & "')"
 
                     With myCmd
@@ -986,7 +986,7 @@ Partial Public Class Frm_calccard
                     'Begin update Calcdoc to Arcarddetail
                     ItemRun = 0
                     strSql = "Select Max(Items) AS Itemss From Arcarddetail  "
-                    strSql &= " Where  Arcarddoc ='" & ArcardDoc & "' "
+                    strSql &= " Where  Arcarddoc ='" & ArcardDoc.Replace("'", "''") & "' "
                     With myCmd
                         .CommandType = CommandType.Text
                         .CommandText = strSql
@@ -1007,8 +1007,8 @@ Partial Public Class Frm_calccard
                     strSql = "Insert Into Arcarddetail (Roomcode,Arcarddoc,Items,Payitem,Dateline,Calccarddoc,Paydoc, "
                     strSql &= " Totaltrade,Totaltax,Totalamount,Totaldepositmoney,Totalreserve,Totalinsure,Totalreducepercent, "
                     strSql &= " Totalreducemoney,Totalall,Totalpaymoney,Totalremain,Paystatus) "
-                    strSql &= " Values ('" & RoomCode & "',"
-                    strSql &= "'" & myDatasetDetail.Tables("Arcardhead").Rows(r).Item("Arcarddoc") & "',"
+                    strSql &= " Values ('" & RoomCode.Replace("'", "''") & "',"
+                    strSql &= "'" & myDatasetDetail.Tables("Arcardhead").Rows(r).Item("Arcarddoc").ToString().Replace("'", "''") & "',"
                     strSql &= "" & ItemRun + 1 & ","
                     strSql &= "'" & TxtYear.Text & "-" & Mid(ComboMonth.Text, 1, 2) & "',"
                     strSql &= "'" & CheckDate(Datebeginday) & "',"
@@ -1042,7 +1042,7 @@ Partial Public Class Frm_calccard
                     HasPaydoc = False
                     strSql = "Select * From Arcarddetail "
                     strSql &= " Where Payitem='" & TxtYear.Text & "-" & Mid(ComboMonth.Text, 1, 2) & "' "
-                    strSql &= " And Arcarddoc='" & ArcardDoc & "' "
+                    strSql &= " And Arcarddoc='" & ArcardDoc.Replace("'", "''") & "' "
                     With myCmd
                         .CommandType = CommandType.Text
                         .CommandText = strSql
@@ -1065,8 +1065,8 @@ Partial Public Class Frm_calccard
                     If HasPaydoc = False Then
                         strSql = "Select * From Calccardhead "
                         strSql &= " Where Payitem='" & TxtYear.Text & "-" & Mid(ComboMonth.Text, 1, 2) & "' "
-                        strSql &= " And Roomcode='" & RoomCode & "' "
-                        strSql &= " And Arcarddoc='" & ArcardDoc & "' "
+                        strSql &= " And Roomcode='" & RoomCode.Replace("'", "''") & "' "
+                        strSql &= " And Arcarddoc='" & ArcardDoc.Replace("'", "''") & "' "
                         strSql &= " And Calccardstatus='N' "
                         With myCmd
                             .CommandType = CommandType.Text

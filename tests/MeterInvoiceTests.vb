@@ -355,10 +355,13 @@ Public Class MeterInvoiceTests
     Public Sub Calccard_ProcessingBillsATenantWhoseNameHasAnApostrophe()
         Start()
         AddContract()
-        Query("Update Arcardhead Set Docname = 'O''Neil'")
+        Query("Update Arcardhead Set Docname = 'O''Neil', Comments = 'Tenant''s car in bay 2'")
+        Query("Insert Into Arcardroommoney (Arcarddoc, Roomcode, Items, Acccode, Accdes, Acctype, Paytype, Taxcalc, Usecount, Quan, Price, Sumprice) Values ('CT00001', 'R101', 1, 'A01', 'Rent, Lad''prao', '1', '10', 'N', 'Month', 1, 3500, 3500)")
         Dim f As Frm_calccard = Open(Of Frm_calccard)("BtnQ2")
         Press(f, "ToolStripSave")
         Assert.Equal("O'Neil", Scalar("Select Docname From Calccardhead"))
+        Assert.Equal("Tenant's car in bay 2", Scalar("Select Comments From Calccardhead"))
+        Assert.Equal("Rent, Lad'prao", Scalar("Select Accdes From Calccarddetail Where Acccode = 'A01'"))
     End Sub
 
     <Fact>
