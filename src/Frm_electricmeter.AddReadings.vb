@@ -142,11 +142,11 @@ Partial Public Class Frm_electricmeter
 			For J = 0 To GridView.RowCount - 1
 				If Trim(GridView.GetFocusedRowCellValue("Roomcode")).Length > 0 Then
 					' For type "2", a row is saved only when both charge and units are above zero.
-					' If the old reading is 99000 or more, the new reading may be below it.
+					' If the old reading is mMaxmeter or more, the new reading may be below it.
 					' Otherwise the new reading must be at least the old one.
 					If GridView.GetFocusedRowCellValue("Electrictype") = "2" Then
 
-						If GridView.GetFocusedRowCellValue("OldElectricmeter") >= 99000 Then
+						If GridView.GetFocusedRowCellValue("OldElectricmeter") >= mMaxmeter Then
 							If GridView.GetFocusedRowCellValue("Electricmoney") > 0 And GridView.GetFocusedRowCellValue("Electricmeterunit") > 0 Then Chkrundoc = "Y"
 						ElseIf GridView.GetFocusedRowCellValue("OldElectricmeter") <= GridView.GetFocusedRowCellValue("Electricmeter") Then
 							If GridView.GetFocusedRowCellValue("Electricmoney") > 0 And GridView.GetFocusedRowCellValue("Electricmeterunit") > 0 Then Chkrundoc = "Y"
@@ -154,7 +154,7 @@ Partial Public Class Frm_electricmeter
 
 					Else
 
-						If GridView.GetFocusedRowCellValue("OldElectricmeter") >= 99000 Then
+						If GridView.GetFocusedRowCellValue("OldElectricmeter") >= mMaxmeter Then
 							If GridView.GetFocusedRowCellValue("OldElectricmeter") >= 0 And GridView.GetFocusedRowCellValue("Electricmeter") >= 0 Then
 								If GridView.GetFocusedRowCellValue("OldElectricmeter") <= GridView.GetFocusedRowCellValue("Electricmeter") Then
 									Chkrundoc = "Y"
@@ -163,7 +163,7 @@ Partial Public Class Frm_electricmeter
 								End If
 							End If
 						Else
-							' For other types below 99000, a row is saved when the new reading is
+							' For other types below mMaxmeter, a row is saved when the new reading is
 							' above zero and not below the old one. The charge is not checked.
 							If GridView.GetFocusedRowCellValue("OldElectricmeter") <= GridView.GetFocusedRowCellValue("Electricmeter") Then
 								If GridView.GetFocusedRowCellValue("OldElectricmeter") >= 0 And GridView.GetFocusedRowCellValue("Electricmeter") > 0 Then

@@ -105,6 +105,20 @@ Public Class MeterInvoiceTests
     End Sub
 
     <Fact>
+    Public Sub Electricmeter_SavesAReadingPastTheRolloverOfTheSetMeterSize()
+        Start()
+        AddContract()
+        Query("Update Arcardhead Set Electricbegin = 9950")
+        Dim f As Frm_electricmeter = Open(Of Frm_electricmeter)("ToolsBtnElectricmeter")
+        ' The shipped four-digit meter rolls over from 9950 to 30: 80 units.
+        TypeCell(f.GridView, 0, "Roomcode", "R101")
+        TypeCell(f.GridView, 0, "Electricmeter", 30)
+        Assert.Equal({80D, 640D}, {Cell(f.GridView, 0, "Electricmeterunit"), Cell(f.GridView, 0, "Electricmoney")})
+        Press(f, "ToolStripSave")
+        Assert.Equal(80D, CDec(Scalar("Select Electricunit From Arcardelectric Where Arcarddoc = 'CT00001'")))
+    End Sub
+
+    <Fact>
     Public Sub Electricmeter_StepConditionChargesTheFirstBandFlatAndLaterBandsPerUnit()
         Start()
         AddContract(mElectrictype:="3")
