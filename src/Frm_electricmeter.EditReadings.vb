@@ -164,9 +164,9 @@ Partial Public Class Frm_electricmeter
                 ' Rows with a blank Roomcode skip every check, so they are never written.
                 If Trim(GridView.GetFocusedRowCellValue("Roomcode")).Length > 0 Then
                     If GridView.GetFocusedRowCellValue("Electrictype") = "2" Then
-                        ' When the old reading is 99000 or more, the row passes on a positive
+                        ' When the old reading is mMaxmeter or more, the row passes on a positive
                         ' charge and unit count alone, with no old-versus-new comparison.
-                        If GridView.GetFocusedRowCellValue("OldElectricmeter") >= 99000 Then
+                        If GridView.GetFocusedRowCellValue("OldElectricmeter") >= mMaxmeter Then
                             If GridView.GetFocusedRowCellValue("Electricmoney") > 0 And GridView.GetFocusedRowCellValue("Electricmeterunit") > 0 Then
                                 mChkdata = "Y"
                             End If
@@ -178,7 +178,7 @@ Partial Public Class Frm_electricmeter
                             End If
                         End If
                     Else
-                        If GridView.GetFocusedRowCellValue("OldElectricmeter") >= 99000 Then
+                        If GridView.GetFocusedRowCellValue("OldElectricmeter") >= mMaxmeter Then
                             If GridView.GetFocusedRowCellValue("OldElectricmeter") >= 0 And GridView.GetFocusedRowCellValue("Electricmeter") >= 0 Then
                                 If GridView.GetFocusedRowCellValue("OldElectricmeter") <= GridView.GetFocusedRowCellValue("Electricmeter") Then
                                     mChkdata = "Y"

@@ -116,6 +116,11 @@ Public Class MeterInvoiceTests
         Assert.Equal({80D, 640D}, {Cell(f.GridView, 0, "Electricmeterunit"), Cell(f.GridView, 0, "Electricmoney")})
         Press(f, "ToolStripSave")
         Assert.Equal(80D, CDec(Scalar("Select Electricunit From Arcardelectric Where Arcarddoc = 'CT00001'")))
+        ' The month opened again for edit takes a changed rolled-over reading: 9950 to 40, 90 units.
+        SeekFirst(Of Frm_seekelectricmeter)(f)
+        TypeCell(f.GridView, 0, "Electricmeter", 40)
+        Press(f, "ToolStripSave")
+        Assert.Equal(90D, CDec(Scalar("Select Electricunit From Arcardelectric Where Arcarddoc = 'CT00001'")))
     End Sub
 
     <Fact>
