@@ -144,10 +144,10 @@ Partial Public Class Frm_watermeter
                 ' A row with a blank Roomcode keeps the flag at "N" and is never saved.
                 If Trim(GridView.GetFocusedRowCellValue("Roomcode")).Length > 0 Then
                     ' Type "2" rows are saved only when Watermoney and Watermeterunit are both
-                    ' above zero, either when OldWatermeter is at least 99000 or when the new
+                    ' above zero, either when OldWatermeter is at least mMaxmeter or when the new
                     ' reading is not below the old one.
                     If GridView.GetFocusedRowCellValue("Watertype") = "2" Then
-                        If GridView.GetFocusedRowCellValue("OldWatermeter") >= 99000 Then
+                        If GridView.GetFocusedRowCellValue("OldWatermeter") >= mMaxmeter Then
                             If GridView.GetFocusedRowCellValue("Watermoney") > 0 And GridView.GetFocusedRowCellValue("Watermeterunit") > 0 Then
                                 mchkpaid = "Y"
                             End If
@@ -157,7 +157,7 @@ Partial Public Class Frm_watermeter
                             End If
                         End If
                     Else
-                        If GridView.GetFocusedRowCellValue("OldWatermeter") >= 99000 Then
+                        If GridView.GetFocusedRowCellValue("OldWatermeter") >= mMaxmeter Then
                             If GridView.GetFocusedRowCellValue("OldWatermeter") >= 0 And GridView.GetFocusedRowCellValue("Watermeter") >= 0 Then
                                 If GridView.GetFocusedRowCellValue("OldWatermeter") <= GridView.GetFocusedRowCellValue("Watermeter") Then
                                     mchkpaid = "Y"

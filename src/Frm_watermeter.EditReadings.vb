@@ -166,9 +166,9 @@ Partial Public Class Frm_watermeter
                     ' Rows with a blank Roomcode are never written, because strCHKedit stays "N".
                     If Trim(.GetFocusedRowCellValue("Roomcode")).Length > 0 Then
                         If .GetFocusedRowCellValue("Watertype") = "2" Then  '-----	"2"=Fix
-                            ' Readings of 99000 or more take their own path. For a fixed type, a
+                            ' Readings of mMaxmeter or more take their own path. For a fixed type, a
                             ' positive Watermoney is all that is required.
-                            If .GetFocusedRowCellValue("OldWatermeter") >= 99000 Then
+                            If .GetFocusedRowCellValue("OldWatermeter") >= mMaxmeter Then
                                 If .GetFocusedRowCellValue("Watermoney") > 0 Then
                                     strCHKedit = "Y"
                                 End If
@@ -181,7 +181,7 @@ Partial Public Class Frm_watermeter
                             End If
 
                         Else
-                            If .GetFocusedRowCellValue("OldWatermeter") >= 99000 Then
+                            If .GetFocusedRowCellValue("OldWatermeter") >= mMaxmeter Then
                                 If .GetFocusedRowCellValue("OldWatermeter") >= 0 And .GetFocusedRowCellValue("Watermeter") >= 0 Then
                                     If .GetFocusedRowCellValue("OldWatermeter") <= .GetFocusedRowCellValue("Watermeter") Then
                                         strCHKedit = "Y"

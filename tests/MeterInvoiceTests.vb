@@ -229,6 +229,25 @@ Public Class MeterInvoiceTests
         TypeCell(f.GridView, 1, "Roomcode", "R101")
         Assert.Contains(Msg(f, "mWarningMsg7"), Messages)
     End Sub
+
+    <Fact>
+    Public Sub Watermeter_SavesAReadingPastTheRolloverOfTheSetMeterSize()
+        Start()
+        AddContract(mWatertype:="1")
+        Query("Update Arcardhead Set Waterbegin = 9950")
+        Dim f As Frm_watermeter = Open(Of Frm_watermeter)("ToolsBtnWatermeter")
+        ' The shipped four-digit meter rolls over from 9950 to 30: 80 units.
+        TypeCell(f.GridView, 0, "Roomcode", "R101")
+        TypeCell(f.GridView, 0, "Watermeter", 30)
+        Assert.Equal({80D, 1440D}, {Cell(f.GridView, 0, "Watermeterunit"), Cell(f.GridView, 0, "Watermoney")})
+        Press(f, "ToolStripSave")
+        Assert.Equal(80D, CDec(Scalar("Select Waterunit From Arcardwater Where Arcarddoc = 'CT00001'")))
+        ' The month opened again for edit takes a changed rolled-over reading: 9950 to 40, 90 units.
+        SeekFirst(Of Frm_seekwatermeter)(f)
+        TypeCell(f.GridView, 0, "Watermeter", 40)
+        Press(f, "ToolStripSave")
+        Assert.Equal(90D, CDec(Scalar("Select Waterunit From Arcardwater Where Arcarddoc = 'CT00001'")))
+    End Sub
     <Fact>
     Public Sub Watermeter_RefreshKeepsTheSavedRowOfAClosedContract()
         Start()
