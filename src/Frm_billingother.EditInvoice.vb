@@ -68,7 +68,8 @@ Partial Public Class Frm_billingother
                 .Open()
             End With
             myTr = myConn.BeginTransaction(IsolationLevel.ReadCommitted)
-            mySql = "Select * From  Billinghead Where Docno='" & TxtDocno.Text & "' And Billingstatus='N' "
+            myCmd.Parameters.Clear()
+            mySql = "Select * From  Billinghead Where Docno=" & SqlParam(TxtDocno.Text) & " And Billingstatus='N' "
             mySql = mySql & " And Refdoctype = '2' "
             With myCmd
                 .CommandType = CommandType.Text
@@ -86,28 +87,29 @@ Partial Public Class Frm_billingother
             Else
                 mySqldr.Close()
             End If
+            myCmd.Parameters.Clear()
             mySql = "Update Billinghead Set  "
-            mySql = mySql & "Days='" & CheckDate(TxtDays.DateTime) & "',"
-            mySql = mySql & "Times='" & TxtTimes.Text & "',"
+            mySql = mySql & "Days=" & SqlParam(CheckDate(TxtDays.DateTime)) & ","
+            mySql = mySql & "Times=" & SqlParam(TxtTimes.Text) & ","
             mySql = mySql & "Refdoctype='2',"
-            mySql = mySql & "Refdoctrans='" & TxtRefdoctrans.Text & "',"
-            mySql = mySql & "Roomcode='" & TxtRoomcode.Text & "',"
-            mySql = mySql & "Arcarddoc='" & TxtArcarddoc.Text & "',"
-            mySql = mySql & "Payitem='" & TxtYear.Text & "-" & Mid(ComboMonth.Text, 1, 2) & "',"
-            mySql = mySql & "Dateline='" & CheckDate(TxtDateline.DateTime) & "',"
-            mySql = mySql & "Doccode='" & TxtDoccode.Text & "',"
-            mySql = mySql & "Doctitle='" & TxtDoctitle.Text & "',"
-            mySql = mySql & "Docname='" & TxtDocname.Text & "',"
-            mySql = mySql & "Docaddr1='" & TxtDocaddr1.Text & "',"
-            mySql = mySql & "Docaddr2='" & TxtDocaddr2.Text & "',"
-            mySql = mySql & "Doctel='" & TxtDoctel.Text & "',"
-            mySql = mySql & "Docfax='" & TxtDocfax.Text & "',"
-            mySql = mySql & "Docemail='" & TxtDocemail.Text & "',"
-            mySql = mySql & "Docidcard='" & TxtDocidcard.Text & "',"
-            mySql = mySql & "Docbranchcode='" & TxtDocbranchcode.Text & "',"
-            mySql = mySql & "Taxtype='" & Mid(ComboTaxtype.Text, 1, 1) & "',"
+            mySql = mySql & "Refdoctrans=" & SqlParam(TxtRefdoctrans.Text) & ","
+            mySql = mySql & "Roomcode=" & SqlParam(TxtRoomcode.Text) & ","
+            mySql = mySql & "Arcarddoc=" & SqlParam(TxtArcarddoc.Text) & ","
+            mySql = mySql & "Payitem=" & SqlParam(TxtYear.Text & "-" & Mid(ComboMonth.Text, 1, 2)) & ","
+            mySql = mySql & "Dateline=" & SqlParam(CheckDate(TxtDateline.DateTime)) & ","
+            mySql = mySql & "Doccode=" & SqlParam(TxtDoccode.Text) & ","
+            mySql = mySql & "Doctitle=" & SqlParam(TxtDoctitle.Text) & ","
+            mySql = mySql & "Docname=" & SqlParam(TxtDocname.Text) & ","
+            mySql = mySql & "Docaddr1=" & SqlParam(TxtDocaddr1.Text) & ","
+            mySql = mySql & "Docaddr2=" & SqlParam(TxtDocaddr2.Text) & ","
+            mySql = mySql & "Doctel=" & SqlParam(TxtDoctel.Text) & ","
+            mySql = mySql & "Docfax=" & SqlParam(TxtDocfax.Text) & ","
+            mySql = mySql & "Docemail=" & SqlParam(TxtDocemail.Text) & ","
+            mySql = mySql & "Docidcard=" & SqlParam(TxtDocidcard.Text) & ","
+            mySql = mySql & "Docbranchcode=" & SqlParam(TxtDocbranchcode.Text) & ","
+            mySql = mySql & "Taxtype=" & SqlParam(Mid(ComboTaxtype.Text, 1, 1)) & ","
             mySql = mySql & "Taxrate=" & TxtTaxrate.Value & ","
-            mySql = mySql & "Taxdoc='" & TxtTaxdoc.Text & "',"
+            mySql = mySql & "Taxdoc=" & SqlParam(TxtTaxdoc.Text) & ","
             mySql = mySql & "Saletype='1',"
             mySql = mySql & "Totaltrade=" & TxtTotaltrade.Value & ","
             mySql = mySql & "Totaltax=" & TxtTotaltax.Value & ","
@@ -119,10 +121,10 @@ Partial Public Class Frm_billingother
             mySql = mySql & "Totalreducemoney=" & TxtTotalreducemoney.Value & ","
             mySql = mySql & "Totalall=" & TxtTotalall.Value & ","
             mySql = mySql & "Billingstatus='N',"
-            mySql = mySql & "Comments='" & TxtComments.Text & "',"
-            mySql = mySql & "Usercode='" & myUserCode & "',"
-            mySql = mySql & "Username='" & myUserName & "' "
-            mySql = mySql & " Where Docno= '" & TxtDocno.Text & "' "
+            mySql = mySql & "Comments=" & SqlParam(TxtComments.Text) & ","
+            mySql = mySql & "Usercode=" & SqlParam(Convert.ToString(myUserCode)) & ","
+            mySql = mySql & "Username=" & SqlParam(Convert.ToString(myUserName)) & " "
+            mySql = mySql & " Where Docno= " & SqlParam(TxtDocno.Text) & " "
             With myCmd
                 .CommandType = CommandType.Text
                 .CommandText = mySql
@@ -131,7 +133,8 @@ Partial Public Class Frm_billingother
                 .ExecuteNonQuery()
             End With
             Dim mDocnoacc As String = ""
-            mySql = "Select * From Accdatahead Where Refdoc ='" & TxtDocno.Text & "' "
+            myCmd.Parameters.Clear()
+            mySql = "Select * From Accdatahead Where Refdoc =" & SqlParam(TxtDocno.Text) & " "
             With myCmd
                 .CommandType = CommandType.Text
                 .CommandText = mySql
@@ -145,8 +148,9 @@ Partial Public Class Frm_billingother
                 mDocnoacc = mySqldr.Item("Docno")
             End If
             mySqldr.Close()
+            myCmd.Parameters.Clear()
             mySql = "Delete From Accdatahead "
-            mySql = mySql & " Where Docno='" & mDocnoacc & "' "
+            mySql = mySql & " Where Docno=" & SqlParam(mDocnoacc) & " "
             With myCmd
                 .CommandType = CommandType.Text
                 .CommandText = mySql
@@ -154,8 +158,9 @@ Partial Public Class Frm_billingother
                 .Transaction = myTr
                 .ExecuteNonQuery()
             End With
+            myCmd.Parameters.Clear()
             mySql = "Delete From Accdatadetail "
-            mySql = mySql & " Where Docno='" & mDocnoacc & "' "
+            mySql = mySql & " Where Docno=" & SqlParam(mDocnoacc) & " "
             With myCmd
                 .CommandType = CommandType.Text
                 .CommandText = mySql
@@ -163,23 +168,24 @@ Partial Public Class Frm_billingother
                 .Transaction = myTr
                 .ExecuteNonQuery()
             End With
+            myCmd.Parameters.Clear()
             mySql = "Insert Into Accdatahead (Docno, Days, Times, Frmsrc, Srcdoc, Refdoc,Bookcode, Bookdes, Bookname, "
             mySql = mySql & " Bookacc, Totalrecvmoney, Totalpaymoney, Accstatus, Usercode, Username) "
-            mySql = mySql & " Values ('" & mDocnoacc & "',"
-            mySql = mySql & "'" & CheckDate(TxtDays.DateTime) & "',"
-            mySql = mySql & "'" & TxtTimes.Text & "',"
-            mySql = mySql & "'" & Me.Name & "',"
-            mySql = mySql & "'" & ShowFormText(Me.Text) & "',"
-            mySql = mySql & "'" & TxtDocno.Text & "',"
-            mySql = mySql & "'" & LbBookcode.Text & "',"
-            mySql = mySql & "'" & LbBookdes.Text & "',"
-            mySql = mySql & "'" & LbBookname.Text & "',"
-            mySql = mySql & "'" & LbBookacc.Text & "',"
+            mySql = mySql & " Values (" & SqlParam(mDocnoacc) & ","
+            mySql = mySql & "" & SqlParam(CheckDate(TxtDays.DateTime)) & ","
+            mySql = mySql & "" & SqlParam(TxtTimes.Text) & ","
+            mySql = mySql & "" & SqlParam(Me.Name) & ","
+            mySql = mySql & "" & SqlParam(ShowFormText(Me.Text)) & ","
+            mySql = mySql & "" & SqlParam(TxtDocno.Text) & ","
+            mySql = mySql & "" & SqlParam(LbBookcode.Text) & ","
+            mySql = mySql & "" & SqlParam(LbBookdes.Text) & ","
+            mySql = mySql & "" & SqlParam(LbBookname.Text) & ","
+            mySql = mySql & "" & SqlParam(LbBookacc.Text) & ","
             mySql = mySql & "" & TxtTotalall.Value & ","
             mySql = mySql & "" & 0 & ","
             mySql = mySql & "'N',"
-            mySql = mySql & "'" & myUserCode & "',"
-            mySql = mySql & "'" & myUserName & "')"
+            mySql = mySql & "" & SqlParam(Convert.ToString(myUserCode)) & ","
+            mySql = mySql & "" & SqlParam(Convert.ToString(myUserName)) & ")"
             With myCmd
                 .CommandType = CommandType.Text
                 .CommandText = mySql
@@ -188,8 +194,9 @@ Partial Public Class Frm_billingother
                 .ExecuteNonQuery()
             End With
             'Delete Detail
+            myCmd.Parameters.Clear()
             mySql = " Delete From Billingdetail "
-            mySql = mySql & " Where Docno= '" & TxtDocno.Text & "' "
+            mySql = mySql & " Where Docno= " & SqlParam(TxtDocno.Text) & " "
             With myCmd
                 .CommandType = CommandType.Text
                 .CommandText = mySql
@@ -202,19 +209,20 @@ Partial Public Class Frm_billingother
             For j = 0 To GridView.RowCount - 1
                 If GridView.GetFocusedRowCellValue("Acccode") <> "" Then
 
+                    myCmd.Parameters.Clear()
                     mySql = "Insert Into Billingdetail (Docno,Payitem,Items,Acccode,Accdes,Acctype,Paytype,Taxcalc,Meterbeginno,"
                     mySql = mySql & " Meterendno,Usecount,Quan,Price,Sumprice,Reduceitempercent,Reduceitemmoney,Priceamount,Moneytrade,Moneytax,Amount) "
-                    mySql = mySql & " Values ('" & TxtDocno.Text & "',"
-                    mySql = mySql & "'" & TxtYear.Text & "-" & Mid(ComboMonth.Text, 1, 2) & "',"
+                    mySql = mySql & " Values (" & SqlParam(TxtDocno.Text) & ","
+                    mySql = mySql & "" & SqlParam(TxtYear.Text & "-" & Mid(ComboMonth.Text, 1, 2)) & ","
                     mySql = mySql & "" & j + 1 & ","
-                    mySql = mySql & "" & "'" & GridView.GetFocusedRowCellValue("Acccode") & "',"
-                    mySql = mySql & "" & "'" & GridView.GetFocusedRowCellValue("Accdes") & "',"
-                    mySql = mySql & "" & "'" & GridView.GetFocusedRowCellValue("Acctype") & "',"
-                    mySql = mySql & "" & "'" & GridView.GetFocusedRowCellValue("Paytype") & "',"
-                    mySql = mySql & "" & "'" & GridView.GetFocusedRowCellValue("Taxcalc") & "',"
+                    mySql = mySql & "" & SqlParam(Convert.ToString(GridView.GetFocusedRowCellValue("Acccode"))) & ","
+                    mySql = mySql & "" & SqlParam(Convert.ToString(GridView.GetFocusedRowCellValue("Accdes"))) & ","
+                    mySql = mySql & "" & SqlParam(Convert.ToString(GridView.GetFocusedRowCellValue("Acctype"))) & ","
+                    mySql = mySql & "" & SqlParam(Convert.ToString(GridView.GetFocusedRowCellValue("Paytype"))) & ","
+                    mySql = mySql & "" & SqlParam(Convert.ToString(GridView.GetFocusedRowCellValue("Taxcalc"))) & ","
                     mySql = mySql & "" & GridView.GetFocusedRowCellValue("Meterbeginno") & ","
                     mySql = mySql & "" & GridView.GetFocusedRowCellValue("Meterendno") & ","
-                    mySql = mySql & "" & "'" & GridView.GetFocusedRowCellValue("Usecount") & "',"
+                    mySql = mySql & "" & SqlParam(Convert.ToString(GridView.GetFocusedRowCellValue("Usecount"))) & ","
                     mySql = mySql & "" & GridView.GetFocusedRowCellValue("Quan") & ","
                     mySql = mySql & "" & GridView.GetFocusedRowCellValue("Price") & ","
                     mySql = mySql & "" & GridView.GetFocusedRowCellValue("Sumprice") & ","
@@ -232,13 +240,14 @@ Partial Public Class Frm_billingother
                         .ExecuteNonQuery()
                     End With
 
+                    myCmd.Parameters.Clear()
                     mySql = "Insert Into Accdatadetail ( Docno, Docitems, Acccode, Accdes, Acctype, Paytype, Part, Recvmoney, Paymoney) "
-                    mySql = mySql & " Values ('" & mDocnoacc & "',"
+                    mySql = mySql & " Values (" & SqlParam(mDocnoacc) & ","
                     mySql = mySql & "" & j + 1 & ","
-                    mySql = mySql & "" & "'" & GridView.GetFocusedRowCellValue("Acccode") & "',"
-                    mySql = mySql & "" & "'" & GridView.GetFocusedRowCellValue("Accdes") & "',"
-                    mySql = mySql & "" & "'" & GridView.GetFocusedRowCellValue("Acctype") & "',"
-                    mySql = mySql & "" & "'" & GridView.GetFocusedRowCellValue("Paytype") & "',"
+                    mySql = mySql & "" & SqlParam(Convert.ToString(GridView.GetFocusedRowCellValue("Acccode"))) & ","
+                    mySql = mySql & "" & SqlParam(Convert.ToString(GridView.GetFocusedRowCellValue("Accdes"))) & ","
+                    mySql = mySql & "" & SqlParam(Convert.ToString(GridView.GetFocusedRowCellValue("Acctype"))) & ","
+                    mySql = mySql & "" & SqlParam(Convert.ToString(GridView.GetFocusedRowCellValue("Paytype"))) & ","
                     mySql = mySql & "'',"
                     mySql = mySql & "" & GridView.GetFocusedRowCellValue("Amount") & ","
                     mySql = mySql & "" & 0 & ")"
@@ -253,6 +262,7 @@ Partial Public Class Frm_billingother
                 GridView.MoveNext()
             Next
             GridView.MoveFirst()
+            myCmd.Parameters.Clear()
             Select Case myDatabasetype
                 Case 0
                     SaveLogAccess(Me.Text, Me.Name, TxtDocno.Text, "E", "", myConn, myCmd, myTr)

@@ -259,11 +259,13 @@ Public Class ReceiptTests
         Press(f, "ToolStripSave")
         Assert.Equal(Msg(f, "mDupMsg"), LastMessage())
 
-        ' Recalled and saved again: the receipt stays in its month.
+        ' Recalled and saved again: the receipt stays in its month and keeps a comment with an apostrophe.
         Recall(f, "RE00001")
+        f.TxtComments.Text = "Tenant's deposit"
         Press(f, "ToolStripSave")
         Assert.Equal(Msg(f, "mEditMsg"), LastMessage())
         Assert.Equal(mPayitem, Scalar("Select Payitem From Billinghead Where Docno='RE00001'"))
+        Assert.Equal("Tenant's deposit", Scalar("Select Comments From Billinghead Where Docno='RE00001'"))
 
         Recall(f, "RE00001")
         Press(f, "ToolStripDel")
