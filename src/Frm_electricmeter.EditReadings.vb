@@ -114,10 +114,9 @@ Partial Public Class Frm_electricmeter
             mSQL = mSQL & "Persontitle=" & AddMeterParam("Persontitle", TxtPersontitle.Text) & ","
             mSQL = mSQL & "Personname=" & AddMeterParam("Personname", TxtPersonname.Text) & ","
             mSQL = mSQL & "Comments=" & AddMeterParam("Comments", TxtComments.Text) & ","
-            ' User code and name are spliced in directly rather than added as parameters, so the
-            ' Payitem parameter below is the only one that follows the Comments parameter.
-            mSQL = mSQL & "Usercode='" & myUserCode & "',"
-            mSQL = mSQL & "Username='" & myUserName & "' "
+            ' User code and name follow Comments, and the Payitem parameter of the Where comes last.
+            mSQL = mSQL & "Usercode=" & AddMeterParam("Usercode", myUserCode) & ","
+            mSQL = mSQL & "Username=" & AddMeterParam("Username", myUserName) & " "
             mSQL = mSQL & " Where Payitem=" & AddMeterParam("Payitem", mPayitem) & "  "
 
             With myCmd

@@ -119,8 +119,10 @@ Public Class MeterInvoiceTests
         ' The month opened again for edit takes a changed rolled-over reading: 9950 to 40, 90 units.
         SeekFirst(Of Frm_seekelectricmeter)(f)
         TypeCell(f.GridView, 0, "Electricmeter", 40)
+        myUserName = "O'Neil"  ' Start logs Admin in again for the next test.
         Press(f, "ToolStripSave")
         Assert.Equal(90D, CDec(Scalar("Select Electricunit From Arcardelectric Where Arcarddoc = 'CT00001'")))
+        Assert.Equal("O'Neil", Scalar("Select Username From Electricmeterhead"))
     End Sub
 
     <Fact>
